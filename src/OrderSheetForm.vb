@@ -1,0 +1,204 @@
+Option Strict Off
+Option Explicit On
+Imports VB = Microsoft.VisualBasic
+Imports Microsoft.VisualBasic.PowerPacks
+Imports System.Drawing.Printing
+Partial Public Class OrderSheetForm
+	Inherits System.Windows.Forms.Form
+#Region "Windows フォーム デザイナで必要です"
+	Friend WithEvents ExitButton As System.Windows.Forms.Button
+	Friend WithEvents ModeRadioFirst As System.Windows.Forms.RadioButton
+	Friend WithEvents ColumnNumber As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnName As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnAddress As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnCrime As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnReward As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnNote As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents FrameShapes As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+	Friend WithEvents BannerShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Friend WithEvents DetailShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
+	Friend WithEvents TargetList As System.Windows.Forms.CheckedListBox
+	Friend WithEvents PosterPrinter As System.Drawing.Printing.PrintDocument
+	Friend WithEvents DetailsTab As System.Windows.Forms.TabPage
+	Friend WithEvents NameCaption As System.Windows.Forms.Label
+	Friend WithEvents AgeCaption As System.Windows.Forms.Label
+	Friend WithEvents HeightCaption As System.Windows.Forms.Label
+	Friend WithEvents WeightCaption As System.Windows.Forms.Label
+	Friend WithEvents HairCaption As System.Windows.Forms.Label
+	Friend WithEvents EyesCaption As System.Windows.Forms.Label
+	Friend WithEvents AddressCaption As System.Windows.Forms.Label
+	Friend WithEvents CrimeCaption As System.Windows.Forms.Label
+	Friend WithEvents RewardCaption As System.Windows.Forms.Label
+	Friend WithEvents NoteCaption As System.Windows.Forms.Label
+	Friend WithEvents DateCaption As System.Windows.Forms.Label
+	Friend WithEvents IssuerCaption As System.Windows.Forms.Label
+	Friend WithEvents ReferenceCaption As System.Windows.Forms.Label
+	Friend WithEvents SerialCaption As System.Windows.Forms.Label
+	Friend WithEvents StatusCaption As System.Windows.Forms.Label
+	Friend WithEvents CodeCaption As System.Windows.Forms.Label
+	Friend WithEvents NameInput As System.Windows.Forms.TextBox
+	Friend WithEvents NameHint As System.Windows.Forms.Label
+	Friend WithEvents AgeInput As System.Windows.Forms.TextBox
+	Friend WithEvents AgeHint As System.Windows.Forms.Label
+	Friend WithEvents PrintButton As System.Windows.Forms.Button
+    Friend WithEvents PageLayoutDialog As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents PrintOptionsDialog As System.Windows.Forms.PrintDialog
+	Friend WithEvents SaveButton As System.Windows.Forms.Button
+	Friend WithEvents SaveHint As System.Windows.Forms.Label
+	Friend WithEvents SaveStatus As System.Windows.Forms.Label
+	Friend WithEvents SaveNameInput As System.Windows.Forms.TextBox
+	Friend WithEvents SaveNameCaption As System.Windows.Forms.Label
+	Friend WithEvents SearchInput As System.Windows.Forms.TextBox
+	Friend WithEvents SearchResultInput As System.Windows.Forms.TextBox
+	Friend WithEvents SearchCaption As System.Windows.Forms.Label
+	Friend WithEvents HeightInput As System.Windows.Forms.TextBox
+	Friend WithEvents HeightHint As System.Windows.Forms.Label
+	Friend WithEvents WeightInput As System.Windows.Forms.TextBox
+	Friend WithEvents WeightHint As System.Windows.Forms.Label
+	Friend WithEvents HairInput As System.Windows.Forms.TextBox
+	Friend WithEvents HairHint As System.Windows.Forms.Label
+	Friend WithEvents EyesInput As System.Windows.Forms.TextBox
+	Friend WithEvents EyesHint As System.Windows.Forms.Label
+	Friend WithEvents AddressInput As System.Windows.Forms.TextBox
+	Friend WithEvents AddressHint As System.Windows.Forms.Label
+	Friend WithEvents CrimeInput As System.Windows.Forms.TextBox
+	Friend WithEvents CrimeHint As System.Windows.Forms.Label
+	Friend WithEvents RewardInput As System.Windows.Forms.TextBox
+	Friend WithEvents RewardHint As System.Windows.Forms.Label
+    Friend WithEvents NoteInput As System.Windows.Forms.TextBox
+    Friend WithEvents NoteHint As System.Windows.Forms.Label
+	Friend WithEvents IssuerInput As System.Windows.Forms.TextBox
+	Friend WithEvents IssuerHint As System.Windows.Forms.Label
+	Friend WithEvents ReferenceInput As System.Windows.Forms.TextBox
+	Friend WithEvents ReferenceHint As System.Windows.Forms.Label
+	Friend WithEvents DateSelector As System.Windows.Forms.DateTimePicker
+	Friend WithEvents ClearButton As System.Windows.Forms.Button
+	Friend WithEvents ColumnTargetName As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnTargetAge As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnTargetHeight As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnTargetWeight As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnTargetHair As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnTargetEyes As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnTargetAddress As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColumnTargetCrime As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColumnTargetReward As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColumnTargetNote As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ColumnTargetIssuer As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ColumnTargetReference As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents TargetCountLabel As System.Windows.Forms.Label
+	Friend WithEvents TargetGroup As System.Windows.Forms.GroupBox
+	Friend WithEvents StatusRadioOpen As System.Windows.Forms.RadioButton
+	Friend WithEvents StatusRadioClosed As System.Windows.Forms.RadioButton
+	Friend WithEvents ResetButton As System.Windows.Forms.Button
+#End Region
+	Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+        CloseForm()
+    End Sub
+    ''' <summary>
+    ''' Settings and both files are written before the form is hidden and disposed, because nothing
+    ''' on this form can be read afterwards.
+    ''' </summary>
+    Private Sub CloseForm()
+        _lastAction = "終了OK"
+        SaveBasicSettings()
+        RewriteTargetFile()
+        SaveDeliveryFile()
+        ' The other windows are shown before this one hides, so focus has somewhere to go.
+        My.Forms.MainForm.Show()
+        My.Forms.ItemsForm.Show()
+        If Text46 = "開いた状態" Then
+            My.Forms.ResultsForm.Show()
+        End If
+        Me.Hide()
+        My.Forms.MainForm.MainInput.Focus()
+        ' Dispose comes last, so this instance cannot be shown again after exit.
+        Me.Dispose()
+	End Sub
+	''' <summary>
+	''' Rewrites the supplier list file in place. Lines starting with ";" before the first data line
+	''' are the header. Those after it are the footer. Every old data line is dropped and replaced
+	''' from CuttingData.Items.
+	''' </summary>
+	Private Sub RewriteTargetFile()
+		Dim recordCount As Object
+		Dim headerCount, footerCount As Integer
+		Dim firstChar As String
+		Dim fileNo As Object
+		firstChar = ""
+		Dim outLine, itemName, phase, lineText As String
+		Dim cleanText As String = ""
+		Dim padded, itemCode As String
+		Dim width As Integer
+		' Header and footer lines share this buffer from index 1 up, with index 0 unused. Only 50
+		' control lines in all fit, and a 51st raises an index error.
+		Dim savedLines(50) As String
+		fileNo = FreeFile()
+		Dim record, itemDetail, padSource As String
+		Dim fileName As String = MemoFolder + "\" + "F19_手配書_手配先.DAT"
+		' The file must already exist, because opening for Input fails otherwise and nothing is
+		' rewritten.
+		FileOpen(fileNo, fileName, OpenMode.Input) ' 入力モードでオープン
+		phase = "前処理中"
+		headerCount = 0 : footerCount = 0 : recordCount = 0
+		Do Until EOF(fileNo)
+			' The ";" test runs on the unquoted text. An empty line has no first character, so it
+			' counts as a data line.
+			lineText = LineInput(fileNo) : StripEnclosingQuotes(lineText, cleanText) : firstChar = Mid(cleanText, 1, 1)
+			If firstChar = ";" Then
+				Select Case phase
+					Case "前処理中"
+						headerCount += 1
+					Case "後処理中"
+						footerCount += 1
+				End Select
+				' Footer lines follow straight after the header lines here, which is why the
+				' footer loop runs from headerCount + 1.
+				recordCount = recordCount + 1 : savedLines(recordCount) = cleanText
+			Else
+				' The phase never returns to the header state. A ";" line found between data lines
+				' is therefore kept as a footer line and written after all items.
+				phase = "後処理中"
+			End If
+		Loop
+		FileClose(fileNo)
+		CurrentProjectName = CurrentProjectName
+
+		record = ""
+		' Output mode empties the file. The whole file has been read and closed above, so this
+		' reopen must stay after that loop.
+		fileNo = FreeFile() : FileOpen(fileNo, fileName, OpenMode.Output) ' 出力モードでオープン
+		' 名称 , コード, カテゴリ+生産方式+価格+仕入先
+		itemName = "" : itemCode = "" : itemDetail = "" : width = 0 : padSource = "" : padded = ""
+
+		' 制御文字出力
+		For headerIndex As Integer = 1 To headerCount
+			record = savedLines(headerIndex)
+			PrintLine(fileNo, """" + record + """")
+		Next
+
+		' データ登録
+		For itemIndex As Integer = 1 To Count13
+			' Items run from 1 to Count13. If Count13 is 0, only the header and footer lines are
+			' written back.
+			record = ""
+			itemName = CuttingData.Items(itemIndex).Name : itemCode = CuttingData.Items(itemIndex).Code : itemDetail = CuttingData.Items(itemIndex).Detail
+			' プラスティック弁当容器 , A-51238 , パック+射出+3000+仕入先名
+			padSource = itemName : width = 42 : PadToByteWidth(padSource, width, padded)
+			CurrentProjectName = CurrentProjectName : record = record + padded + ","
+			padSource = itemCode : width = 22 : PadToByteWidth(padSource, width, padded)
+			record = record + padded + ","
+			record = record + itemDetail
+			outLine = """" + record + """"
+			PrintLine(fileNo, outLine)
+		Next
+
+		' 制御文字出力（後処理）
+		For footerIndex As Integer = headerCount + 1 To headerCount + footerCount
+			' Every saved line is written back inside double quotes, because the reader strips
+			' them again.
+			record = savedLines(footerIndex)
+			PrintLine(fileNo, """" + record + """")
+		Next
+		FileClose(fileNo)
+	End Sub
+End Class
