@@ -317,13 +317,13 @@ Partial Public Class CuttingForm
         _codeText = baseName & ".M" & suffix
         AppState.Option06 = AppState.Text01 & "\" & _codeText
         fileNumber = FreeFile()
-        FileOpen(fileNumber, AppState.Option06, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(CuttingData.RowBuffer))
-        CuttingData.LastRowIndex = LOF(fileNumber) \ Len(CuttingData.RowBuffer)
-        ReDim CuttingData.Rows(CuttingData.LastRowIndex)
+        FileOpen(fileNumber, AppState.Option06, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(CuttingData.LinkRecordBuffer))
+        CuttingData.LastRowIndex = LOF(fileNumber) \ Len(CuttingData.LinkRecordBuffer)
+        ReDim CuttingData.LinkRecords(CuttingData.LastRowIndex)
 
         For linkIndex = 1 To CuttingData.LastRowIndex
-            FileGet(fileNumber, CuttingData.RowBuffer, linkIndex)
-            CuttingData.Rows(linkIndex) = CuttingData.RowBuffer
+            FileGet(fileNumber, CuttingData.LinkRecordBuffer, linkIndex)
+            CuttingData.LinkRecords(linkIndex) = CuttingData.LinkRecordBuffer
         Next
 
         FileClose(fileNumber)
@@ -589,12 +589,12 @@ Partial Public Class CuttingForm
         itemNumber = 0
         For rowIndex = firstRow To lastRow
             itemNumber = itemNumber + 1
-            pieceLength = CuttingData.Rows(rowIndex).Length
+            pieceLength = CuttingData.LinkRecords(rowIndex).Length
             digits = 6
             rate = pieceLength
             CuttingPlanForm.FormatOneDecimal(rate, digits, formatted)
             lengthText = formatted
-            pieceCount = CuttingData.Rows(rowIndex).PieceCount
+            pieceCount = CuttingData.LinkRecords(rowIndex).PieceCount
             lineText = (itemNumber).ToString.PadLeft(2, "0"c) + lengthText + "mm"
             lineText = lineText + (pieceCount).ToString.PadLeft(3, " "c) + "P"
             SelectedList.Items.Add(lineText)

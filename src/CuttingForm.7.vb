@@ -256,16 +256,16 @@ Partial Public Class CuttingForm
         AppState.Option06 = AppState.Text01 & "\" & WorkFileName  'パス付きファイル名
 
         fileNumber = FreeFile()
-        FileOpen(fileNumber, AppState.Option06, OpenMode.Random, , , Len(CuttingData.RowBuffer))
-        sti_zi_2byte = LOF(fileNumber) \ Len(CuttingData.RowBuffer)      '「長さ」÷「レコード長」
+        FileOpen(fileNumber, AppState.Option06, OpenMode.Random, , , Len(CuttingData.LinkRecordBuffer))
+        sti_zi_2byte = LOF(fileNumber) \ Len(CuttingData.LinkRecordBuffer)      '「長さ」÷「レコード長」
 
         ' This time the size comes from the file, so the comparison below needs the file to hold
         ' at least LastRowIndex records.
         ReDim CuttingData.SavedRows(sti_zi_2byte)
         For i = 1 To sti_zi_2byte
-            FileGet(fileNumber, CuttingData.RowBuffer, i)
+            FileGet(fileNumber, CuttingData.LinkRecordBuffer, i)
 
-            CuttingData.SavedRows(i) = CuttingData.RowBuffer
+            CuttingData.SavedRows(i) = CuttingData.LinkRecordBuffer
         Next i
         FileClose(fileNumber)
 
@@ -273,10 +273,10 @@ Partial Public Class CuttingForm
         Dim workstring24 As String
         workstring24 = "一致"
         For irec = 1 To CuttingData.LastRowIndex
-            If CuttingData.Rows(irec).PalletNo <> CuttingData.SavedRows(irec).PalletNo Then
+            If CuttingData.LinkRecords(irec).PalletNo <> CuttingData.SavedRows(irec).PalletNo Then
                 workstring24 = "不一致"
             End If
-            If CuttingData.Rows(irec).PalletSize <> CuttingData.SavedRows(irec).PalletSize Then
+            If CuttingData.LinkRecords(irec).PalletSize <> CuttingData.SavedRows(irec).PalletSize Then
                 workstring24 = "不一致"
             End If
             If workstring24 = "不一致" Then

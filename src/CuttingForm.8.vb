@@ -243,7 +243,7 @@ Partial Public Class CuttingForm
         CuttingData.SavedLastRowIndex = CuttingData.LastRowIndex
         ReDim Preserve CuttingData.SavedRows(CuttingData.SavedLastRowIndex)
         For ix As Integer = 1 To CuttingData.SavedLastRowIndex
-            CuttingData.SavedRows(ix) = CuttingData.Rows(ix)
+            CuttingData.SavedRows(ix) = CuttingData.LinkRecords(ix)
         Next ix
 
         CuttingData.SavedLastLineIndex = CuttingData.LastLineIndex
@@ -277,7 +277,7 @@ Partial Public Class CuttingForm
             CuttingData.MergedLines(id) = CuttingData.Lines(id)
         Next id
         For id As Integer = 1 To CuttingData.LastRowIndex
-            CuttingData.MergedRows(id) = CuttingData.Rows(id)
+            CuttingData.MergedRows(id) = CuttingData.LinkRecords(id)
         Next id
         _currentStep = "5214_残製品の自動取合を行ったﾌｧｲﾙと待避させたﾌｧｲﾙを結合するサブの(4)"
         idx = CuttingData.LastLineIndex
@@ -313,9 +313,9 @@ Partial Public Class CuttingForm
         Erase CuttingData.MergedLines
         _currentStep = "5216_残製品の自動取合を行ったﾌｧｲﾙと待避させたﾌｧｲﾙを結合するサブの(6)"
         CuttingData.LastRowIndex = jdx
-        ReDim CuttingData.Rows(CuttingData.LastRowIndex)
+        ReDim CuttingData.LinkRecords(CuttingData.LastRowIndex)
         For id As Integer = 1 To CuttingData.LastRowIndex
-            CuttingData.Rows(id) = CuttingData.MergedRows(id)
+            CuttingData.LinkRecords(id) = CuttingData.MergedRows(id)
         Next id
         Erase CuttingData.MergedRows
 

@@ -94,12 +94,12 @@ Partial Public Class CuttingForm
         If CuttingData.LastRowIndex = 0 Then
             smm_Kazu_Mae = 0
         Else
-            smm_Kazu_Mae = CuttingData.Rows.Length - 1
+            smm_Kazu_Mae = CuttingData.LinkRecords.Length - 1
         End If
         smm_Start = smm_Kazu_Mae + 1
         smm_End = smm_Start + _pieceCount - 1
         CuttingData.LastRowIndex = smm_End
-        ReDim Preserve CuttingData.Rows(CuttingData.LastRowIndex)
+        ReDim Preserve CuttingData.LinkRecords(CuttingData.LastRowIndex)
         smf_Siyousu = 0
         smm_Keisu = 0
         smf_Keisan = 0
@@ -107,13 +107,13 @@ Partial Public Class CuttingForm
 
         For sml_No1 = smm_Start To smm_End
             smm_St = smm_St + 1
-            CuttingData.Rows(sml_No1).Length = _pieces(smm_St).Length
-            CuttingData.Rows(sml_No1).Quantity = _pieces(smm_St).Quantity
+            CuttingData.LinkRecords(sml_No1).Length = _pieces(smm_St).Length
+            CuttingData.LinkRecords(sml_No1).Quantity = _pieces(smm_St).Quantity
             ' TotalLength is the length used from one bar. For example, 1200 × 2 + 800 × 1 gives
             ' 3200.
-            smf_Siyousu = smf_Siyousu + CuttingData.Rows(sml_No1).Length * CuttingData.Rows(sml_No1).Quantity
-            smm_Keisu = smm_Keisu + CuttingData.Rows(sml_No1).Quantity
-            If sml_No1 = smm_Start Then smf_Keisan = CuttingData.Rows(sml_No1).Length
+            smf_Siyousu = smf_Siyousu + CuttingData.LinkRecords(sml_No1).Length * CuttingData.LinkRecords(sml_No1).Quantity
+            smm_Keisu = smm_Keisu + CuttingData.LinkRecords(sml_No1).Quantity
+            If sml_No1 = smm_Start Then smf_Keisan = CuttingData.LinkRecords(sml_No1).Length
 
         Next
         _pieceCount = 0
@@ -142,8 +142,8 @@ Partial Public Class CuttingForm
             Case 1
             Case Is >= 2
                 For sml_No1 = smm_Start To smm_End
-                    smf_Motiai_keisan = CuttingData.Rows(sml_No1).Length
-                    smm_Gensan = CuttingData.Rows(sml_No1).Quantity * (_endIndex - 1)
+                    smf_Motiai_keisan = CuttingData.LinkRecords(sml_No1).Length
+                    smm_Gensan = CuttingData.LinkRecords(sml_No1).Quantity * (_endIndex - 1)
                     For sml_No2 = 1 To AppState.Count05
                         smf_Hikaku = CuttingData.Products(sml_No2).Length
                         If smf_Motiai_keisan = smf_Hikaku Then
@@ -373,8 +373,8 @@ Partial Public Class CuttingForm
             ' PrintedRows is filled from index 1 and must hold as many rows as the largest line.
             For sml_No2 = smm_Start To smm_End
                 smm_Kazu = smm_Kazu + 1
-                CuttingData.PrintedRows(smm_Kazu).Length = CuttingData.Rows(sml_No2).Length
-                CuttingData.PrintedRows(smm_Kazu).Quantity = CuttingData.Rows(sml_No2).Quantity
+                CuttingData.PrintedRows(smm_Kazu).Length = CuttingData.LinkRecords(sml_No2).Length
+                CuttingData.PrintedRows(smm_Kazu).Quantity = CuttingData.LinkRecords(sml_No2).Quantity
             Next
             smm_Kensu = smm_Kazu
             Global.App.Devices.MainContext.CatalogStore.MainForm.BuildCombinationText(smm_Syori_Mei, smm_Kumiawase, smm_Kensu)
@@ -461,7 +461,7 @@ Partial Public Class CuttingForm
             smm_End = CuttingData.Lines(sml_No1).EndIndex
             For sml_No2 = smm_Start To smm_End
                 smm_Row_Kazu = smm_Row_Kazu + 1
-                CuttingData.RowsWork(smm_Row_Kazu) = CuttingData.Rows(sml_No2)
+                CuttingData.RowsWork(smm_Row_Kazu) = CuttingData.LinkRecords(sml_No2)
                 If sml_No2 = smm_Start Then
                     smm_Saisyo = smm_Row_Kazu
                     smm_Saigo = smm_Row_Kazu
@@ -475,10 +475,10 @@ Partial Public Class CuttingForm
         Next
 
         CuttingData.LastRowIndex = smm_Row_Kazu
-        ReDim CuttingData.Rows(CuttingData.LastRowIndex)
+        ReDim CuttingData.LinkRecords(CuttingData.LastRowIndex)
 
         For sml_No1 = 1 To CuttingData.LastRowIndex
-            CuttingData.Rows(sml_No1) = CuttingData.RowsWork(sml_No1)
+            CuttingData.LinkRecords(sml_No1) = CuttingData.RowsWork(sml_No1)
         Next
 
         Erase CuttingData.RowsWork
@@ -516,8 +516,8 @@ Partial Public Class CuttingForm
             smm_Start = CuttingData.Lines(sml_No2).StartIndex
             smm_End = CuttingData.Lines(sml_No2).EndIndex
             For sml_No1 = smm_Start To smm_End
-                smf_Jyugen = CuttingData.Rows(sml_No1).Length
-                smm_Siyo_Honsu = CuttingData.Rows(sml_No1).Quantity
+                smf_Jyugen = CuttingData.LinkRecords(sml_No1).Length
+                smm_Siyo_Honsu = CuttingData.LinkRecords(sml_No1).Quantity
                 ' Each row consumes its quantity times the line's joint count from the first
                 ' product of the same length. For example, 2 pieces × 3 bars take 6.
                 smm_Yojitu_Keisan = smm_Siyo_Honsu * smm_Yojitu_Honsu
@@ -663,7 +663,7 @@ Partial Public Class CuttingForm
             Case "新規取合を編集中"
                 ''新規取合ﾃﾞｰﾀの初期化
                 CuttingData.LastRowIndex = 0
-                Erase CuttingData.Rows
+                Erase CuttingData.LinkRecords
                 CuttingData.LastLineIndex = 0
                 Erase CuttingData.Lines
 

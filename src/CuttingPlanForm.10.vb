@@ -158,17 +158,17 @@ Partial Public Class CuttingPlanForm
 
         FileNumP = FreeFile()               '使用されていないファイルNo
         ' Same layout as the .I file, using the RowBuffer record length.
-        FileOpen(FileNumP, FM2, OpenMode.Random, , , Len(CuttingData.RowBuffer))
+        FileOpen(FileNumP, FM2, OpenMode.Random, , , Len(CuttingData.LinkRecordBuffer))
 
-        CuttingData.LastRowIndex = LOF(FileNumP) \ Len(CuttingData.RowBuffer)
-        ReDim CuttingData.Rows(CuttingData.LastRowIndex)
+        CuttingData.LastRowIndex = LOF(FileNumP) \ Len(CuttingData.LinkRecordBuffer)
+        ReDim CuttingData.LinkRecords(CuttingData.LastRowIndex)
         '---------------------------------------------------
         Dim HCD As Integer
 
         For HCD = 1 To CuttingData.LastRowIndex
 
-            FileGet(FileNumP, CuttingData.RowBuffer, HCD)     'レコードの読込み
-            CuttingData.Rows(HCD) = CuttingData.RowBuffer
+            FileGet(FileNumP, CuttingData.LinkRecordBuffer, HCD)     'レコードの読込み
+            CuttingData.LinkRecords(HCD) = CuttingData.LinkRecordBuffer
 
         Next
         FileClose(FileNumP)

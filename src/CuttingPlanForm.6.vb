@@ -115,7 +115,7 @@ Partial Public Class CuttingPlanForm
         ' trimmed to the used count after the loop.
         ReDim CuttingData.Lines(30000)
         CuttingData.LastLineIndex = 0
-        ReDim CuttingData.Rows(30000)
+        ReDim CuttingData.LinkRecords(30000)
         CuttingData.RowIndex = 0
         ReDim CuttingData.MaterialPool(AppState.Count06)
         For i As Integer = 1 To AppState.Count06
@@ -256,8 +256,8 @@ Partial Public Class CuttingPlanForm
             ' previous bar's values.
             For zz As Integer = 1 To NmatHeader
                 CuttingData.RowIndex = CuttingData.RowIndex + 1
-                CuttingData.Rows(CuttingData.RowIndex).Length = CuttingData.PrintedRows(zz).Length
-                CuttingData.Rows(CuttingData.RowIndex).Quantity = CuttingData.PrintedRows(zz).Quantity
+                CuttingData.LinkRecords(CuttingData.RowIndex).Length = CuttingData.PrintedRows(zz).Length
+                CuttingData.LinkRecords(CuttingData.RowIndex).Quantity = CuttingData.PrintedRows(zz).Quantity
                 Select Case zz
                     Case 1
                         KaishiF = CuttingData.RowIndex
@@ -348,7 +348,7 @@ Partial Public Class CuttingPlanForm
         Loop
         ' Trims both arrays to the entries actually filled, and index 0 stays unused.
         ReDim Preserve CuttingData.Lines(CuttingData.LastLineIndex)
-        ReDim Preserve CuttingData.Rows(CuttingData.RowIndex)
+        ReDim Preserve CuttingData.LinkRecords(CuttingData.RowIndex)
 
         Dim NumP As Integer
 

@@ -130,8 +130,8 @@ Partial Public Class CuttingPlanForm
             ' an earlier line's pieces.
             For partIndex As Integer = firstRow To lastRow
                 pieceCount = pieceCount + 1
-                CuttingData.PrintedRows(pieceCount).Length = CuttingData.Rows(partIndex).PartLength
-                CuttingData.PrintedRows(pieceCount).Count = CuttingData.Rows(partIndex).PartCount
+                CuttingData.PrintedRows(pieceCount).Length = CuttingData.LinkRecords(partIndex).PartLength
+                CuttingData.PrintedRows(pieceCount).Count = CuttingData.LinkRecords(partIndex).PartCount
             Next
             rowsToPrint = pieceCount
 
@@ -422,8 +422,8 @@ Partial Public Class CuttingPlanForm
             pieceCount = 0
             For partIndex As Integer = firstRow To lastRow
                 pieceCount = pieceCount + 1
-                CuttingData.PrintedRows(pieceCount).Length = CuttingData.Rows(partIndex).PartLength
-                CuttingData.PrintedRows(pieceCount).Count = CuttingData.Rows(partIndex).PartCount
+                CuttingData.PrintedRows(pieceCount).Length = CuttingData.LinkRecords(partIndex).PartLength
+                CuttingData.PrintedRows(pieceCount).Count = CuttingData.LinkRecords(partIndex).PartCount
             Next
             rowsToPrint = pieceCount
 
@@ -455,7 +455,7 @@ Partial Public Class CuttingPlanForm
                     For partIndex As Integer = firstRow To lastRow
                         pieceCount = pieceCount + 1
                         rowTotal = rowTotal + 1
-                        CuttingData.MergedRows(rowTotal) = CuttingData.Rows(partIndex)
+                        CuttingData.MergedRows(rowTotal) = CuttingData.LinkRecords(partIndex)
                         ' Select Case takes the first match, so for a one-piece line Case 1
                         ' wins and lastMerged stays equal to firstMerged.
                         Select Case pieceCount
@@ -508,7 +508,7 @@ Partial Public Class CuttingPlanForm
                             For partIndex As Integer = firstRow To lastRow
                                 pieceCount = pieceCount + 1
                                 rowTotal = rowTotal + 1
-                                CuttingData.MergedRows(rowTotal) = CuttingData.Rows(partIndex)
+                                CuttingData.MergedRows(rowTotal) = CuttingData.LinkRecords(partIndex)
                                 Select Case pieceCount
                                     Case 1
                                         firstMerged = rowTotal
@@ -545,10 +545,10 @@ Partial Public Class CuttingPlanForm
         Erase CuttingData.MergedLines
 
         CuttingData.RowCount = rowTotal
-        ReDim CuttingData.Rows(CuttingData.RowCount)
+        ReDim CuttingData.LinkRecords(CuttingData.RowCount)
 
         For rowNo As Integer = 1 To CuttingData.RowCount
-            CuttingData.Rows(rowNo) = CuttingData.MergedRows(rowNo)
+            CuttingData.LinkRecords(rowNo) = CuttingData.MergedRows(rowNo)
         Next
         Erase CuttingData.MergedRows
 
@@ -597,15 +597,15 @@ Partial Public Class CuttingPlanForm
         AppState.Option06 = AppState.Text01 & "\" & rowFileName
 
         fileNo = FreeFile()
-        FileOpen(fileNo, AppState.Option06, OpenMode.Random, , , Len(CuttingData.RowBuffer))
-        CuttingData.RowCount = LOF(fileNo) \ Len(CuttingData.RowBuffer)
-        ReDim CuttingData.Rows(CuttingData.RowCount)
+        FileOpen(fileNo, AppState.Option06, OpenMode.Random, , , Len(CuttingData.LinkRecordBuffer))
+        CuttingData.RowCount = LOF(fileNo) \ Len(CuttingData.LinkRecordBuffer)
+        ReDim CuttingData.LinkRecords(CuttingData.RowCount)
         For rowNo As Integer = 1 To CuttingData.RowCount
 
-            record = CType(CuttingData.RowBuffer, System.ValueType)
+            record = CType(CuttingData.LinkRecordBuffer, System.ValueType)
             FileGet(fileNo, record, rowNo)
-            CuttingData.RowBuffer = CType(record, CuttingData.LinkRecord)
-            CuttingData.Rows(rowNo) = CuttingData.RowBuffer
+            CuttingData.LinkRecordBuffer = CType(record, CuttingData.LinkRecord)
+            CuttingData.LinkRecords(rowNo) = CuttingData.LinkRecordBuffer
         Next
         FileClose(fileNo)
 
@@ -660,11 +660,11 @@ Partial Public Class CuttingPlanForm
         End If
 
         fileNo = FreeFile()
-        FileOpen(fileNo, AppState.Option06, OpenMode.Random, , , Len(CuttingData.RowBuffer))
+        FileOpen(fileNo, AppState.Option06, OpenMode.Random, , , Len(CuttingData.LinkRecordBuffer))
         For rowNo As Integer = 1 To CuttingData.RowCount
-            CuttingData.RowBuffer = CuttingData.Rows(rowNo)
+            CuttingData.LinkRecordBuffer = CuttingData.LinkRecords(rowNo)
 
-            FilePut(fileNo, CuttingData.RowBuffer, rowNo)
+            FilePut(fileNo, CuttingData.LinkRecordBuffer, rowNo)
         Next
         FileClose(fileNo)
 

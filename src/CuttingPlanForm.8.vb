@@ -43,14 +43,14 @@ Partial Public Class CuttingPlanForm
         sub1_Renamed = "--------------------"
         intFFN = FreeFile()
         FileOpen(intFFN, AppState.Option06, OpenMode.Output)
-        sta = ProductData.SiteRecords(AppState.Mode01).Title
-        gen = ProductData.SiteRecords(AppState.Mode01).SiteName
-        lng = ProductData.SiteRecords(AppState.Mode01).StockLength
-        tot = ProductData.SiteRecords(AppState.Mode01).TotalLength
-        usedLen = ProductData.SiteRecords(AppState.Mode01).UsedLength
-        material = ProductData.SiteRecords(AppState.Mode01).Material
-        koti = ProductData.SiteRecords(AppState.Mode01).Shape
-        doen = ProductData.SiteRecords(AppState.Mode01).Remarks
+        sta = CuttingData.SiteRecords(AppState.Mode01).Title
+        gen = CuttingData.SiteRecords(AppState.Mode01).SiteName
+        lng = CuttingData.SiteRecords(AppState.Mode01).StockLength
+        tot = CuttingData.SiteRecords(AppState.Mode01).TotalLength
+        usedLen = CuttingData.SiteRecords(AppState.Mode01).UsedLength
+        material = CuttingData.SiteRecords(AppState.Mode01).Material
+        koti = CuttingData.SiteRecords(AppState.Mode01).Shape
+        doen = CuttingData.SiteRecords(AppState.Mode01).Remarks
 
         PrintLine(intFFN, sta)
         PrintLine(intFFN, lng)
@@ -64,8 +64,8 @@ Partial Public Class CuttingPlanForm
         PrintLine(intFFN, AppState.Count06)
 
         For i = 1 To AppState.Count06
-            lenVal = ProductData.InputItems(i).Length
-            j = ProductData.InputItems(i).Quantity
+            lenVal = CuttingData.InputItems(i).Length
+            j = CuttingData.InputItems(i).Quantity
             ' Length with one decimal, right-aligned in 7 characters, then a comma and the
             ' quantity, e.g. 1234.5 and 3 give " 1234.5,3".
             lineText = lenVal.ToString("F1").PadLeft(7, " "c)
@@ -76,10 +76,10 @@ Partial Public Class CuttingPlanForm
         ' SortedItems and SortedCount are filled by this call, so it must come before they are
         ' written.
         RegistrationModule.SortRecordsByFrm()
-        PrintLine(intFFN, ProductData.SortedCount)
-        For i = 1 To ProductData.SortedCount
-            lenVal = ProductData.SortedItems(i).Length
-            j = ProductData.SortedItems(i).Quantity
+        PrintLine(intFFN, CuttingData.SortedCount)
+        For i = 1 To CuttingData.SortedCount
+            lenVal = CuttingData.SortedItems(i).Length
+            j = CuttingData.SortedItems(i).Quantity
             lineText = lenVal.ToString("F1").PadLeft(7, " "c)
             lineText = lineText & "," & j.ToString()
             PrintLine(intFFN, lineText)
@@ -119,43 +119,43 @@ Partial Public Class CuttingPlanForm
         Dim fd As FileInfo
         fd = New FileInfo(AppState.Option06)
 
-        ProductData.CurrentCandidateCount = ProductData.PlanEntries(AppState.Mode01).CandidateCount
+        CuttingData.CurrentCandidateCount = CuttingData.PlanEntries(AppState.Mode01).CandidateCount
         Dim candNumX As Integer
-        candNumX = ProductData.CurrentCandidateCount
+        candNumX = CuttingData.CurrentCandidateCount
         ' ReDim Preserve keeps the earlier candidates, and the saved report always takes the last
         ' slot, index CandidateCount.
-        ReDim Preserve ProductData.Candidates(candNumX)
+        ReDim Preserve CuttingData.Candidates(candNumX)
 
         ' Every star is cleared first so only the report just saved carries ☆.
         For i = 1 To candNumX
             '初期化
-            ProductData.Candidates(i).Star = "  "
+            CuttingData.Candidates(i).Star = "  "
         Next i
 
-        ProductData.Candidates(candNumX).EntryName = filename
-        ProductData.Candidates(candNumX).Mark = "○"
-        ProductData.Candidates(candNumX).Star = "☆"
-        ProductData.Candidates(candNumX).YieldRate = AppState.Padding20
-        ProductData.Candidates(candNumX).YieldBase = AppState.Padding21
+        CuttingData.Candidates(candNumX).EntryName = filename
+        CuttingData.Candidates(candNumX).Mark = "○"
+        CuttingData.Candidates(candNumX).Star = "☆"
+        CuttingData.Candidates(candNumX).YieldRate = AppState.Padding20
+        CuttingData.Candidates(candNumX).YieldBase = AppState.Padding21
         ' FileInfo is read after FileClose, so the time is that of the finished report.
-        ProductData.Candidates(candNumX).SavedAt = fd.LastWriteTime.ToString
+        CuttingData.Candidates(candNumX).SavedAt = fd.LastWriteTime.ToString
 
         Dim Worig() As String
         ' Column 5 of the grid is kept before LoadRecordGrid reloads the rows and written back
         ' afterwards; Worig is 1-based while grid rows are 0-based, hence j - 1.
-        ReDim Worig(ProductData.GridRowCount)
-        For j = 1 To ProductData.GridRowCount
+        ReDim Worig(CuttingData.GridRowCount)
+        For j = 1 To CuttingData.GridRowCount
             Worig(j) = MainGrid.Item(5, j - 1).Value
         Next
         AppState.Count08 = candNumX  '書き込まれた行数に当たる
-        ProductData.PlanEntries(AppState.Mode01).RowCount = CShort(AppState.Count08)
+        CuttingData.PlanEntries(AppState.Mode01).RowCount = CShort(AppState.Count08)
 
         Dim workNam As String
-        workNam = AppState.ExportFolder & "\" & ProductData.PlanEntries(AppState.Mode01).FileName
+        workNam = AppState.ExportFolder & "\" & CuttingData.PlanEntries(AppState.Mode01).FileName
         WriteSummaryFile(workNam)
 
         LoadRecordGrid()
-        For j = 1 To ProductData.GridRowCount
+        For j = 1 To CuttingData.GridRowCount
             MainGrid.Item(5, j - 1).Value = Worig(j)
         Next
         Worig = Nothing
@@ -180,7 +180,7 @@ Partial Public Class CuttingPlanForm
         Dim position As Integer
 
         ' Sized for the case where every length differs, then trimmed to groupCount at the end.
-        ReDim ProductData.PrintedRows(_segmentCount)
+        ReDim CuttingData.PrintedRows(_segmentCount)
         groupCount = 0
 
         For idx = 1 To _segmentCount
@@ -190,12 +190,12 @@ Partial Public Class CuttingPlanForm
             Select Case position
                 Case 1
                     groupCount = groupCount + 1
-                    ProductData.PrintedRows(groupCount).PieceLength = amount
-                    ProductData.PrintedRows(groupCount).PieceCount = 1
+                    CuttingData.PrintedRows(groupCount).PieceLength = amount
+                    CuttingData.PrintedRows(groupCount).PieceCount = 1
                 Case Else
                     matchState = "不一致"
                     For k = 1 To groupCount  'mamae no kumiawase wo tanasi
-                        existing = ProductData.PrintedRows(k).PieceLength
+                        existing = CuttingData.PrintedRows(k).PieceLength
 
                         ' Exact Single comparison, so lengths differing only by rounding form
                         ' separate groups.
@@ -208,16 +208,16 @@ Partial Public Class CuttingPlanForm
 
                     Select Case matchState
                         Case "一致"
-                            ProductData.PrintedRows(matchIndex).PieceCount = ProductData.PrintedRows(matchIndex).PieceCount + 1
+                            CuttingData.PrintedRows(matchIndex).PieceCount = CuttingData.PrintedRows(matchIndex).PieceCount + 1
                         Case "不一致"  'usiro ni tuika
                             groupCount = groupCount + 1
-                            ProductData.PrintedRows(groupCount).PieceLength = amount
-                            ProductData.PrintedRows(groupCount).PieceCount = 1
+                            CuttingData.PrintedRows(groupCount).PieceLength = amount
+                            CuttingData.PrintedRows(groupCount).PieceCount = 1
                     End Select
             End Select
         Next idx
 
-        ReDim Preserve ProductData.PrintedRows(groupCount)
+        ReDim Preserve CuttingData.PrintedRows(groupCount)
     End Sub
 
     ''' <summary>
@@ -234,13 +234,13 @@ Partial Public Class CuttingPlanForm
         part = ""
         For k = 1 To groupCount
             sepText = ""
-            Select Case ProductData.PrintedRows(k).PieceCount
+            Select Case CuttingData.PrintedRows(k).PieceCount
                 Case 1
-                    lengthText = ProductData.PrintedRows(k).PieceLength.ToString
+                    lengthText = CuttingData.PrintedRows(k).PieceLength.ToString
                     part = lengthText
                 Case Is >= 2
-                    lengthText = ProductData.PrintedRows(k).PieceLength.ToString
-                    countText = ProductData.PrintedRows(k).PieceCount.ToString
+                    lengthText = CuttingData.PrintedRows(k).PieceLength.ToString
+                    countText = CuttingData.PrintedRows(k).PieceCount.ToString
                     part = "(" & lengthText & "x" & countText & ")"
             End Select
 
@@ -281,11 +281,11 @@ Partial Public Class CuttingPlanForm
         Do
             idx = idx + 1
             Do
-                stock = ProductData.StockParts(idx).StockCount
-                piece = ProductData.WorkParts(idx).PieceLength
+                stock = CuttingData.StockParts(idx).StockCount
+                piece = CuttingData.WorkParts(idx).PieceLength
                 after = remain - piece - AppState.Padding17
                 If stock >= 1 And after >= 0.0! Then
-                    ProductData.StockParts(idx).StockCount = ProductData.StockParts(idx).StockCount - 1
+                    CuttingData.StockParts(idx).StockCount = CuttingData.StockParts(idx).StockCount - 1
                     remain = remain - piece - AppState.Padding17
                     used = used + piece
                     _segmentCount = _segmentCount + 1
@@ -338,19 +338,19 @@ Partial Public Class CuttingPlanForm
         Dim j As Integer
         Dim m As Integer
 
-        ReDim ProductData.WorkParts(AppState.Count05)
+        ReDim CuttingData.WorkParts(AppState.Count05)
         For item = 1 To AppState.Count06
             For j = 1 To AppState.Count05
-                ProductData.WorkParts(j) = ProductData.StockParts(j)
+                CuttingData.WorkParts(j) = CuttingData.StockParts(j)
             Next j
-            itemLength = ProductData.SummaryItems(item).Length
+            itemLength = CuttingData.SummaryItems(item).Length
             '可能チェック
             possible = "可能"
             ' If any check item of the same length has Available = 0, the item gets a fixed used
             ' total of 100 instead of a fitted one, e.g. length 5000 then scores 2.0.
             For m = 1 To AppState.Count06
-                If itemLength = ProductData.CheckItems(m).Length Then
-                    If ProductData.CheckItems(m).Available = 0 Then
+                If itemLength = CuttingData.CheckItems(m).Length Then
+                    If CuttingData.CheckItems(m).Available = 0 Then
                         possible = "不可能"
                     End If
                 End If
@@ -371,13 +371,13 @@ Partial Public Class CuttingPlanForm
                 partIndex = partIndex + 1
 
                 Do
-                    stock = ProductData.WorkParts(partIndex).StockCount
-                    pieceLength = ProductData.WorkParts(partIndex).PieceLength
+                    stock = CuttingData.WorkParts(partIndex).StockCount
+                    pieceLength = CuttingData.WorkParts(partIndex).PieceLength
                     after = remain - pieceLength - AppState.Padding17
 
                     If stock >= 1 And after >= 0.0! Then
                         taken = taken + 1
-                        ProductData.WorkParts(partIndex).StockCount = ProductData.WorkParts(partIndex).StockCount - 1
+                        CuttingData.WorkParts(partIndex).StockCount = CuttingData.WorkParts(partIndex).StockCount - 1
                         remain = remain - pieceLength - AppState.Padding17
                         usedTotal = usedTotal + pieceLength
                         pieces = pieces + 1
@@ -410,11 +410,11 @@ Partial Public Class CuttingPlanForm
             yieldPct = usedTotal / itemLength * 100.0!
             yieldPct = Int((yieldPct * 10 + 0.5)) / 10
 
-            ProductData.SummaryItems(item).Yield = yieldPct
+            CuttingData.SummaryItems(item).Yield = yieldPct
 
         Next item
         SortItemsByYield()
-        firstLength = ProductData.SummaryItems(1).Length
+        firstLength = CuttingData.SummaryItems(1).Length
 
     End Sub
 
@@ -431,7 +431,7 @@ Partial Public Class CuttingPlanForm
         Dim i As Single
         Dim lastSwap As Single
 
-        ReDim ProductData.SwapItem(1)
+        ReDim CuttingData.SwapItem(1)
         i = 1
         total = AppState.Count06
         n = total
@@ -442,10 +442,10 @@ Partial Public Class CuttingPlanForm
                 lastSwap = 0
                 For i = 1 To limit
 
-                    If ProductData.SummaryItems(i).Yield < ProductData.SummaryItems(i + gap).Yield Then
-                        ProductData.SwapItem(1) = ProductData.SummaryItems(i)
-                        ProductData.SummaryItems(i) = ProductData.SummaryItems(i + gap)
-                        ProductData.SummaryItems(i + gap) = ProductData.SwapItem(1)
+                    If CuttingData.SummaryItems(i).Yield < CuttingData.SummaryItems(i + gap).Yield Then
+                        CuttingData.SwapItem(1) = CuttingData.SummaryItems(i)
+                        CuttingData.SummaryItems(i) = CuttingData.SummaryItems(i + gap)
+                        CuttingData.SummaryItems(i + gap) = CuttingData.SwapItem(1)
                         lastSwap = i
                     End If
 
@@ -530,8 +530,8 @@ Partial Public Class CuttingPlanForm
         yieldStd = -0.1!
         AppState.Path08 = "おまかせ取合い"
         AppState.Path09 = "おまかせ取合い"
-        ReDim ProductData.Plans(AppState.Count03)
-        savedWeight = ProductData.UnitWeight
+        ReDim CuttingData.Plans(AppState.Count03)
+        savedWeight = CuttingData.UnitWeight
         msgCtl.Text = ""
         msgCtl.Visible = True
         progressCtl.Visible = True
@@ -557,23 +557,23 @@ Partial Public Class CuttingPlanForm
             yieldStd = Int((stepVal * 100 + 0.5)) / 100
 
             AppState.Padding18 = yieldStd
-            ProductData.Plans(planIndex).YieldStandard = AppState.Padding18
-            ProductData.Plans(planIndex).CutAllowance = AppState.Padding17
+            CuttingData.Plans(planIndex).YieldStandard = AppState.Padding18
+            CuttingData.Plans(planIndex).CutAllowance = AppState.Padding17
             RunNesting()
             For itemIndex = 1 To AppState.Count06
-                If ProductData.CheckItems(itemIndex).Remaining >= 1 Then
-                    pieceLength = ProductData.CheckItems(itemIndex).Length
-                    qty = ProductData.CheckItems(itemIndex).Remaining
+                If CuttingData.CheckItems(itemIndex).Remaining >= 1 Then
+                    pieceLength = CuttingData.CheckItems(itemIndex).Length
+                    qty = CuttingData.CheckItems(itemIndex).Remaining
 
                     ' The length is rounded to one decimal before the weight calculation.
-                    ProductData.CalcLength = (Int((pieceLength * 10 + 0.5)) / 10)
-                    ProductData.UnitWeight = AppState.Padding10
+                    CuttingData.CalcLength = (Int((pieceLength * 10 + 0.5)) / 10)
+                    CuttingData.UnitWeight = AppState.Padding10
                     WeightCalculator.ApplyRoundingMode()
-                    weight = ProductData.CalcWeight
+                    weight = CuttingData.CalcWeight
 
-                    ProductData.CalcCount = CShort(qty)
+                    CuttingData.CalcCount = CShort(qty)
                     WeightCalculator.ComputeTotal()
-                    AppState.Flag03 = AppState.Flag03 + ProductData.CalcTotal
+                    AppState.Flag03 = AppState.Flag03 + CuttingData.CalcTotal
                 End If
             Next itemIndex
 
@@ -581,7 +581,7 @@ Partial Public Class CuttingPlanForm
             ' threshold, and the total yield is Padding11 as a percentage of it.
             AppState.Padding20 = AppState.Padding11 / AppState.Flag03 * 100.0!
 
-            ProductData.Plans(planIndex).TotalYield = AppState.Padding20
+            CuttingData.Plans(planIndex).TotalYield = AppState.Padding20
             Application.DoEvents()
         Next planIndex
 
@@ -597,21 +597,21 @@ Partial Public Class CuttingPlanForm
 
             ' Values without a decimal point get ".0" so every column shows one decimal, e.g. 88
             ' becomes "88.0".
-            ijh = Int(ProductData.Plans(ija).YieldStandard * 10 + 0.5) / 10
+            ijh = Int(CuttingData.Plans(ija).YieldStandard * 10 + 0.5) / 10
             ijg = ijh.ToString
             ijd = ijg.IndexOf(".")
             If ijd = -1 Then
                 ijg = ijg & ".0"
             End If
 
-            ijf = Int(ProductData.Plans(ija).TotalYield * 10 + 0.5) / 10
+            ijf = Int(CuttingData.Plans(ija).TotalYield * 10 + 0.5) / 10
             ije = ijf.ToString
             ijd = ije.IndexOf(".")
             If ijd = -1 Then
                 ije = ije & ".0"
             End If
 
-            ijb = Int(ProductData.Plans(ija).CutAllowance * 10 + 0.5) / 10
+            ijb = Int(CuttingData.Plans(ija).CutAllowance * 10 + 0.5) / 10
             ijc = ijb.ToString
             ijd = ijc.IndexOf(".")
             If ijd = -1 Then
@@ -625,10 +625,10 @@ Partial Public Class CuttingPlanForm
         Next ija
 
         '一般取り合い結果での収束
-        AppState.Padding18 = ProductData.Plans(1).YieldStandard
+        AppState.Padding18 = CuttingData.Plans(1).YieldStandard
         ' Padding22 keeps the chosen threshold after Padding18 is restored below; ExportCutReport
         ' writes it as the base value when Path09 is おまかせ取合い.
-        AppState.Padding22 = ProductData.Plans(1).YieldStandard
+        AppState.Padding22 = CuttingData.Plans(1).YieldStandard
 
         msgCtl.Text = ""
         msgCtl.Visible = False
@@ -641,7 +641,7 @@ Partial Public Class CuttingPlanForm
         ' the displayed plan.
         RunNesting()
 
-        msgCtl.Text = ProductData.Plans(1).YieldStandard
+        msgCtl.Text = CuttingData.Plans(1).YieldStandard
         msgCtl.Visible = True
 
         ImportButton.Visible = True
@@ -650,7 +650,7 @@ Partial Public Class CuttingPlanForm
         ' values saved before it are put back here.
         AppState.Padding17 = cutAllowance
         AppState.Padding18 = savedStd
-        ProductData.UnitWeight = savedWeight
+        CuttingData.UnitWeight = savedWeight
 
     End Sub
 
@@ -665,7 +665,7 @@ Partial Public Class CuttingPlanForm
         Dim i As Single
         Dim lastSwap As Single
 
-        ReDim ProductData.SwapPlan(1)
+        ReDim CuttingData.SwapPlan(1)
         i = 1
         total = count
         n = total
@@ -677,10 +677,10 @@ Partial Public Class CuttingPlanForm
                 lastSwap = 0
                 For i = 1 To limit
 
-                    If ProductData.Plans(i).TotalYield < ProductData.Plans(i + gap).TotalYield Then
-                        ProductData.SwapPlan(1) = ProductData.Plans(i)
-                        ProductData.Plans(i) = ProductData.Plans(i + gap)
-                        ProductData.Plans(i + gap) = ProductData.SwapPlan(1)
+                    If CuttingData.Plans(i).TotalYield < CuttingData.Plans(i + gap).TotalYield Then
+                        CuttingData.SwapPlan(1) = CuttingData.Plans(i)
+                        CuttingData.Plans(i) = CuttingData.Plans(i + gap)
+                        CuttingData.Plans(i + gap) = CuttingData.SwapPlan(1)
                         lastSwap = i
                     End If
 
@@ -701,7 +701,7 @@ Partial Public Class CuttingPlanForm
         RunCombinedCutting()
         _statusText = "表示中"
         ' PlanGroups is reset to one element after the combined run.
-        ReDim ProductData.PlanGroups(1)
+        ReDim CuttingData.PlanGroups(1)
         elapsed = DateTime.Now - startTime
         TextBoxFileName.Text = elapsed.TotalSeconds.ToString("0.00 秒")
 

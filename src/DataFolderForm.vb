@@ -319,8 +319,8 @@ Public Class DataFolderForm
         Dim slash_jihi_katayose_lng As Integer = Len(data_folder) + 1
         'fla_mei取込み(data_folderに格納されているmeiファイルを取り込む)
         Dim fla_mei_list(pa_jun) As Object
-        ReDim ProductData.Entries(pa_jun)
-        ProductData.EntryCount = 0
+        ReDim CuttingData.Entries(pa_jun)
+        CuttingData.EntryCount = 0
 
         Dim bbb As Integer
         For bbb = 1 To pa_jun
@@ -342,14 +342,14 @@ Public Class DataFolderForm
 
             '字比カタヨセテストファイル
             If fla_kaku.ToLower = "mei" Then
-                ProductData.EntryCount = ProductData.EntryCount + 1
-                ProductData.Entries(ProductData.EntryCount).FileName = file_name
+                CuttingData.EntryCount = CuttingData.EntryCount + 1
+                CuttingData.Entries(CuttingData.EntryCount).FileName = file_name
             End If
 
         Next
 
         'ファイル数だけ添字を再定義し直す
-        ReDim Preserve ProductData.Entries(ProductData.EntryCount)
+        ReDim Preserve CuttingData.Entries(CuttingData.EntryCount)
 
         'meiファイルに対するindファイルの有無判定
         '  特別なファイルはリストアップする
@@ -359,9 +359,9 @@ Public Class DataFolderForm
         '  meiファイルに対するindファイルの有無判定
         Dim cccc As Integer
 
-        For cccc = 1 To ProductData.EntryCount
+        For cccc = 1 To CuttingData.EntryCount
 
-            Dim mei_file_name As String = ProductData.Entries(cccc).FileName
+            Dim mei_file_name As String = CuttingData.Entries(cccc).FileName
             Dim string_ichi As String = "不一致"
 
             Dim dddd As Integer
@@ -376,7 +376,7 @@ Public Class DataFolderForm
                     ' RelatedCount counts every file sharing the entry's base name, the ".mei"
                     ' file itself included; "a.mei" with "a.ind" gives 2. It starts at 0 because
                     ' the ReDim without Preserve above clears each entry.
-                    ProductData.Entries(cccc).RelatedCount = ProductData.Entries(cccc).RelatedCount + 1
+                    CuttingData.Entries(cccc).RelatedCount = CuttingData.Entries(cccc).RelatedCount + 1
                     string_ichi = "一致"
                     AppState.CurrentProjectName = AppState.CurrentProjectName
                 End If
@@ -395,8 +395,8 @@ Public Class DataFolderForm
         Dim ddd As Integer
         Dim fla_mei_file_name As String
 
-        For ddd = 1 To ProductData.EntryCount
-            fla_mei_file_name = ProductData.Entries(ddd).FileName
+        For ddd = 1 To CuttingData.EntryCount
+            fla_mei_file_name = CuttingData.Entries(ddd).FileName
             Dim all_file_name As String = AppState.ReportFolder + "\" + fla_mei_file_name + ".mei"
 
             'ファイルの更新日時の取得
@@ -414,7 +414,7 @@ Public Class DataFolderForm
             Dim zikan As String = sakusei_bi_jihan.Substring(kannma_lng + 1)
 
 
-            ProductData.Entries(ddd).CreatedDate = hiduke
+            CuttingData.Entries(ddd).CreatedDate = hiduke
 
             Dim puro_ind_file_name As String = AppState.ReportFolder + "\" + fla_mei_file_name + ".ind"
             Dim myFileInfo As Boolean = My.Computer.FileSystem.FileExists(puro_ind_file_name)
@@ -425,11 +425,11 @@ Public Class DataFolderForm
                 Call F9_S200_MEI_INP_SUB(puro_ind_file_name)
                 ' F9_S200_MEI_INP_SUB returns its values through Path04 and Path05, so those
                 ' shared values hold the last ".ind" file read.
-                ProductData.Entries(ddd).ObjectName = AppState.Path04
-                ProductData.Entries(ddd).DivisionName = AppState.Path05
+                CuttingData.Entries(ddd).ObjectName = AppState.Path04
+                CuttingData.Entries(ddd).DivisionName = AppState.Path05
             Else
-                ProductData.Entries(ddd).ObjectName = "---"
-                ProductData.Entries(ddd).DivisionName = "---"
+                CuttingData.Entries(ddd).ObjectName = "---"
+                CuttingData.Entries(ddd).DivisionName = "---"
             End If
             AppState.CurrentProjectName = AppState.CurrentProjectName
         Next
@@ -521,7 +521,7 @@ Public Class DataFolderForm
         FileGrid.Visible = False
 
         'データの行数指定
-        FileGrid.RowCount = ProductData.EntryCount + 1
+        FileGrid.RowCount = CuttingData.EntryCount + 1
 
         'ヘッダの行高さを変更する
         FileGrid.ColumnHeadersHeight = 30
@@ -538,15 +538,15 @@ Public Class DataFolderForm
         Next
 
         '一覧にデータをセット_ファイル数分行う
-        For ununo_cnt As Integer = 1 To ProductData.EntryCount
+        For ununo_cnt As Integer = 1 To CuttingData.EntryCount
             Dim lin_cntr1 As Integer = ununo_cnt - 1
 
             FileGrid.Item(0, lin_cntr1).Value = ununo_cnt
-            FileGrid.Item(1, lin_cntr1).Value = Trim(ProductData.Entries(ununo_cnt).FileName)
-            FileGrid.Item(2, lin_cntr1).Value = Trim(ProductData.Entries(ununo_cnt).CreatedDate)
-            FileGrid.Item(3, lin_cntr1).Value = Trim(ProductData.Entries(ununo_cnt).ObjectName)
-            FileGrid.Item(4, lin_cntr1).Value = Trim(ProductData.Entries(ununo_cnt).DivisionName)
-            FileGrid.Item(5, lin_cntr1).Value = ProductData.Entries(ununo_cnt).RelatedCount
+            FileGrid.Item(1, lin_cntr1).Value = Trim(CuttingData.Entries(ununo_cnt).FileName)
+            FileGrid.Item(2, lin_cntr1).Value = Trim(CuttingData.Entries(ununo_cnt).CreatedDate)
+            FileGrid.Item(3, lin_cntr1).Value = Trim(CuttingData.Entries(ununo_cnt).ObjectName)
+            FileGrid.Item(4, lin_cntr1).Value = Trim(CuttingData.Entries(ununo_cnt).DivisionName)
+            FileGrid.Item(5, lin_cntr1).Value = CuttingData.Entries(ununo_cnt).RelatedCount
         Next
         FileGrid.Visible = True
 
@@ -559,7 +559,7 @@ Public Class DataFolderForm
     Private Sub F9_KOSN_SORT()
 
         'Form09.Command10_3で選択されたデータの更新日の設定を初期化
-        ReDim ProductData.SwapEntries(1)
+        ReDim CuttingData.SwapEntries(1)
 
         Dim ind_count As Single
         Dim kao_ownari_count As Single
@@ -567,7 +567,7 @@ Public Class DataFolderForm
         Dim step_count As Single
         Dim kao_siji_count As Single = 1
         Dim yosiki As Single
-        ind_count = ProductData.EntryCount
+        ind_count = CuttingData.EntryCount
         bbb = ind_count
 
         'Stepを指定
@@ -581,14 +581,14 @@ Public Class DataFolderForm
                 For kao_siji_count = 1 To kao_ownari_count
 
                     '指定顔の年月 > 指定顔+ステップ数の顔の年月
-                    If ProductData.Entries(CInt(kao_siji_count)).CreatedDate > _
-                        ProductData.Entries(CInt(kao_siji_count + step_count)).CreatedDate Then
+                    If CuttingData.Entries(CInt(kao_siji_count)).CreatedDate > _
+                        CuttingData.Entries(CInt(kao_siji_count + step_count)).CreatedDate Then
 
-                        ProductData.SwapEntries(1) = ProductData.Entries(CInt(kao_siji_count))
+                        CuttingData.SwapEntries(1) = CuttingData.Entries(CInt(kao_siji_count))
 
-                        ProductData.Entries(CInt(kao_siji_count)) = ProductData.Entries(CInt(kao_siji_count + step_count))
+                        CuttingData.Entries(CInt(kao_siji_count)) = CuttingData.Entries(CInt(kao_siji_count + step_count))
 
-                        ProductData.Entries(CInt(kao_siji_count + step_count)) = ProductData.SwapEntries(1)
+                        CuttingData.Entries(CInt(kao_siji_count + step_count)) = CuttingData.SwapEntries(1)
 
                         yosiki = kao_siji_count
                     End If
@@ -608,7 +608,7 @@ Public Class DataFolderForm
     Private Sub F9_SINK_SORT()
 
         'Form09.Command10_3で選択されたデータの更新日の設定を初期化
-        ReDim ProductData.SwapEntries(1)
+        ReDim CuttingData.SwapEntries(1)
 
         Dim ind_count As Single
         Dim kao_ownari_count As Single
@@ -616,7 +616,7 @@ Public Class DataFolderForm
         Dim step_count As Single
         Dim kao_siji_count As Single = 1
         Dim yosiki As Single
-        ind_count = ProductData.EntryCount
+        ind_count = CuttingData.EntryCount
         bbb = ind_count
 
         'Stepを指定
@@ -630,14 +630,14 @@ Public Class DataFolderForm
                 For kao_siji_count = 1 To kao_ownari_count
 
                     '指定顔の年月 < 指定顔+ステップ数の顔の年月
-                    If ProductData.Entries(CInt(kao_siji_count)).CreatedDate < _
-                        ProductData.Entries(CInt(kao_siji_count + step_count)).CreatedDate Then
+                    If CuttingData.Entries(CInt(kao_siji_count)).CreatedDate < _
+                        CuttingData.Entries(CInt(kao_siji_count + step_count)).CreatedDate Then
 
-                        ProductData.SwapEntries(1) = ProductData.Entries(CInt(kao_siji_count))
+                        CuttingData.SwapEntries(1) = CuttingData.Entries(CInt(kao_siji_count))
 
-                        ProductData.Entries(CInt(kao_siji_count)) = ProductData.Entries(CInt(kao_siji_count + step_count))
+                        CuttingData.Entries(CInt(kao_siji_count)) = CuttingData.Entries(CInt(kao_siji_count + step_count))
 
-                        ProductData.Entries(CInt(kao_siji_count + step_count)) = ProductData.SwapEntries(1)
+                        CuttingData.Entries(CInt(kao_siji_count + step_count)) = CuttingData.SwapEntries(1)
 
                         yosiki = kao_siji_count
                     End If
@@ -653,7 +653,7 @@ Public Class DataFolderForm
     ''' </summary>
     Private Sub F9_MEI_SORT()
         'Form09.Command10_3で選択されたデータの更新日の設定を初期化
-        ReDim ProductData.SwapEntries(1)
+        ReDim CuttingData.SwapEntries(1)
 
         Dim ind_count As Single
         Dim kao_ownari_count As Single
@@ -661,7 +661,7 @@ Public Class DataFolderForm
         Dim step_count As Single
         Dim kao_siji_count As Single = 1
         Dim yosiki As Single
-        ind_count = ProductData.EntryCount
+        ind_count = CuttingData.EntryCount
         bbb = ind_count
 
         'Stepを指定
@@ -675,14 +675,14 @@ Public Class DataFolderForm
                 For kao_siji_count = 1 To kao_ownari_count
 
                     '指定顔のﾌｧｲﾙ名 > 指定顔+ステップ数の顔のﾌｧｲﾙ名
-                    If ProductData.Entries(CInt(kao_siji_count)).FileName > _
-                        ProductData.Entries(CInt(kao_siji_count + step_count)).FileName Then
+                    If CuttingData.Entries(CInt(kao_siji_count)).FileName > _
+                        CuttingData.Entries(CInt(kao_siji_count + step_count)).FileName Then
 
-                        ProductData.SwapEntries(1) = ProductData.Entries(CInt(kao_siji_count))
+                        CuttingData.SwapEntries(1) = CuttingData.Entries(CInt(kao_siji_count))
 
-                        ProductData.Entries(CInt(kao_siji_count)) = ProductData.Entries(CInt(kao_siji_count + step_count))
+                        CuttingData.Entries(CInt(kao_siji_count)) = CuttingData.Entries(CInt(kao_siji_count + step_count))
 
-                        ProductData.Entries(CInt(kao_siji_count + step_count)) = ProductData.SwapEntries(1)
+                        CuttingData.Entries(CInt(kao_siji_count + step_count)) = CuttingData.SwapEntries(1)
 
                         yosiki = kao_siji_count
                     End If
@@ -909,7 +909,7 @@ Public Class DataFolderForm
                     ' EntryCount is zeroed here, but Entries keeps its contents. The loop below
                     ' still reads file names from Entries, so the reload that rebuilds it must
                     ' come only after every deletion.
-                    ProductData.EntryCount = 0
+                    CuttingData.EntryCount = 0
                     Dim aaa As Integer
                     For aaa = 1 To file_count
                         Dim jihi_slash_nozoi As String = data_folder_mei_file(aaa).Substring(slash_jihi_katayose_lng)
@@ -932,7 +932,7 @@ Public Class DataFolderForm
                     ' ".mei" file and its ".ind" file go together.
                     For bbb = 1 To AppState.ChangeCount
                         line_no = AppState.PageBreakPositions(bbb) + 1
-                        mei_file_name = Trim(ProductData.Entries(line_no).FileName)
+                        mei_file_name = Trim(CuttingData.Entries(line_no).FileName)
                         For ccc = 1 To file_count
                             Dim jihak As String
                             file_name = data_folder_mei_file(ccc)
@@ -994,7 +994,7 @@ Public Class DataFolderForm
             ' that row's file is opened.
             For kurikaesi_count = 1 To AppState.ChangeCount
                 line_no = AppState.PageBreakPositions(kurikaesi_count) + 1
-                jyusyo = Trim(ProductData.Entries(line_no).FileName)
+                jyusyo = Trim(CuttingData.Entries(line_no).FileName)
 
                 If kurikaesi_count = 1 Then
                     mei_file_mei = jyusyo

@@ -81,7 +81,7 @@ Partial Public Class DateStampForm
     ''' </summary>
     Private Sub RemoveDuplicateRecords()
 
-        ReDim ProductData.TempRecords(RecordCount)
+        ReDim CuttingData.TempRecords(RecordCount)
 
         Dim i1 As Short
         Dim sEntry As String
@@ -100,18 +100,18 @@ Partial Public Class DateStampForm
 
                     i1 = i1 + 1
                     ' 先頭の項目はそのまま登録する。
-                    ProductData.TempRecords(i1) = ProductData.Records(j)
+                    CuttingData.TempRecords(i1) = CuttingData.Records(j)
 
                 Case Else
 
                     sEntry = "不一致"
 
                     ' 比較対象の番号を取得する。
-                    swa = ProductData.Records(j).SerialNumber
+                    swa = CuttingData.Records(j).SerialNumber
 
                     For k1 = 1 To i1
                         ' 登録済みの番号と一致するかを判定する。
-                        If ProductData.TempRecords(k1).SerialNumber = swa Then
+                        If CuttingData.TempRecords(k1).SerialNumber = swa Then
                             sEntry = "一致"
                             Exit For
                         End If
@@ -125,7 +125,7 @@ Partial Public Class DateStampForm
 
                             i1 = i1 + 1
                             ' 新しい項目を登録する。
-                            ProductData.TempRecords(i1) = ProductData.Records(j)
+                            CuttingData.TempRecords(i1) = CuttingData.Records(j)
 
                     End Select
 
@@ -136,14 +136,14 @@ Partial Public Class DateStampForm
         ' RecordCount shrinks to the number of distinct serial numbers.
         RecordCount = i1
 
-        ReDim ProductData.Records(RecordCount)
+        ReDim CuttingData.Records(RecordCount)
 
         For j = 1 To RecordCount
-            ProductData.Records(j) = ProductData.TempRecords(j)
+            CuttingData.Records(j) = CuttingData.TempRecords(j)
         Next j
 
         ' 一時配列を解放する。
-        ProductData.TempRecords = Nothing
+        CuttingData.TempRecords = Nothing
 
     End Sub
 
@@ -246,10 +246,10 @@ Partial Public Class DateStampForm
 
             t = i - 1
 
-            t2a = ProductData.Records(i).FileName
-            t2b = ProductData.Records(i).CreatedAt
-            t3a = ProductData.Records(i).Title
-            t3b = ProductData.Records(i).Note
+            t2a = CuttingData.Records(i).FileName
+            t2b = CuttingData.Records(i).CreatedAt
+            t3a = CuttingData.Records(i).Title
+            t3b = CuttingData.Records(i).Note
 
             ' Column 0 shows the 1-based record number, while grid row t is i - 1.
             PreviewGrid.Item(0, t).Value = i
@@ -337,7 +337,7 @@ Partial Public Class DateStampForm
     Private Sub SortSourceAscending()
 
         ' ReDim discards any earlier contents, because element 1 is only the swap slot.
-        ReDim ProductData.SwapRecords(1)
+        ReDim CuttingData.SwapRecords(1)
 
         Dim swap As Single
         Dim hh As Single
@@ -360,10 +360,10 @@ Partial Public Class DateStampForm
                 swap = 0
 
                 For i = 1 To j
-                    If ProductData.SourceRecords(i).CreatedAt > ProductData.SourceRecords(i + gap).CreatedAt Then
-                        ProductData.SwapRecords(1) = ProductData.SourceRecords(i)
-                        ProductData.SourceRecords(i) = ProductData.SourceRecords(i + gap)
-                        ProductData.SourceRecords(i + gap) = ProductData.SwapRecords(1)
+                    If CuttingData.SourceRecords(i).CreatedAt > CuttingData.SourceRecords(i + gap).CreatedAt Then
+                        CuttingData.SwapRecords(1) = CuttingData.SourceRecords(i)
+                        CuttingData.SourceRecords(i) = CuttingData.SourceRecords(i + gap)
+                        CuttingData.SourceRecords(i + gap) = CuttingData.SwapRecords(1)
                         swap = i
                     End If
                 Next i
@@ -380,7 +380,7 @@ Partial Public Class DateStampForm
 
     Private Sub SortSourceDescending()
 
-        ReDim ProductData.SwapRecords(1)
+        ReDim CuttingData.SwapRecords(1)
 
         Dim swap As Single
         Dim hh As Single
@@ -403,10 +403,10 @@ Partial Public Class DateStampForm
                 swap = 0
 
                 For i = 1 To j
-                    If ProductData.SourceRecords(i).CreatedAt < ProductData.SourceRecords(i + gap).CreatedAt Then
-                        ProductData.SwapRecords(1) = ProductData.SourceRecords(i)
-                        ProductData.SourceRecords(i) = ProductData.SourceRecords(i + gap)
-                        ProductData.SourceRecords(i + gap) = ProductData.SwapRecords(1)
+                    If CuttingData.SourceRecords(i).CreatedAt < CuttingData.SourceRecords(i + gap).CreatedAt Then
+                        CuttingData.SwapRecords(1) = CuttingData.SourceRecords(i)
+                        CuttingData.SourceRecords(i) = CuttingData.SourceRecords(i + gap)
+                        CuttingData.SourceRecords(i + gap) = CuttingData.SwapRecords(1)
                         swap = i
                     End If
                 Next i
@@ -430,7 +430,7 @@ Partial Public Class DateStampForm
     ''' </summary>
     Private Sub SortRecordsAscending()
 
-        ReDim ProductData.SwapRecords(1)
+        ReDim CuttingData.SwapRecords(1)
 
         Dim swap As Single
         Dim hh As Single
@@ -453,10 +453,10 @@ Partial Public Class DateStampForm
                 swap = 0
 
                 For i = 1 To j
-                    If ProductData.Records(i).CreatedAt > ProductData.Records(i + gap).CreatedAt Then
-                        ProductData.SwapRecords(1) = ProductData.Records(i)
-                        ProductData.Records(i) = ProductData.Records(i + gap)
-                        ProductData.Records(i + gap) = ProductData.SwapRecords(1)
+                    If CuttingData.Records(i).CreatedAt > CuttingData.Records(i + gap).CreatedAt Then
+                        CuttingData.SwapRecords(1) = CuttingData.Records(i)
+                        CuttingData.Records(i) = CuttingData.Records(i + gap)
+                        CuttingData.Records(i + gap) = CuttingData.SwapRecords(1)
                         swap = i
                     End If
                 Next i
@@ -473,7 +473,7 @@ Partial Public Class DateStampForm
 
     Private Sub SortRecordsDescending()
 
-        ReDim ProductData.SwapRecords(1)
+        ReDim CuttingData.SwapRecords(1)
 
         Dim swap As Single
         Dim hh As Single
@@ -496,10 +496,10 @@ Partial Public Class DateStampForm
                 swap = 0
 
                 For i = 1 To j
-                    If ProductData.Records(i).CreatedAt < ProductData.Records(i + gap).CreatedAt Then
-                        ProductData.SwapRecords(1) = ProductData.Records(i)
-                        ProductData.Records(i) = ProductData.Records(i + gap)
-                        ProductData.Records(i + gap) = ProductData.SwapRecords(1)
+                    If CuttingData.Records(i).CreatedAt < CuttingData.Records(i + gap).CreatedAt Then
+                        CuttingData.SwapRecords(1) = CuttingData.Records(i)
+                        CuttingData.Records(i) = CuttingData.Records(i + gap)
+                        CuttingData.Records(i + gap) = CuttingData.SwapRecords(1)
                         swap = i
                     End If
                 Next i
@@ -554,7 +554,7 @@ Partial Public Class DateStampForm
 
                     PreviewGrid.ClearSelection()
                     ' エントリーをコピーする。
-                    ProductData.TempRecords = ProductData.Records.Clone()
+                    CuttingData.TempRecords = CuttingData.Records.Clone()
 
                     Dim x1 As Short
                     Dim i As Integer
@@ -562,7 +562,7 @@ Partial Public Class DateStampForm
                     Dim iY As Integer
                     Dim jOn As String
 
-                    ReDim ProductData.Records(RecordCount)
+                    ReDim CuttingData.Records(RecordCount)
 
                     x1 = 0
 
@@ -589,18 +589,18 @@ Partial Public Class DateStampForm
 
                                 x1 = x1 + 1
                                 ' エントリーを複写する。
-                                ProductData.Records(x1) = ProductData.SourceRecords(i)
+                                CuttingData.Records(x1) = CuttingData.SourceRecords(i)
 
                         End Select
 
                     Next i
 
                     ' 一時配列を解放する。
-                    ProductData.TempRecords = Nothing
+                    CuttingData.TempRecords = Nothing
 
                     ' 件数を更新する。
                     RecordCount = x1
-                    ReDim Preserve ProductData.Records(RecordCount)
+                    ReDim Preserve CuttingData.Records(RecordCount)
 
                     ' With no record left, the grid shows one blank row instead of an empty grid.
                     Select Case RecordCount
@@ -928,7 +928,7 @@ Partial Public Class DateStampForm
         kensu = 0
 
         ' 明細一覧配列最大要素数を設定する。
-        ReDim ProductData.PrintRows(500)
+        ReDim CuttingData.PrintRows(500)
 
         ' 印字件数を初期値にする。
         PrintRowCount = 0
@@ -942,11 +942,11 @@ Partial Public Class DateStampForm
         ' 一覧の各項目を処理する。
         For ija As Integer = 1 To RecordCount
 
-            key_current = ProductData.Records(ija).FileName
-            proce = ProductData.Records(ija).CreatedAt
-            ff = ProductData.Records(ija).Title
-            it = ProductData.Records(ija).Note
-            kosu = ProductData.Records(ija).Quantity
+            key_current = CuttingData.Records(ija).FileName
+            proce = CuttingData.Records(ija).CreatedAt
+            ff = CuttingData.Records(ija).Title
+            it = CuttingData.Records(ija).Note
+            kosu = CuttingData.Records(ija).Quantity
             kensu = ija
 
             ' Only the text before the first dot is kept, so "A100.dwg" gives "A100".
@@ -967,14 +967,14 @@ Partial Public Class DateStampForm
 
             For i As Integer = 1 To AppState.Flag01
 
-                kikaku = ProductData.Parts(i).Name
-                shiyou = ProductData.Parts(i).Spec
-                kazu = ProductData.Parts(i).Count
-                metre = ProductData.Parts(i).Amount
-                nagasa = ProductData.Parts(i).Length
-                sd = ProductData.Parts(i).Material
-                zs = ProductData.Parts(i).Grade
-                bangou = ProductData.Parts(i).Number
+                kikaku = CuttingData.Parts(i).Name
+                shiyou = CuttingData.Parts(i).Spec
+                kazu = CuttingData.Parts(i).Count
+                metre = CuttingData.Parts(i).Amount
+                nagasa = CuttingData.Parts(i).Length
+                sd = CuttingData.Parts(i).Material
+                zs = CuttingData.Parts(i).Grade
+                bangou = CuttingData.Parts(i).Number
 
                 ' 明細ファイル名を整定する。
                 file_path = AppState.ReportFolder & "\" & file_data & ".J" & i.ToString().PadLeft(2, "0"c)
@@ -1056,22 +1056,22 @@ Partial Public Class DateStampForm
 
                 PrintRowCount = PrintRowCount + 1
 
-                ProductData.PrintRows(PrintRowCount).RecordNo = kensu
-                ProductData.PrintRows(PrintRowCount).FileName = file_data
-                ProductData.PrintRows(PrintRowCount).Title = ff
-                ProductData.PrintRows(PrintRowCount).Note = it
-                ProductData.PrintRows(PrintRowCount).ItemNo = i
-                ProductData.PrintRows(PrintRowCount).Material = sd
-                ProductData.PrintRows(PrintRowCount).ItemName = kikaku
-                ProductData.PrintRows(PrintRowCount).Amount = metre
-                ProductData.PrintRows(PrintRowCount).Length = nagasa
+                CuttingData.PrintRows(PrintRowCount).RecordNo = kensu
+                CuttingData.PrintRows(PrintRowCount).FileName = file_data
+                CuttingData.PrintRows(PrintRowCount).Title = ff
+                CuttingData.PrintRows(PrintRowCount).Note = it
+                CuttingData.PrintRows(PrintRowCount).ItemNo = i
+                CuttingData.PrintRows(PrintRowCount).Material = sd
+                CuttingData.PrintRows(PrintRowCount).ItemName = kikaku
+                CuttingData.PrintRows(PrintRowCount).Amount = metre
+                CuttingData.PrintRows(PrintRowCount).Length = nagasa
                 ' This is the ratio of amount to length, rounded to two decimals. For example,
                 ' 12.345 / 5 = 2.469 gives 2.47.
                 metre_temp = CType(Int((metre / nagasa * 100) + 0.5) / 100, Single)
-                ProductData.PrintRows(PrintRowCount).Ratio = metre_temp
-                ProductData.PrintRows(PrintRowCount).Rate = metre_sum2
-                ProductData.PrintRows(PrintRowCount).Total = sum_temp
-                ProductData.PrintRows(PrintRowCount).Remark = ""
+                CuttingData.PrintRows(PrintRowCount).Ratio = metre_temp
+                CuttingData.PrintRows(PrintRowCount).Rate = metre_sum2
+                CuttingData.PrintRows(PrintRowCount).Total = sum_temp
+                CuttingData.PrintRows(PrintRowCount).Remark = ""
 
                 pl_kosu_sum = pl_kosu_sum + metre
                 pl_metre_sum = pl_metre_sum + sum_temp
@@ -1097,60 +1097,60 @@ Partial Public Class DateStampForm
 
             PrintRowCount = PrintRowCount + 1
 
-            ProductData.PrintRows(PrintRowCount).RecordNo = 0
-            ProductData.PrintRows(PrintRowCount).FileName = ""
-            ProductData.PrintRows(PrintRowCount).Title = ""
-            ProductData.PrintRows(PrintRowCount).Note = ""
-            ProductData.PrintRows(PrintRowCount).ItemNo = 0
-            ProductData.PrintRows(PrintRowCount).Material = ""
+            CuttingData.PrintRows(PrintRowCount).RecordNo = 0
+            CuttingData.PrintRows(PrintRowCount).FileName = ""
+            CuttingData.PrintRows(PrintRowCount).Title = ""
+            CuttingData.PrintRows(PrintRowCount).Note = ""
+            CuttingData.PrintRows(PrintRowCount).ItemNo = 0
+            CuttingData.PrintRows(PrintRowCount).Material = ""
 
             ' The subtotal row is always added, but it is labelled only when the amount sum is at
             ' least 1.
             If pl_kosu_sum >= 1 Then
-                ProductData.PrintRows(PrintRowCount).ItemName = "小　　計"
+                CuttingData.PrintRows(PrintRowCount).ItemName = "小　　計"
             Else
-                ProductData.PrintRows(PrintRowCount).ItemName = ""
+                CuttingData.PrintRows(PrintRowCount).ItemName = ""
             End If
 
-            ProductData.PrintRows(PrintRowCount).Amount = pl_kosu_sum
-            ProductData.PrintRows(PrintRowCount).Ratio = pl_ratio_sum
-            ProductData.PrintRows(PrintRowCount).Rate = pl_heikin
-            ProductData.PrintRows(PrintRowCount).Total = pl_metre_sum
-            ProductData.PrintRows(PrintRowCount).Remark = ""
+            CuttingData.PrintRows(PrintRowCount).Amount = pl_kosu_sum
+            CuttingData.PrintRows(PrintRowCount).Ratio = pl_ratio_sum
+            CuttingData.PrintRows(PrintRowCount).Rate = pl_heikin
+            CuttingData.PrintRows(PrintRowCount).Total = pl_metre_sum
+            CuttingData.PrintRows(PrintRowCount).Remark = ""
 
             AppState.CurrentProjectName = AppState.CurrentProjectName
 
         Next ija
 
         PrintRowCount = PrintRowCount + 1
-        ProductData.PrintRows(PrintRowCount).RecordNo = 0
-        ProductData.PrintRows(PrintRowCount).FileName = ""
-        ProductData.PrintRows(PrintRowCount).Title = ""
-        ProductData.PrintRows(PrintRowCount).Note = ""
-        ProductData.PrintRows(PrintRowCount).ItemNo = 0
-        ProductData.PrintRows(PrintRowCount).Material = ""
-        ProductData.PrintRows(PrintRowCount).ItemName = "合　　計"
-        ProductData.PrintRows(PrintRowCount).Amount = kosu_sum
-        ProductData.PrintRows(PrintRowCount).Ratio = ratio_sum
+        CuttingData.PrintRows(PrintRowCount).RecordNo = 0
+        CuttingData.PrintRows(PrintRowCount).FileName = ""
+        CuttingData.PrintRows(PrintRowCount).Title = ""
+        CuttingData.PrintRows(PrintRowCount).Note = ""
+        CuttingData.PrintRows(PrintRowCount).ItemNo = 0
+        CuttingData.PrintRows(PrintRowCount).Material = ""
+        CuttingData.PrintRows(PrintRowCount).ItemName = "合　　計"
+        CuttingData.PrintRows(PrintRowCount).Amount = kosu_sum
+        CuttingData.PrintRows(PrintRowCount).Ratio = ratio_sum
         ' The grand total carries no rate.
-        ProductData.PrintRows(PrintRowCount).Rate = 0
-        ProductData.PrintRows(PrintRowCount).Total = metre_sum
-        ProductData.PrintRows(PrintRowCount).Remark = ""
+        CuttingData.PrintRows(PrintRowCount).Rate = 0
+        CuttingData.PrintRows(PrintRowCount).Total = metre_sum
+        CuttingData.PrintRows(PrintRowCount).Remark = ""
 
-        ReDim Preserve ProductData.PrintRows(PrintRowCount)
+        ReDim Preserve CuttingData.PrintRows(PrintRowCount)
 
         Me.Cursor = Cursors.Default
 
         For i As Integer = 1 To PrintRowCount
 
-            CellText = Trim(ProductData.PrintRows(i).ItemName)
+            CellText = Trim(CuttingData.PrintRows(i).ItemName)
 
             ' A name starting with "PL" is cut at the first lowercase "x", so "PL9x100" prints as
             ' "PL9".
             If Mid(CellText, 1, 2) = "PL" Then
                 Data = Split(CellText, "x")
                 column_temp = Data(0)
-                ProductData.PrintRows(i).ItemName = column_temp
+                CuttingData.PrintRows(i).ItemName = column_temp
             End If
 
         Next i

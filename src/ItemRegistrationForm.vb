@@ -11,7 +11,7 @@ Public Class ItemRegistrationForm
 
     End Sub
     ''' <summary>
-    ''' Loads the list file into ProductData.p_04 starting at index 1. Slot 0 is left unused, and
+    ''' Loads the list file into CuttingData.p_04 starting at index 1. Slot 0 is left unused, and
     ''' p_cnt ends up as the number of lines read.
     ''' </summary>
     Private Sub f_07_get_房屋名称()
@@ -46,28 +46,28 @@ Public Class ItemRegistrationForm
             ret = vv(0)
             dmy1 = ret : dmy2 = houshou : RegistrationModule.StripEnclosingQuotes(dmy1, dmy2)
             houshou = dmy2 : ret = dmy1
-            ProductData.p_04(icnt).p_name = houshou
+            CuttingData.p_04(icnt).p_name = houshou
             ret = vv(1)
             dmy1 = ret : dmy2 = houshou : RegistrationModule.StripEnclosingQuotes(dmy1, dmy2)
             houshou = dmy2 : ret = dmy1
-            ProductData.p_04(icnt).p_naiyou = houshou
+            CuttingData.p_04(icnt).p_naiyou = houshou
         Loop
         FileClose(fnum)   'ファイルCLOSE
-        ProductData.p_cnt = icnt
+        CuttingData.p_cnt = icnt
         ' Trims the array so its upper bound equals p_cnt.
-        ReDim Preserve ProductData.p_04(ProductData.p_cnt)
+        ReDim Preserve CuttingData.p_04(CuttingData.p_cnt)
         ItemList.Items.Clear()
-        For jcnt = 1 To ProductData.p_cnt
-            内容 = ProductData.p_04(jcnt).p_naiyou
+        For jcnt = 1 To CuttingData.p_cnt
+            内容 = CuttingData.p_04(jcnt).p_naiyou
             ItemList.Items.Add(内容)
         Next
-        CountValueLabel.Text = ProductData.p_cnt & "件"
+        CountValueLabel.Text = CuttingData.p_cnt & "件"
         ' NoteText05 selects the mode. The new-file modes prefill the name with entry 1, the most
         ' recently used one; the rename mode prefills both boxes with the current names.
         Select Case AppState.NoteText05
             Case "ﾌｧｲﾙの新規作成", "ｲﾝﾃﾞｯｸｽだけの新規作成"
                 ItemNameBox.BackColor = AppState.WarningColor
-                ItemNameBox.Text = ProductData.p_04(1).p_naiyou
+                ItemNameBox.Text = CuttingData.p_04(1).p_naiyou
                 ItemNameBox.Focus()
                 ItemNameBox.SelectionStart = ItemNameBox.Text.Length
             Case "ﾌｧｲﾙの名称など変更"
@@ -102,10 +102,10 @@ Public Class ItemRegistrationForm
         fcn = AppState.MemoFolder & "\" & "F04_物件名称" & ".DAT"
         FileOpen(fnum, fcn, OpenMode.Output) ' ファイルオープン
         kcnt = 0
-        If ProductData.p_cnt < 20 Then kk = ProductData.p_cnt Else kk = 20
+        If CuttingData.p_cnt < 20 Then kk = CuttingData.p_cnt Else kk = 20
         For hcnt = 1 To kk
-            vri1 = ProductData.p_04(hcnt).p_name
-            vri2 = ProductData.p_04(hcnt).p_naiyou
+            vri1 = CuttingData.p_04(hcnt).p_name
+            vri2 = CuttingData.p_04(hcnt).p_naiyou
             ' WriteLine puts each string in double quotes and separates them with a comma, which
             ' is the layout f_07_get_房屋名称 splits on.
             WriteLine(fnum, vri1, vri2)
@@ -120,7 +120,7 @@ Public Class ItemRegistrationForm
         ' The list box is zero-based and p_04 is one-based, hence the added 1.
         lcnt = ItemList.SelectedIndex
         lcnt = lcnt + 1
-        内容 = ProductData.p_04(lcnt).p_naiyou
+        内容 = CuttingData.p_04(lcnt).p_naiyou
         ItemNameBox.Text = 内容
         ItemNameBox.Focus()
         ItemNameBox.SelectionStart = ItemNameBox.Text.Length
@@ -207,21 +207,21 @@ Public Class ItemRegistrationForm
 
         vri1 = Trim(ItemNameBox.Text)
         riyoubi = "不一致"
-        For jbcnt = 1 To ProductData.p_cnt
-            naiyou = ProductData.p_04(jbcnt).p_naiyou
+        For jbcnt = 1 To CuttingData.p_cnt
+            naiyou = CuttingData.p_04(jbcnt).p_naiyou
             If vri1 = naiyou Then
                 riyoubi = "一致"
                 meisho = f_Get_Now()
-                ProductData.p_04(jbcnt).p_name = meisho
+                CuttingData.p_04(jbcnt).p_name = meisho
                 Exit For
             End If
         Next jbcnt
         If riyoubi = "不一致" Then
-            ProductData.p_cnt = ProductData.p_cnt + 1
-            ReDim Preserve ProductData.p_04(ProductData.p_cnt)
-            ProductData.p_04(ProductData.p_cnt).p_naiyou = Trim(ItemNameBox.Text)
+            CuttingData.p_cnt = CuttingData.p_cnt + 1
+            ReDim Preserve CuttingData.p_04(CuttingData.p_cnt)
+            CuttingData.p_04(CuttingData.p_cnt).p_naiyou = Trim(ItemNameBox.Text)
             meisho = f_Get_Now()
-            ProductData.p_04(ProductData.p_cnt).p_name = meisho
+            CuttingData.p_04(CuttingData.p_cnt).p_name = meisho
         End If
     End Sub
 
@@ -282,7 +282,7 @@ Public Class ItemRegistrationForm
     ''' </summary>
     Private Sub f_40_bsort()
 
-        ReDim ProductData.p_tmp(1)
+        ReDim CuttingData.p_tmp(1)
         Dim jmax As Single
         Dim jj As Single
         Dim jn As Single
@@ -290,7 +290,7 @@ Public Class ItemRegistrationForm
         Dim i As Single = 1
         Dim ix As Single
 
-        jmax = ProductData.p_cnt
+        jmax = CuttingData.p_cnt
         jn = jmax
         jm = jn \ 2
         Do While jm > 0
@@ -299,10 +299,10 @@ Public Class ItemRegistrationForm
                 ix = 0
                 For i = 1 To jj
                     ' Swapping when the earlier stamp is smaller moves larger stamps forward.
-                    If ProductData.p_04(i).p_name < ProductData.p_04(i + jm).p_name Then
-                        ProductData.p_tmp(1) = ProductData.p_04(i)
-                        ProductData.p_04(i) = ProductData.p_04(i + jm)
-                        ProductData.p_04(i + jm) = ProductData.p_tmp(1)
+                    If CuttingData.p_04(i).p_name < CuttingData.p_04(i + jm).p_name Then
+                        CuttingData.p_tmp(1) = CuttingData.p_04(i)
+                        CuttingData.p_04(i) = CuttingData.p_04(i + jm)
+                        CuttingData.p_04(i + jm) = CuttingData.p_tmp(1)
                         ix = i
                     End If
                 Next
@@ -374,12 +374,12 @@ Public Class ItemRegistrationForm
         Dim vri0 As String
         Dim vri1 As String
         Dim vri2 As String
-        Dim vri3() As ProductData.ItemRecord
+        Dim vri3() As CuttingData.ItemRecord
 
         jcnt = ItemList.SelectedIndex
         jcnt = jcnt + 1
 
-        vri1 = ProductData.p_04(jcnt).p_naiyou
+        vri1 = CuttingData.p_04(jcnt).p_naiyou
         vri2 = "現在選択されている物件名称" & vbCrLf & vbCrLf
         vri2 = vri2 & vri1 & "　　←　を" & vbCrLf & vbCrLf
         vri2 = vri2 & "この一覧表から削除します．" & vbCrLf & vbCrLf
@@ -390,30 +390,30 @@ Public Class ItemRegistrationForm
             Case vbYes
                 ' Copies all entries, then rebuilds p_04 from the copy without the selected one.
                 ' p_cnt shrinks by one while the array keeps its size.
-                ReDim vri3(ProductData.p_cnt)
-                For rcnt = 1 To ProductData.p_cnt
-                    vri3(rcnt) = ProductData.p_04(rcnt)
+                ReDim vri3(CuttingData.p_cnt)
+                For rcnt = 1 To CuttingData.p_cnt
+                    vri3(rcnt) = CuttingData.p_04(rcnt)
                 Next rcnt
                 kk = 0
-                For prcnt = 1 To ProductData.p_cnt
+                For prcnt = 1 To CuttingData.p_cnt
                     If prcnt <> jcnt Then
                         kk = kk + 1
-                        ProductData.p_04(kk) = vri3(prcnt)
+                        CuttingData.p_04(kk) = vri3(prcnt)
                     End If
                 Next prcnt
                 ReDim vri3(0)
-                ProductData.p_cnt = kk                          '物件数を更新する．
+                CuttingData.p_cnt = kk                          '物件数を更新する．
                 ' The deletion is written to disk straight away, without waiting for the confirm
                 ' button.
                 f_31_put_物件名称()                 '物件名称をディスクに書き込みます．
                 ItemList.Items.Clear()
-                For lcnt = 1 To ProductData.p_cnt
-                    meisho = ProductData.p_04(lcnt).p_naiyou
+                For lcnt = 1 To CuttingData.p_cnt
+                    meisho = CuttingData.p_04(lcnt).p_naiyou
                     ItemList.Items.Add(meisho)
                 Next
-                CountValueLabel.Text = ProductData.p_cnt & "件"
+                CountValueLabel.Text = CuttingData.p_cnt & "件"
                 ItemNameBox.BackColor = AppState.WarningColor
-                ItemNameBox.Text = ProductData.p_04(1).p_naiyou
+                ItemNameBox.Text = CuttingData.p_04(1).p_naiyou
                 ItemNameBox.Focus()
         End Select
 

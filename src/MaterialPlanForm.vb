@@ -90,7 +90,7 @@ Public Class MaterialPlanForm
         '----- 最上位行を０行として-1の位置にある -----
         row位置 = clickしたrow位置 + 1
 
-        ' Grid row 0 maps to ProductData.Lines(1), so Lines is read from index 1. Clicking the
+        ' Grid row 0 maps to CuttingData.Lines(1), so Lines is read from index 1. Clicking the
         ' third row (index 2) shows Lines(3) as " 3本目の素材".
         ShowPieceDetails(row位置)
     End Sub
@@ -103,13 +103,13 @@ Public Class MaterialPlanForm
 
         '----- 明細部分などのテキストに値を設定する -----
         Me.SelectedPieceTitle.Text = sender.ToString.PadLeft(2, " "c) & "本目の素材"
-        Me.MaterialLengthText.Text = "素材 " & ProductData.Lines(CInt(sender)).f長さ.ToString & " mm"
-        Me.MaterialCountText.Text = "素材 " & ProductData.Lines(CInt(sender)).f本数.ToString.PadLeft(2, " "c) & " 本"
-        Me.ProductCountText.Text = "製品 " & ProductData.Lines(CInt(sender)).f製品本数.ToString.PadLeft(2, " "c) & " 本"
+        Me.MaterialLengthText.Text = "素材 " & CuttingData.Lines(CInt(sender)).f長さ.ToString & " mm"
+        Me.MaterialCountText.Text = "素材 " & CuttingData.Lines(CInt(sender)).f本数.ToString.PadLeft(2, " "c) & " 本"
+        Me.ProductCountText.Text = "製品 " & CuttingData.Lines(CInt(sender)).f製品本数.ToString.PadLeft(2, " "c) & " 本"
         ' Yield is f歩留 as a percentage of f長さ. For example, 5400 / 6000 * 100 gives 90, shown as
         ' "90.0 %". A zero f長さ gives Infinity or NaN for Single, not an exception.
         Dim 歩留計算単位数 As Single
-        歩留計算単位数 = (ProductData.Lines(CInt(sender)).f歩留 / ProductData.Lines(CInt(sender)).f長さ) * 100
+        歩留計算単位数 = (CuttingData.Lines(CInt(sender)).f歩留 / CuttingData.Lines(CInt(sender)).f長さ) * 100
         ' With "##.0", values under 1 lose the leading zero, so 0.5 shows as ".5".
         Me.YieldText.Text = "歩留 " & 歩留計算単位数.ToString("##.0") + " %"
 
@@ -123,20 +123,20 @@ Public Class MaterialPlanForm
 
         PieceList.Items.Clear()
 
-        保持_製品行Start = ProductData.Lines(CInt(sender)).f製品行Start
-        保持_製品行End = ProductData.Lines(CInt(sender)).f製品行End
+        保持_製品行Start = CuttingData.Lines(CInt(sender)).f製品行Start
+        保持_製品行End = CuttingData.Lines(CInt(sender)).f製品行End
         w製品行数 = 0
         ' Start and End are both inclusive. If Start is greater than End, no rows are added and
         ' the list stays empty.
         For i As Int32 = 保持_製品行Start To 保持_製品行End
             w製品行数 = w製品行数 + 1
-            作業製品長 = ProductData.Rows(i).f製品長さ
+            作業製品長 = CuttingData.LinkRecords(i).f製品長さ
             製品行位置 = 7
             歩留計算単位数 = 作業製品長
             App.Devices.MainContext.CatalogStore.MainForm.FormatOneDecimal(歩留計算単位数, 製品行位置, 計画内容)
             作業描画情報 = 計画内容
 
-            ﾎﾟｲﾝﾄ単位数 = ProductData.Rows(i).f最大ポイント
+            ﾎﾟｲﾝﾄ単位数 = CuttingData.LinkRecords(i).f最大ポイント
             '---- 描画順に[ﾎﾟｲﾝﾄ数]情報を表示する -----
             作業ﾎﾟｲﾝﾄ文字列 = w製品行数.ToString.PadLeft(3, "0"c) _
                         + 作業描画情報 + " mm"

@@ -57,13 +57,13 @@ Public Class PartMaterialSortForm
 
         ' The up/down handlers swap through slot 1 of these arrays, so the arrays must be sized
         ' before any move.
-        ReDim ProductData.PartSwap(1)       ' 入換用の器
-        ReDim ProductData.MaterialSwap(1)   ' 入換用の器
+        ReDim CuttingData.PartSwap(1)       ' 入換用の器
+        ReDim CuttingData.MaterialSwap(1)   ' 入換用の器
 
         Call LoadCalcMethodRecords()        ' 計算方法の並び順を読込む
         Call ShowCalcMethodList()
 
-        ReDim ProductData.CalcSwap(1)       ' 入換用の器
+        ReDim CuttingData.CalcSwap(1)       ' 入換用の器
 
         Call SetPrinterControls()
         Call PrintSetup.LoadSettingsFile()
@@ -113,9 +113,9 @@ Public Class PartMaterialSortForm
         Dim codeText As String
         Dim i As Integer
         For i = 1 To AppState.Mode04
-            exampleText = Trim(ProductData.CalcMethods(i).Example)
-            descriptionText = Trim(ProductData.CalcMethods(i).Description)
-            codeText = Trim(ProductData.CalcMethods(i).Code)
+            exampleText = Trim(CuttingData.CalcMethods(i).Example)
+            descriptionText = Trim(CuttingData.CalcMethods(i).Description)
+            codeText = Trim(CuttingData.CalcMethods(i).Code)
             lineText = codeText
             byteCount = System.Text.Encoding.GetEncoding("shift_jis").GetByteCount(lineText)
             lineText = ""
@@ -145,7 +145,7 @@ Public Class PartMaterialSortForm
         ' Mode04 is the record count that the list, save, move and sort routines all loop to.
         AppState.Mode04 = 0
         ' Room for 100 records with index 0 unused. A 101st line overflows the array.
-        ReDim ProductData.CalcMethods(100)
+        ReDim CuttingData.CalcMethods(100)
         ReDim aa(5)
         Do Until EOF(fileNo)
             AppState.Mode04 = AppState.Mode04 + 1
@@ -158,15 +158,15 @@ Public Class PartMaterialSortForm
             codeText = Trim(aa(2))
             sortKeyText = Trim(aa(3))
             lineNoText = Trim(aa(4))
-            ProductData.CalcMethods(AppState.Mode04).Example = exampleText
-            ProductData.CalcMethods(AppState.Mode04).Description = descriptionText
-            ProductData.CalcMethods(AppState.Mode04).Code = codeText
-            ProductData.CalcMethods(AppState.Mode04).SortKey = sortKeyText
-            ProductData.CalcMethods(AppState.Mode04).LineNo = lineNoText
+            CuttingData.CalcMethods(AppState.Mode04).Example = exampleText
+            CuttingData.CalcMethods(AppState.Mode04).Description = descriptionText
+            CuttingData.CalcMethods(AppState.Mode04).Code = codeText
+            CuttingData.CalcMethods(AppState.Mode04).SortKey = sortKeyText
+            CuttingData.CalcMethods(AppState.Mode04).LineNo = lineNoText
         Loop
         FileClose(fileNo)
         ' Shrinks the array to the count read. Element 0 stays unused.
-        ReDim Preserve ProductData.CalcMethods(AppState.Mode04)     ' 縮小
+        ReDim Preserve CuttingData.CalcMethods(AppState.Mode04)     ' 縮小
     End Sub
 
     ' プリンター設定に、このフォームのコントロールを渡す
@@ -328,7 +328,7 @@ Public Class PartMaterialSortForm
         Dim name As String = ""
         Dim i As Integer
         For i = 1 To m_code_max2
-            name = ProductData.MaterialOrder(i).Name
+            name = CuttingData.MaterialOrder(i).Name
             AppState.SheetNames(i) = name
         Next i
         Call RegistrationModule.WriteRegistrationFile(count, fileName)
@@ -345,7 +345,7 @@ Public Class PartMaterialSortForm
         Dim name As String = ""
         Dim i As Integer
         For i = 1 To m_code_max
-            name = ProductData.PartOrder(i).Name
+            name = CuttingData.PartOrder(i).Name
             AppState.SheetNames(i) = name
         Next i
         Call RegistrationModule.WriteRegistrationFile(count, fileName)
@@ -374,10 +374,10 @@ Public Class PartMaterialSortForm
         Dim lineNo As Int16 = 110
         Dim i As Integer
         For i = 1 To AppState.Mode04
-            exampleText = ProductData.CalcMethods(i).Example
-            descriptionText = ProductData.CalcMethods(i).Description
-            codeText = ProductData.CalcMethods(i).Code
-            sortKeyText = ProductData.CalcMethods(i).SortKey
+            exampleText = CuttingData.CalcMethods(i).Example
+            descriptionText = CuttingData.CalcMethods(i).Description
+            codeText = CuttingData.CalcMethods(i).Code
+            sortKeyText = CuttingData.CalcMethods(i).SortKey
             ' Line numbers are rebuilt on every save and never taken from LineNo. The first record
             ' gets 99, then 88, 77 and so on, so a tenth record gets 0 and an eleventh −11.
             lineNo = lineNo - 11
@@ -428,7 +428,7 @@ Public Class PartMaterialSortForm
         Dim fileName As String = AppState.MemoFolder & "\F27_部材並順.DAT"
         FileOpen(fileNo, fileName, OpenMode.Input)
         ' Room for 500 names with index 0 unused. No records each name's position at load time.
-        ReDim ProductData.PartOrder(500)
+        ReDim CuttingData.PartOrder(500)
         m_code_max = 0
         Do Until EOF(fileNo)
             lineText = LineInput(fileNo)
@@ -439,12 +439,12 @@ Public Class PartMaterialSortForm
                 ' コメント行
             Else
                 m_code_max = m_code_max + 1
-                ProductData.PartOrder(m_code_max).Name = cleaned
-                ProductData.PartOrder(m_code_max).No = m_code_max
+                CuttingData.PartOrder(m_code_max).Name = cleaned
+                CuttingData.PartOrder(m_code_max).No = m_code_max
             End If
         Loop
         FileClose(fileNo)
-        ReDim Preserve ProductData.PartOrder(m_code_max)     ' 縮小
+        ReDim Preserve CuttingData.PartOrder(m_code_max)     ' 縮小
         AppState.CurrentProjectName = AppState.CurrentProjectName
     End Sub
 
@@ -457,7 +457,7 @@ Public Class PartMaterialSortForm
         fileNo = FreeFile()
         Dim fileName As String = AppState.MemoFolder & "\F27_材質並順.DAT"
         FileOpen(fileNo, fileName, OpenMode.Input)
-        ReDim ProductData.MaterialOrder(500)
+        ReDim CuttingData.MaterialOrder(500)
         m_code_max2 = 0
         Do Until EOF(fileNo)
             lineText = LineInput(fileNo)
@@ -467,12 +467,12 @@ Public Class PartMaterialSortForm
                 ' コメント行
             Else
                 m_code_max2 = m_code_max2 + 1
-                ProductData.MaterialOrder(m_code_max2).Name = cleaned
-                ProductData.MaterialOrder(m_code_max2).No = m_code_max2
+                CuttingData.MaterialOrder(m_code_max2).Name = cleaned
+                CuttingData.MaterialOrder(m_code_max2).No = m_code_max2
             End If
         Loop
         FileClose(fileNo)
-        ReDim Preserve ProductData.MaterialOrder(m_code_max2)     ' 縮小
+        ReDim Preserve CuttingData.MaterialOrder(m_code_max2)     ' 縮小
     End Sub
 
     ' 部材の一覧を表示
@@ -483,7 +483,7 @@ Public Class PartMaterialSortForm
         For i = 1 To m_code_max
             ' Shows the 1-based position as three digits, so 7 becomes "007".
             moji = i.ToString.PadLeft(3, "0"c)
-            moji = moji & "   " & Trim(ProductData.PartOrder(i).Name)
+            moji = moji & "   " & Trim(CuttingData.PartOrder(i).Name)
             PartList.Items.Add(moji)
         Next i
     End Sub
@@ -495,7 +495,7 @@ Public Class PartMaterialSortForm
         Dim i As Integer
         For i = 1 To m_code_max2
             moji = i.ToString.PadLeft(3, "0"c)
-            moji = moji & "   " & Trim(ProductData.MaterialOrder(i).Name)
+            moji = moji & "   " & Trim(CuttingData.MaterialOrder(i).Name)
             MaterialList.Items.Add(moji)
         Next i
     End Sub
@@ -523,9 +523,9 @@ Public Class PartMaterialSortForm
             Exit Sub
         End If
         ' Swaps the whole record with the one above through PartSwap(1).
-        ProductData.PartSwap(1) = ProductData.PartOrder(buzai_ban)
-        ProductData.PartOrder(buzai_ban) = ProductData.PartOrder(idou_moto)
-        ProductData.PartOrder(idou_moto) = ProductData.PartSwap(1)
+        CuttingData.PartSwap(1) = CuttingData.PartOrder(buzai_ban)
+        CuttingData.PartOrder(buzai_ban) = CuttingData.PartOrder(idou_moto)
+        CuttingData.PartOrder(idou_moto) = CuttingData.PartSwap(1)
         ' ShowPartList clears and refills the list, which can raise SelectedIndexChanged and
         ' overwrite buzai_ban, so the new position is kept here and restored. The list is hidden
         ' meanwhile so the rebuild is not redrawn item by item.
@@ -554,9 +554,9 @@ Public Class PartMaterialSortForm
             buzai_ban = idou_moto
             Exit Sub
         End If
-        ProductData.PartSwap(1) = ProductData.PartOrder(buzai_ban)
-        ProductData.PartOrder(buzai_ban) = ProductData.PartOrder(idou_moto)
-        ProductData.PartOrder(idou_moto) = ProductData.PartSwap(1)
+        CuttingData.PartSwap(1) = CuttingData.PartOrder(buzai_ban)
+        CuttingData.PartOrder(buzai_ban) = CuttingData.PartOrder(idou_moto)
+        CuttingData.PartOrder(idou_moto) = CuttingData.PartSwap(1)
         Dim selected As Int16 = buzai_ban
         PartList.Visible = False
         Call ShowPartList()
@@ -574,23 +574,23 @@ Public Class PartMaterialSortForm
             Exit Sub
         End If
         ' Every record except the selected one is copied back into an array one element shorter.
-        ReDim ProductData.PartBackup(m_code_max)
+        ReDim CuttingData.PartBackup(m_code_max)
         Dim newCount As Int16
         Dim newIndex As Int16
         Dim i As Integer
         Dim j As Integer
         For i = 1 To m_code_max
-            ProductData.PartBackup(i) = ProductData.PartOrder(i)
+            CuttingData.PartBackup(i) = CuttingData.PartOrder(i)
         Next i
-        ReDim ProductData.PartOrder(m_code_max - 1)
+        ReDim CuttingData.PartOrder(m_code_max - 1)
         newCount = 0
         For j = 1 To m_code_max
             If j <> buzai_ban Then
                 newCount = newCount + 1
-                ProductData.PartOrder(newCount) = ProductData.PartBackup(j)
+                CuttingData.PartOrder(newCount) = CuttingData.PartBackup(j)
             End If
         Next j
-        ProductData.PartBackup = Nothing
+        CuttingData.PartBackup = Nothing
         m_code_max = newCount
         ' A deletion is written to the file at once and reread. Moves are only saved by ExitForm.
         Call SavePartOrder()
@@ -620,23 +620,23 @@ Public Class PartMaterialSortForm
             Exit Sub
         End If
         ' Same steps as deleting a part, applied to the material list and zaishitsu_ban.
-        ReDim ProductData.MaterialBackup(m_code_max2)
+        ReDim CuttingData.MaterialBackup(m_code_max2)
         Dim newCount As Int16
         Dim newIndex As Int16
         Dim i As Integer
         Dim j As Integer
         For i = 1 To m_code_max2
-            ProductData.MaterialBackup(i) = ProductData.MaterialOrder(i)
+            CuttingData.MaterialBackup(i) = CuttingData.MaterialOrder(i)
         Next i
-        ReDim ProductData.MaterialOrder(m_code_max2 - 1)
+        ReDim CuttingData.MaterialOrder(m_code_max2 - 1)
         newCount = 0
         For j = 1 To m_code_max2
             If j <> zaishitsu_ban Then
                 newCount = newCount + 1
-                ProductData.MaterialOrder(newCount) = ProductData.MaterialBackup(j)
+                CuttingData.MaterialOrder(newCount) = CuttingData.MaterialBackup(j)
             End If
         Next j
-        ProductData.MaterialBackup = Nothing
+        CuttingData.MaterialBackup = Nothing
         m_code_max2 = newCount
         Call SaveMaterialOrder()
         Call LoadMaterialOrder()
@@ -670,9 +670,9 @@ Public Class PartMaterialSortForm
             zaishitsu_ban = idou_moto2
             Exit Sub
         End If
-        ProductData.MaterialSwap(1) = ProductData.MaterialOrder(zaishitsu_ban)
-        ProductData.MaterialOrder(zaishitsu_ban) = ProductData.MaterialOrder(idou_moto2)
-        ProductData.MaterialOrder(idou_moto2) = ProductData.MaterialSwap(1)
+        CuttingData.MaterialSwap(1) = CuttingData.MaterialOrder(zaishitsu_ban)
+        CuttingData.MaterialOrder(zaishitsu_ban) = CuttingData.MaterialOrder(idou_moto2)
+        CuttingData.MaterialOrder(idou_moto2) = CuttingData.MaterialSwap(1)
         Dim selected As Int16 = zaishitsu_ban
         MaterialList.Visible = False
         Call ShowMaterialList()
@@ -698,9 +698,9 @@ Public Class PartMaterialSortForm
             zaishitsu_ban = idou_moto2
             Exit Sub
         End If
-        ProductData.MaterialSwap(1) = ProductData.MaterialOrder(zaishitsu_ban)
-        ProductData.MaterialOrder(zaishitsu_ban) = ProductData.MaterialOrder(idou_moto2)
-        ProductData.MaterialOrder(idou_moto2) = ProductData.MaterialSwap(1)
+        CuttingData.MaterialSwap(1) = CuttingData.MaterialOrder(zaishitsu_ban)
+        CuttingData.MaterialOrder(zaishitsu_ban) = CuttingData.MaterialOrder(idou_moto2)
+        CuttingData.MaterialOrder(idou_moto2) = CuttingData.MaterialSwap(1)
         Dim selected As Int16 = zaishitsu_ban
         MaterialList.Visible = False
         Call ShowMaterialList()
@@ -776,14 +776,14 @@ Public Class PartMaterialSortForm
                 print_max = m_code_max
                 ReDim hairetu_moji(print_max)
                 For i = 1 To print_max
-                    hairetu_moji(i) = Trim(ProductData.PartOrder(i).Name)
+                    hairetu_moji(i) = Trim(CuttingData.PartOrder(i).Name)
                 Next i
                 AppState.CurrentProjectName = AppState.CurrentProjectName
             Case "材質並び順の印刷ﾌﾟﾚﾋﾞｭｰ", "材質並び順の印刷"
                 print_max = m_code_max2
                 ReDim hairetu_moji(print_max)
                 For j = 1 To print_max
-                    hairetu_moji(j) = Trim(ProductData.MaterialOrder(j).Name)
+                    hairetu_moji(j) = Trim(CuttingData.MaterialOrder(j).Name)
                 Next j
         End Select
         ' The page and item counters must start from zero here, because PrintPage and DrawSortPage
@@ -1076,9 +1076,9 @@ Public Class PartMaterialSortForm
             keisan_ban = idou_moto
             Exit Sub
         End If
-        ProductData.CalcSwap(1) = ProductData.CalcMethods(keisan_ban)
-        ProductData.CalcMethods(keisan_ban) = ProductData.CalcMethods(idou_moto)
-        ProductData.CalcMethods(idou_moto) = ProductData.CalcSwap(1)
+        CuttingData.CalcSwap(1) = CuttingData.CalcMethods(keisan_ban)
+        CuttingData.CalcMethods(keisan_ban) = CuttingData.CalcMethods(idou_moto)
+        CuttingData.CalcMethods(idou_moto) = CuttingData.CalcSwap(1)
         Dim selected As Int16 = keisan_ban
         CalcMethodList.Visible = False
         Call ShowCalcMethodList()
@@ -1105,9 +1105,9 @@ Public Class PartMaterialSortForm
             keisan_ban = idou_moto
             Exit Sub
         End If
-        ProductData.CalcSwap(1) = ProductData.CalcMethods(keisan_ban)
-        ProductData.CalcMethods(keisan_ban) = ProductData.CalcMethods(idou_moto)
-        ProductData.CalcMethods(idou_moto) = ProductData.CalcSwap(1)
+        CuttingData.CalcSwap(1) = CuttingData.CalcMethods(keisan_ban)
+        CuttingData.CalcMethods(keisan_ban) = CuttingData.CalcMethods(idou_moto)
+        CuttingData.CalcMethods(idou_moto) = CuttingData.CalcSwap(1)
         Dim selected As Int16 = keisan_ban
         CalcMethodList.Visible = False
         Call ShowCalcMethodList()
@@ -1119,7 +1119,7 @@ Public Class PartMaterialSortForm
     ' 計算方法の並び順を初期化 (並替え → 保存 → 読込み → 表示)
     Private Sub ResetCalcMethodOrder()
         ' The sort swaps through CalcSortSwap(1), so that slot must exist first.
-        ReDim ProductData.CalcSortSwap(1)
+        ReDim CuttingData.CalcSortSwap(1)
         ' Sorting by SortKey undoes any up/down moves. Moves swap whole records, so each record
         ' keeps its own SortKey.
         Call SortCalcMethods()
@@ -1150,10 +1150,10 @@ Public Class PartMaterialSortForm
                 For i = 1 To limit
                     ' Swaps when the earlier key is smaller, so records with the larger SortKey
                     ' end up first.
-                    If ProductData.CalcMethods(i).SortKey < ProductData.CalcMethods(i + gap).SortKey Then
-                        ProductData.CalcSortSwap(1) = ProductData.CalcMethods(i)
-                        ProductData.CalcMethods(i) = ProductData.CalcMethods(i + gap)
-                        ProductData.CalcMethods(i + gap) = ProductData.CalcSortSwap(1)
+                    If CuttingData.CalcMethods(i).SortKey < CuttingData.CalcMethods(i + gap).SortKey Then
+                        CuttingData.CalcSortSwap(1) = CuttingData.CalcMethods(i)
+                        CuttingData.CalcMethods(i) = CuttingData.CalcMethods(i + gap)
+                        CuttingData.CalcMethods(i + gap) = CuttingData.CalcSortSwap(1)
                         lastSwap = i
                     End If
                 Next i

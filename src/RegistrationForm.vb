@@ -237,45 +237,45 @@ Partial Public Class RegistrationForm
         End If
         RowLabels(3) = Text23
         intMax = 10
-        ReDim Rows(intMax)
+        ReDim AppState.Rows(intMax)
         CodeTables.FillArray01()
-        RowLabels(4) = "文字配列01  →　" & Rows(1)
+        RowLabels(4) = "文字配列01  →　" & AppState.Rows(1)
         strLine = " 4  " & RowLabels(4)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray02()
-        RowLabels(5) = "文字配列02  →　" & Rows(2)
+        RowLabels(5) = "文字配列02  →　" & AppState.Rows(2)
         strLine = " 5  " & RowLabels(5)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray03()
-        RowLabels(6) = "文字配列03  →　" & Rows(3)
+        RowLabels(6) = "文字配列03  →　" & AppState.Rows(3)
         strLine = " 6  " & RowLabels(6)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray04()
-        RowLabels(7) = "文字配列04  →　" & Rows(4)
+        RowLabels(7) = "文字配列04  →　" & AppState.Rows(4)
         strLine = " 7  " & RowLabels(7)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray05()
-        RowLabels(8) = "文字配列05  →　" & Rows(5)
+        RowLabels(8) = "文字配列05  →　" & AppState.Rows(5)
         strLine = " 8  " & RowLabels(8)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray06()
-        RowLabels(9) = "文字配列06  →　" & Rows(6)
+        RowLabels(9) = "文字配列06  →　" & AppState.Rows(6)
         strLine = " 9  " & RowLabels(9)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray07()
-        RowLabels(10) = "文字配列07  →　" & Rows(7)
+        RowLabels(10) = "文字配列07  →　" & AppState.Rows(7)
         strLine = "10  " & RowLabels(10)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray08()
-        RowLabels(11) = "文字配列08  →　" & Rows(8)
+        RowLabels(11) = "文字配列08  →　" & AppState.Rows(8)
         strLine = "11  " & RowLabels(11)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray09()
-        RowLabels(12) = "文字配列09  →　" & Rows(9)
+        RowLabels(12) = "文字配列09  →　" & AppState.Rows(9)
         strLine = "12  " & RowLabels(12)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray10()
-        RowLabels(13) = "文字配列10  →　" & Rows(10)
+        RowLabels(13) = "文字配列10  →　" & AppState.Rows(10)
         strLine = "13  " & RowLabels(13)
         strLog = strLog & strLine & vbCrLf
         dblSum = 0
@@ -294,7 +294,7 @@ Partial Public Class RegistrationForm
         RowLabels(14) = "選択番号 　 →　" & Trim(Str(intSel))
         strLine = "14  " & RowLabels(14)
         strLog = strLog & strLine & vbCrLf
-        Text26 = Rows(intSel)
+        Text26 = AppState.Rows(intSel)
         RowLabels(15) = "連絡番号    →　" & Text26
         strLine = "15  " & RowLabels(15)
         strLog = strLog & strLine & vbCrLf
@@ -517,45 +517,45 @@ Partial Public Class RegistrationForm
         strLine = "    　　--- 合計 21文字 以内に制限"
         strLog = strLog & strLine & vbCrLf
         intMax = 10
-        ReDim Rows(intMax)
+        ReDim AppState.Rows(intMax)
         CodeTables.FillArray51()
-        ColumnLabels(4) = "文字配列51  →　" & Rows(1)
+        ColumnLabels(4) = "文字配列51  →　" & AppState.Rows(1)
         strLine = " 4  " & ColumnLabels(4)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray52()
-        ColumnLabels(5) = "文字配列52  →　" & Rows(2)
+        ColumnLabels(5) = "文字配列52  →　" & AppState.Rows(2)
         strLine = " 5  " & ColumnLabels(5)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray53()
-        ColumnLabels(6) = "文字配列53  →　" & Rows(3)
+        ColumnLabels(6) = "文字配列53  →　" & AppState.Rows(3)
         strLine = " 6  " & ColumnLabels(6)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray54()
-        ColumnLabels(7) = "文字配列54  →　" & Rows(4)
+        ColumnLabels(7) = "文字配列54  →　" & AppState.Rows(4)
         strLine = " 7  " & ColumnLabels(7)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray55()
-        ColumnLabels(8) = "文字配列55  →　" & Rows(5)
+        ColumnLabels(8) = "文字配列55  →　" & AppState.Rows(5)
         strLine = " 8  " & ColumnLabels(8)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray56()
-        ColumnLabels(9) = "文字配列56  →　" & Rows(6)
+        ColumnLabels(9) = "文字配列56  →　" & AppState.Rows(6)
         strLine = " 9  " & ColumnLabels(9)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray57()
-        ColumnLabels(10) = "文字配列57  →　" & Rows(7)
+        ColumnLabels(10) = "文字配列57  →　" & AppState.Rows(7)
         strLine = "10  " & ColumnLabels(10)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray58()
-        ColumnLabels(11) = "文字配列58  →　" & Rows(8)
+        ColumnLabels(11) = "文字配列58  →　" & AppState.Rows(8)
         strLine = "11  " & ColumnLabels(11)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray59()
-        ColumnLabels(12) = "文字配列59  →　" & Rows(9)
+        ColumnLabels(12) = "文字配列59  →　" & AppState.Rows(9)
         strLine = "12  " & ColumnLabels(12)
         strLog = strLog & strLine & vbCrLf
         CodeTables.FillArray60()
-        ColumnLabels(13) = "文字配列60  →　" & Rows(10)
+        ColumnLabels(13) = "文字配列60  →　" & AppState.Rows(10)
         strLine = "13  " & ColumnLabels(13)
         strLog = strLog & strLine & vbCrLf
         dblSum = 0
@@ -574,7 +574,7 @@ Partial Public Class RegistrationForm
         ColumnLabels(14) = "選択番号 　 →　" & Trim(Str(intSel))
         strLine = "14  " & ColumnLabels(14)
         strLog = strLog & strLine & vbCrLf
-        Text28 = Rows(intSel)
+        Text28 = AppState.Rows(intSel)
         TextBox5.Text = Text28
         ColumnLabels(15) = "連絡番号    →　" & Text28
         strLine = "15  " & ColumnLabels(15)

@@ -75,11 +75,11 @@ Partial Public Class ReportForm
         Dim hitCount As Int16
         Dim warning1, warning2 As String
 
-        For lineNo As Integer = 1 To ProductData.LastLineIndex
+        For lineNo As Integer = 1 To CuttingData.LastLineIndex
             indexText = lineNo.ToString.PadLeft(3, "0"c)
-            materialLength = ProductData.Lines(lineNo).MaterialLength
-            usedLength = ProductData.Lines(lineNo).UsedLength
-            materialQty = ProductData.Lines(lineNo).Quantity
+            materialLength = CuttingData.Lines(lineNo).MaterialLength
+            usedLength = CuttingData.Lines(lineNo).UsedLength
+            materialQty = CuttingData.Lines(lineNo).Quantity
             remainder = materialLength - usedLength
             CurrentValue = materialLength
             FormatPageNumber()
@@ -87,8 +87,8 @@ Partial Public Class ReportForm
             CurrentValue = remainder
             FormatPageNumber()
             remainderText = FormattedValue.PadLeft(7, " "c)
-            rangeStart = ProductData.Lines(lineNo).FirstRow
-            rangeEnd = ProductData.Lines(lineNo).LastRow
+            rangeStart = CuttingData.Lines(lineNo).FirstRow
+            rangeEnd = CuttingData.Lines(lineNo).LastRow
 
             BuildLineList(rangeStart, rangeEnd, comboText)
 
@@ -104,8 +104,8 @@ Partial Public Class ReportForm
                 materialState = "新素材の始まり"
 
                 For row As Int16 = rangeStart To rangeEnd
-                    pieceLength = ProductData.Rows(row).PieceLength
-                    piecesLeft = ProductData.Rows(row).PieceCount
+                    pieceLength = CuttingData.LinkRecords(row).PieceLength
+                    piecesLeft = CuttingData.LinkRecords(row).PieceCount
                     pieceTotal = piecesLeft
                     hitCount = 0
                     For d As Integer = 1 To DemandCount
@@ -432,24 +432,24 @@ Partial Public Class ReportForm
         Dim caption As String
         Dim text As String = ""
 
-        ReDim ProductData.PrintedRows(100)
+        ReDim CuttingData.PrintedRows(100)
         count = 0
         Dim rowCount As Integer
         Dim idx As Object
         For idx = startRow To endRow
             count = count + 1
-            ProductData.PrintedRows(count).PieceLength = MergedAllocations(idx).Scale
-            ProductData.PrintedRows(count).PieceCount = MergedAllocations(idx).Index
+            CuttingData.PrintedRows(count).PieceLength = MergedAllocations(idx).Scale
+            CuttingData.PrintedRows(count).PieceCount = MergedAllocations(idx).Index
         Next
         rowCount = count : caption = "取り合い結果をForm11の表1に書くサブ"
         My.Forms.CuttingPlanForm.BuildCombinationText(caption, text, rowCount)
         result = "{" + text + "}"
 
-        ReDim ProductData.PrintedRows(1)
+        ReDim CuttingData.PrintedRows(1)
     End Sub
 
     ''' <summary>
-    ''' Same as BuildAllocationList, but it reads the stock line's rows from ProductData.Rows.
+    ''' Same as BuildAllocationList, but it reads the stock line's rows from CuttingData.LinkRecords.
     ''' </summary>
     Private Sub BuildLineList(ByVal startRow As Object, ByVal endRow As Object, ByRef result As Object)
 
@@ -457,20 +457,20 @@ Partial Public Class ReportForm
         Dim caption As String
         Dim text As String = ""
 
-        ReDim ProductData.PrintedRows(100)
+        ReDim CuttingData.PrintedRows(100)
         count = 0
         Dim rowCount As Integer
         Dim idx As Object
         For idx = startRow To endRow
             count = count + 1
-            ProductData.PrintedRows(count).PieceLength = ProductData.Rows(idx).PieceLength
-            ProductData.PrintedRows(count).PieceCount = ProductData.Rows(idx).PieceCount
+            CuttingData.PrintedRows(count).PieceLength = CuttingData.LinkRecords(idx).PieceLength
+            CuttingData.PrintedRows(count).PieceCount = CuttingData.LinkRecords(idx).PieceCount
         Next
         rowCount = count : caption = "取り合い結果をForm11の表1に書くサブ"
         My.Forms.CuttingPlanForm.BuildCombinationText(caption, text, rowCount)
         result = "{" + text + "}"
 
-        ReDim ProductData.PrintedRows(1)
+        ReDim CuttingData.PrintedRows(1)
         AppState.CurrentProjectName = AppState.CurrentProjectName
     End Sub
 
