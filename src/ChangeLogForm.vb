@@ -28,10 +28,10 @@ Public Class ChangeLogForm
   End Sub
 
   Private Sub Form25to23()
-    App.Devices.MainContext.CatalogStore.EditPanel.Show()
-    App.Devices.MainContext.CatalogStore.SectionListForm.Show()
-    App.Devices.MainContext.CatalogStore.ItemListForm.Show()
-    App.Devices.MainContext.CatalogStore.EditPanel.RadioButton1.Focus()
+    App.Devices.MainContext.CatalogStore.MainForm.Show()
+    App.Devices.MainContext.CatalogStore.MaterialMasterForm.Show()
+    App.Devices.MainContext.CatalogStore.MaterialForm.Show()
+    App.Devices.MainContext.CatalogStore.MainForm.RadioButton1.Focus()
     Me.Dispose()
   End Sub
 End Class

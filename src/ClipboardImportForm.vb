@@ -79,10 +79,10 @@ Public Class ClipboardImportForm
         計算方法_決定()
         終了情報_書き込み()
 
-        MainContext.CatalogStore.EditPanel.Show()
-        MainContext.CatalogStore.SectionListForm.Show()
-        MainContext.CatalogStore.SubDetailForm.Show()
-        MainContext.CatalogStore.EditPanel.EntryComboBox.Focus()
+        MainContext.CatalogStore.MainForm.Show()
+        MainContext.CatalogStore.MaterialMasterForm.Show()
+        MainContext.CatalogStore.MaterialForm.Show()
+        MainContext.CatalogStore.MainForm.TextBox3.Focus()
 
         Me.Close()
         Me.Dispose()
@@ -181,7 +181,7 @@ Public Class ClipboardImportForm
     Private Sub 読込み方法の表示と再設定()
         If AppState.DetailText05 = "未実施" Then
 
-        ElseIf AppState.RegistrationFileStatus = "未実施" Then
+        ElseIf AppState.DetailText15 = "未実施" Then
             '-----初回起動のとき
             変換_部材マスター = "変更しない"
             KeepConnectorRadio.Checked = True
@@ -189,8 +189,8 @@ Public Class ClipboardImportForm
 
             ConnectorCharBox.Text = ""
 
-            AppState.RegistrationFileStatus = Now.ToString()
-            MainContext.CatalogStore.EditPanel.CompleteInitialization()
+            AppState.DetailText15 = Now.ToString()
+            MainContext.CatalogStore.MainForm.CompleteInitialization()
 
         End If
 
@@ -1000,7 +1000,7 @@ G120_読み直し:
         Me.Hide()
 
         ファイル名入力 = ""
-        MainContext.CatalogStore.EditPanel.PromptFileName(ファイル名入力)
+        MainContext.CatalogStore.MainForm.PromptFileName(ファイル名入力)
 
         If ファイル名入力 = "ﾌｧｲﾙ名入力はｷｬﾝｾﾙ" Then
             ResultList.Items.Clear()
@@ -1011,16 +1011,16 @@ G120_読み直し:
 
         AppState.OutputFolderName = "新規物件入力中"
         AppState.NoteText05 = "ｸﾘｯﾌﾟﾎﾞｰﾄﾞよりのﾃﾞｰﾀ読込み"
-        MainContext.CatalogStore.CountDisplayForm.CountLabel.BackColor = Color.Yellow
-        MainContext.CatalogStore.CountDisplayForm.Show()
+        MainContext.CatalogStore.ItemRegistrationForm.CountLabel.BackColor = Color.Yellow
+        MainContext.CatalogStore.ItemRegistrationForm.Show()
 
         AppState.SaveNotRequired = "ｸﾘｯﾌﾟﾎﾞｰﾄﾞよりの読込みを実施"
 
         AppState.PageCount = 読込み部材数
 
-        MainContext.CatalogStore.EditPanel.RefreshRowGrid()
+        MainContext.CatalogStore.MainForm.RefreshRowGrid()
 
-        MainContext.CatalogStore.EditPanel.LastItemLabel.Text = CStr(AppState.PageCount)
+        MainContext.CatalogStore.MainForm.Label10.Text = CStr(AppState.PageCount)
 
         Select Case _clipboardStatus
             Case Is = "ｴﾗｰ発生ＮＧ"

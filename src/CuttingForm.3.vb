@@ -237,7 +237,7 @@ Partial Public Class CuttingForm
             Me.Top = 0
             Me.Left = 0
             AppState.DetailText11 = Date.Now.ToString()
-            My.Forms.EditPanel.UpdateInfo()
+            My.Forms.MainForm.SaveInitData()
         End If
     End Sub
 
@@ -292,7 +292,7 @@ Partial Public Class CuttingForm
         ModeNoteLabel.Text = "0.0"
         SyncLabel.Text = "---"
     End Sub
-    Private Sub HandleExitClick(sender As Object, e As System.EventArgs) Handles ExitButton.Click
+    Private Sub HandleExitClick(sender As Object, e As System.EventArgs) Handles AddButton.Click
         ExitForm()
     End Sub
     Private Sub ExitForm()
@@ -314,20 +314,20 @@ Partial Public Class CuttingForm
         ' so those cells keep their values; array slot i holds grid row i - 1.
         ReDim wOK各動作別(CuttingData.RowCount)
         For i As Integer = 1 To CuttingData.RowCount
-            wOK各動作別(i) = My.Forms.MainForm.PlanGrid(5, i - 1).Value
+            wOK各動作別(i) = My.Forms.CuttingPlanForm.MainGrid(5, i - 1).Value
         Next
-        My.Forms.MainForm.ResetForm()
+        My.Forms.CuttingPlanForm.LoadRecordGrid()
         For i As Integer = 1 To CuttingData.RowCount
-            My.Forms.MainForm.PlanGrid(5, i - 1).Value = wOK各動作別(i)
+            My.Forms.CuttingPlanForm.MainGrid(5, i - 1).Value = wOK各動作別(i)
         Next
         wOK各動作別 = Nothing
-        My.Forms.MainForm.Show()
-        My.Forms.ItemsForm.Show()
+        My.Forms.CuttingPlanForm.Show()
+        My.Forms.MaterialPlanForm.Show()
         ' ResultsForm is shown again only if Text46 recorded it as open.
         If AppState.Text46 = "開いた状態" Then
-            My.Forms.ResultsForm.Show()
+            My.Forms.ResultListForm.Show()
         End If
-        My.Forms.MainForm.StartButton.Focus()
+        My.Forms.CuttingPlanForm.ScanButton.Focus()
         ' Disposal comes last, after the main forms are shown and focused.
         Me.Dispose()
         Return
@@ -398,21 +398,21 @@ Partial Public Class CuttingForm
             CuttingData.Entries(i).Mark = "  "
         Next
         CuttingData.Entries(CuttingData.EntryCount).Mark = "☆"
-        My.Forms.MainForm.ReloadEntries(wFolder)
+        My.Forms.CuttingPlanForm.WriteSummaryFile(wFolder)
         AppState.Count07 = CuttingData.EntryCount
         AppState.Count08 = CuttingData.EntryCount
         Dim wOKs As String()
         ' Same save-and-restore of PlanGrid column 5 around ResetForm as in ExitForm.
         ReDim wOKs(CuttingData.RowCount)
         For ii = 1 To CuttingData.RowCount
-            wOKs(ii) = My.Forms.MainForm.PlanGrid(5, ii - 1).Value
+            wOKs(ii) = My.Forms.CuttingPlanForm.MainGrid(5, ii - 1).Value
         Next
         ' Number and Total both follow the reduced entry count, held as Short.
         CuttingData.Products(AppState.Mode01).Number = CShort(CuttingData.EntryCount)
         CuttingData.Products(AppState.Mode01).Total = CShort(CuttingData.EntryCount)
-        My.Forms.MainForm.ResetForm()
+        My.Forms.CuttingPlanForm.LoadRecordGrid()
         For ii = 1 To CuttingData.RowCount
-            My.Forms.MainForm.PlanGrid(5, ii - 1).Value = wOKs(ii)
+            My.Forms.CuttingPlanForm.MainGrid(5, ii - 1).Value = wOKs(ii)
         Next
         wOKs = Nothing
         Return

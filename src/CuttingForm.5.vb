@@ -46,9 +46,9 @@ Partial Public Class CuttingForm
             ' exact fit is accepted because the test is <=.
             _rowHeight = _currentLength + AppState.Padding17
 
-            remaining = CuttingData.Products(_currentIndex).RemainingCount
+            remaining = CuttingData.Products(_currentIndex).Remaining
             If remaining >= 1 And _rowHeight <= _remainingLength Then
-                CuttingData.Products(_currentIndex).RemainingCount -= 1
+                CuttingData.Products(_currentIndex).Remaining -= 1
 
                 _pieceCount += 1
                 ' _pieces is 1-based and grows by one slot per piece, so slot 0 is never used.
@@ -140,7 +140,7 @@ Partial Public Class CuttingForm
 
         Dim remaining As Integer
 
-        remaining = CuttingData.Products(_currentIndex).RemainingCount
+        remaining = CuttingData.Products(_currentIndex).Remaining
 
         If remaining >= 1 Then
             TestButton.Enabled = True
@@ -189,7 +189,7 @@ Partial Public Class CuttingForm
         End If
 
         For count = 1 To requested
-            CuttingData.Products(_currentIndex).RemainingCount -= 1
+            CuttingData.Products(_currentIndex).Remaining -= 1
 
             _pieceCount += 1
             ReDim Preserve _pieces(_pieceCount)
@@ -482,7 +482,7 @@ Partial Public Class CuttingForm
         ' The revision starts with every product's remaining count at 0. Nothing can be cut
         ' until products are returned from the loaded layout.
         For productIndex = 1 To AppState.Count05
-            CuttingData.Products(productIndex).RemainingCount = 0
+            CuttingData.Products(productIndex).Remaining = 0
         Next
 
         RemoveButton.Enabled = False
@@ -602,7 +602,7 @@ Partial Public Class CuttingForm
 
     End Sub
 
-    Private Sub OnReturnProductClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReturnButton.Click
+    Private Sub OnReturnProductClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConfirmButton.Click
 
         Dim message As String
 

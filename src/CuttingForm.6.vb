@@ -179,12 +179,12 @@ Partial Public Class CuttingForm
     ''' <summary>
     ''' CheckedChanged fires on both checking and unchecking. The handler does not read Checked.
     ''' </summary>
-    Private Sub SetSingleRowMode(ByVal sender As Object, ByVal e As EventArgs) Handles SingleRowRadio.CheckedChanged
+    Private Sub SetSingleRowMode(ByVal sender As Object, ByVal e As EventArgs) Handles OptionTwoRadio.CheckedChanged
         'ラジオボタン「１行」がクリックされたときのサブ
         _noteText = "１行"
     End Sub
 
-    Private Sub SetContinuousMode(ByVal sender As Object, ByVal e As EventArgs) Handles ContinuousRadio.CheckedChanged
+    Private Sub SetContinuousMode(ByVal sender As Object, ByVal e As EventArgs) Handles OptionOneRadio.CheckedChanged
         'ラジオボタン「連続」がクリックされたときのサブ
         _noteText = "連続"
     End Sub
@@ -245,7 +245,7 @@ Partial Public Class CuttingForm
                     End Select
                 End If
             Next
-            EditPanel.UpdateView()
+            My.Forms.MainForm.SortRowIndices()
             resultText = ""
             ' columnIndex and rowIndex hold the last cell visited and stay 0 when no cell is
             ' selected. In that case, or when only the top-left cell is last, the collected rows
@@ -267,8 +267,8 @@ Partial Public Class CuttingForm
                         EnableCheck.Enabled = False
                         _selectionMode = "複数行選択中"
                 End Select
-                ' First and last follow the order in which SelectedCells is enumerated, not grid
-                ' order. Adding 1 turns the zero-based grid row into the 1-based candidate index.
+                ' SortRowIndices put the rows in grid order, so first is the top row and last the
+                ' bottom one. Adding 1 turns the zero-based grid row into the 1-based candidate index.
                 For index = 1 To AppState.ChangeCount
                     '最上段の行を求める
                     If index = 1 Then
@@ -318,12 +318,12 @@ Partial Public Class CuttingForm
     ''' <summary>
     ''' This also fires when the button is unchecked, and Checked is not read.
     ''' </summary>
-    Private Sub SetSaveOn(ByVal sender As Object, ByVal e As EventArgs) Handles RecordOnRadio.CheckedChanged
+    Private Sub SetSaveOn(ByVal sender As Object, ByVal e As EventArgs) Handles ModeTwoRadio.CheckedChanged
         'チェックボックス「行う」がクリックされたときのサブ
         _dateText = "行う"
     End Sub
 
-    Private Sub SetSaveOff(ByVal sender As Object, ByVal e As EventArgs) Handles RecordOffRadio.CheckedChanged
+    Private Sub SetSaveOff(ByVal sender As Object, ByVal e As EventArgs) Handles ModeOneRadio.CheckedChanged
         'チェックボックス「行わない」がクリックされたときのサブ
         _dateText = "行わない"
     End Sub
@@ -406,7 +406,7 @@ Partial Public Class CuttingForm
         'タグデータ表示と記録の終わり
     End Sub
 
-    Private Sub OnLongestClick(ByVal sender As Object, ByVal e As EventArgs) Handles LongestButton.Click
+    Private Sub OnLongestClick(ByVal sender As Object, ByVal e As EventArgs) Handles ApplyButton.Click
         '最長Bnﾎﾞﾀﾝがクリックされたときのサブ
         _currentCutLength = _firstCandidateValue
         _currentCutIndex = _firstCandidateIndex
@@ -430,7 +430,7 @@ Partial Public Class CuttingForm
         AppState.CurrentProjectName = AppState.CurrentProjectName
     End Sub
 
-    Private Sub OnTwoMinuteClick(ByVal sender As Object, ByVal e As EventArgs) Handles HalfSplitButton.Click
+    Private Sub OnTwoMinuteClick(ByVal sender As Object, ByVal e As EventArgs) Handles ResetButton.Click
         '２分ﾎﾞﾀﾝがクリックされたときのサブ
         _currentCutLength = _ratioValue
         _currentCutIndex = _secondCandidateIndex
@@ -453,7 +453,7 @@ Partial Public Class CuttingForm
         AppState.CurrentProjectName = AppState.CurrentProjectName
     End Sub
 
-    Private Sub OnThreeMinuteClick(ByVal sender As Object, ByVal e As EventArgs) Handles ThirdSplitButton.Click
+    Private Sub OnThreeMinuteClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExportButton.Click
         '3分ﾎﾞﾀﾝがクリックされたときのサブ
         _currentCutLength = _thirdCandidateValue
         _currentCutIndex = _errorCount
@@ -590,7 +590,7 @@ Partial Public Class CuttingForm
         End Select
     End Sub
 
-    Private Sub CompleteCollation(ByVal sender As Object, ByVal e As EventArgs) Handles CompleteButton.Click
+    Private Sub CompleteCollation(ByVal sender As Object, ByVal e As EventArgs) Handles SyncButton.Click
         ' Path11 is set before the guards, so it changes even when the click only beeps.
         AppState.Path11 = "手動取合い"
         Dim answer As Integer
@@ -756,17 +756,17 @@ Partial Public Class CuttingForm
             '原材料入荷先一覧表の5列目を退避する
             ReDim supplierValues(CuttingData.SupplierCount)
             For supplierRow = 1 To CuttingData.SupplierCount
-                supplierValues(supplierRow) = CStr(MainForm.SupplierGrid(5, supplierRow - 1).Value)
+                supplierValues(supplierRow) = CStr(CuttingPlanForm.MainGrid(5, supplierRow - 1).Value)
             Next
             CuttingData.Processes(AppState.Mode01).ResultIndex = AppState.Count08
             savePath = AppState.ExportFolder & "\" & CuttingData.Processes(AppState.Mode01).SummaryFileName
             stepName = "Form10.取合い原本概要ﾌｧｲﾙを保存するサブ(ﾊﾟｽの名前)"
-            MainForm.SaveSummaryFile(savePath)
+            CuttingPlanForm.WriteSummaryFile(savePath)
             stepName = "Form10.表1に材料区分を書く"
-            MainForm.WriteMaterialCategories()
+            CuttingPlanForm.LoadRecordGrid()
             '原材料入荷先一覧表の5列目を元に戻す
             For restoreRow = 1 To CuttingData.SupplierCount
-                MainForm.SupplierGrid(5, restoreRow - 1).Value = supplierValues(restoreRow)
+                CuttingPlanForm.MainGrid(5, restoreRow - 1).Value = supplierValues(restoreRow)
             Next
             supplierValues = Nothing
             stepName = "ｺﾝﾎﾞﾎﾞｯｸｽの設定"

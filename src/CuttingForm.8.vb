@@ -132,11 +132,11 @@ Partial Public Class CuttingForm
                 ' Each plan kind disables BrowseButton and the other plan button, so a second plan
                 ' cannot be started from this screen.
                 BrowseButton.Enabled = False : CloseButton.Enabled = False
-                My.Forms.MainForm.RunOneTimePlan()
+                My.Forms.CuttingPlanForm.RunAutoFit()
             Case "おまかせの材料計画を行う"
                 _currentStep = "おまかせの材料計画を行う"
                 BrowseButton.Enabled = False : HelpButton.Enabled = False
-                My.Forms.MainForm.RunOmakasePlan()
+                My.Forms.CuttingPlanForm.RunArrangement()
         End Select
 
         CuttingData.CandidateRows = Nothing '『複合取合画面』を利用する時点で代入，当処理で解放
@@ -212,7 +212,7 @@ Partial Public Class CuttingForm
             CuttingData.ResultFiles(ix).SelectMark = "  " '全て非選択状態にする
         Next ix
         CuttingData.ResultFiles(CuttingData.ResultFileCount).SelectMark = "☆" '今回新しくできた「取合い結果格納」ﾌｧｲﾙ
-        My.Forms.MainForm.LoadResultFileList(AppState.Text01)
+        My.Forms.CuttingPlanForm.WriteSummaryFile(AppState.Text01)
         AppState.Count07 = CuttingData.ResultFileCount
         AppState.Count08 = CuttingData.ResultFileCount
 
@@ -223,14 +223,14 @@ Partial Public Class CuttingForm
         ' rows are 0-based.
         ReDim 画面上の一時行バックアップ(CuttingData.ScreenRowCount)
         For ix As Integer = 1 To CuttingData.ScreenRowCount
-            画面上の一時行バックアップ(ix) = CStr(My.Forms.MainForm.FileGrid(5, ix - 1).Value)
+            画面上の一時行バックアップ(ix) = CStr(My.Forms.CuttingPlanForm.MainGrid(5, ix - 1).Value)
         Next ix
         CuttingData.FileSlots(AppState.Mode01).CurrentFileNo = CuttingData.ResultFileCount '全体のうち、単独編集ﾌｧｲﾙno.を設定
         CuttingData.FileSlots(AppState.Mode01).InitialFileNo = CuttingData.ResultFileCount
 
-        My.Forms.MainForm.WriteSingleFile()
+        My.Forms.CuttingPlanForm.LoadRecordGrid()
         For jx As Integer = 1 To CuttingData.ScreenRowCount
-            My.Forms.MainForm.FileGrid(5, jx - 1).Value = 画面上の一時行バックアップ(jx)
+            My.Forms.CuttingPlanForm.MainGrid(5, jx - 1).Value = 画面上の一時行バックアップ(jx)
         Next jx
         画面上の一時行バックアップ = Nothing
     End Sub
@@ -411,34 +411,34 @@ Partial Public Class CuttingForm
         ItemsGrid.Enabled = enabled  '残本数入力する行
         HistoryGrid.Enabled = enabled
     End Sub
-    Private Sub OnTopRowDisplaySelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TopRowRadio.CheckedChanged
+    Private Sub OnTopRowDisplaySelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstGroupTopRadio.CheckedChanged
         _formatText = "最上段を表示"
     End Sub
-    Private Sub OnBottomRowDisplaySelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BottomRowRadio.CheckedChanged
+    Private Sub OnBottomRowDisplaySelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstGroupBottomRadio.CheckedChanged
         _formatText = "最下段を表示"
     End Sub
-    Private Sub OnFreePositionSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FreePositionRadio.CheckedChanged
+    Private Sub OnFreePositionSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstGroupFreeRadio.CheckedChanged
         _formatText = "不定位置"
     End Sub
-    Private Sub OnBalanceRowsOnlySelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemainingRowsOnlyRadio.CheckedChanged
+    Private Sub OnBalanceRowsOnlySelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstGroupRemainingRadio.CheckedChanged
         _outputPath = "残本数行のみ"
     End Sub
-    Private Sub OnAllRowsSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AllRowsRadio.CheckedChanged
+    Private Sub OnAllRowsSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstGroupAllRowsRadio.CheckedChanged
         _outputPath = "全ての行を表示"
     End Sub
-    Private Sub OnScrollTopSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScrollTopRadio.CheckedChanged
+    Private Sub OnScrollTopSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondGroupTopRadio.CheckedChanged
         _inputPath = "最上段を表示"
     End Sub
-    Private Sub OnScrollBottomSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScrollBottomRadio.CheckedChanged
+    Private Sub OnScrollBottomSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondGroupBottomRadio.CheckedChanged
         _inputPath = "最下段を表示"
     End Sub
-    Private Sub OnRecordLogEnabled(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecordLogOnRadio.CheckedChanged
+    Private Sub OnRecordLogEnabled(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecordYesRadio.CheckedChanged
         AppState.Text40 = "記録する"
     End Sub
-    Private Sub OnRecordLogDisabled(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecordLogOffRadio.CheckedChanged
+    Private Sub OnRecordLogDisabled(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecordNoRadio.CheckedChanged
         AppState.Text40 = "記録しない"
     End Sub
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PocketPrintButton.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton2.Click
         ' Keeps the slot's original name in Text19 so it can be restored later.
         AppState.Text19 = CuttingData.FileSlots(AppState.Mode01).OriginalName '一旦退避しておく、最初に戻すための値（複数回早取り固有変数）#174v-
 
@@ -486,11 +486,11 @@ Partial Public Class CuttingForm
         AppState.Text15 = "未完了" '処理中
         AppState.Text16 = "Form12" '起動元の情報を格納
 
-        My.Forms.MainForm2.Show()
+        My.Forms.ReportForm.Show()
         AppState.CurrentProjectName = AppState.CurrentProjectName
 
     End Sub
-    Private Sub OnLengthEnterClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LengthEnterButton.Click
+    Private Sub OnLengthEnterClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfirmButton2.Click
 
         ValidateMaterialLength()
 
@@ -556,7 +556,7 @@ Partial Public Class CuttingForm
     Private Sub OnResultCellClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles ItemsGrid.CellContentClick
 
     End Sub
-    Private Sub OnResultCellDoubleClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DetailGrid.CellContentClick
+    Private Sub OnResultCellDoubleClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles HistoryGrid.CellContentClick
 
     End Sub
     Private Sub OnPlanGridLoaded(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InputTextBox.TextChanged

@@ -53,7 +53,7 @@ Partial Public Class CuttingPlanForm
             RefreshTally()    ' <<<<<<<<<<<<あり   フォルダに取合データがあればデータグリッド取り込み>>>>>>>>>>>>
             ' With no saved records, the items form grid is reset so an earlier row's results are
             ' not left on screen.
-            App.Devices.MainContext.CatalogStore.ItemsForm.ResetGrid()
+            App.Devices.MainContext.CatalogStore.MaterialPlanForm.ResetGrid()
 
         End If
 
@@ -186,23 +186,28 @@ Partial Public Class CuttingPlanForm
 
     End Sub  '
 
-    Private Sub SyncSelectedRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintButton.Click
+    Private Sub SyncSelectedRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConnectButton.Click
         '2009/03/03 (サブルーチン名)printForm1_Click
 
         _copyCount = AppState.Mode01
+        ' 手配の印刷: OrderSheetForm shows this form and its companions again when it closes.
+        Me.Hide()
+        MaterialPlanForm.Hide()
+        ResultListForm.Hide()
+        OrderSheetForm.Show()
     End Sub
 
     ''' <summary>
     ''' The forms are hidden, not closed, so their contents remain when they are shown again.
     ''' </summary>
-    Private Sub ReturnToMainMenu(ByVal sender As Object, ByVal e As System.EventArgs) Handles BackButton.Click
+    Private Sub ReturnToMainMenu(ByVal sender As Object, ByVal e As System.EventArgs)
         '2008/12/24 (サブルーチン名)Button4_Click
         '----------------------------------
         Me.Hide()
-        App.Devices.MainContext.CatalogStore.ItemsForm.Hide()
-        App.Devices.MainContext.CatalogStore.ResultsForm.Hide()
+        App.Devices.MainContext.CatalogStore.MaterialPlanForm.Hide()
+        App.Devices.MainContext.CatalogStore.ResultListForm.Hide()
 
-        App.Devices.MainContext.CatalogStore.MainMenuForm.Show()
+        App.Devices.MainContext.CatalogStore.MainForm.Show()
 
     End Sub
 
@@ -222,13 +227,13 @@ Partial Public Class CuttingPlanForm
     ''' <summary>
     ''' Times the whole run with wall-clock time. Example: 12.345 seconds shows as "12.35 秒".
     ''' </summary>
-    Private Sub RunAutoBestCutting(ByVal sender As Object, ByVal e As System.EventArgs) Handles AutoBestButton.Click
+    Private Sub RunAutoBestCutting(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonOpen.Click
         '----------------------------
         Dim start, finish As Date
         Dim resulttime As TimeSpan
         '----------------------------
 
-        App.Devices.MainContext.CatalogStore.ResultsForm.ResultList.Items.Clear()
+        App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Clear()
         TextBoxFileName.Text = ""
 
         start = System.DateTime.Now      '2014/5/30+
@@ -278,10 +283,10 @@ Partial Public Class CuttingPlanForm
                 '----------------------------
         End Select
         '-----------------------------------------------
-        App.Devices.MainContext.CatalogStore.ItemsForm.ResetGrid()      '取合表示エリアのタイトル文字列を消す
+        App.Devices.MainContext.CatalogStore.MaterialPlanForm.ResetGrid()      '取合表示エリアのタイトル文字列を消す
         '2008/11/11 
 
-        App.Devices.MainContext.CatalogStore.ItemsForm.DetailList.Items.Clear()
+        App.Devices.MainContext.CatalogStore.MaterialPlanForm.DetailList.Items.Clear()
 
         AppState.Path08 = "ベストおまかせ取合い"
         '---
@@ -399,9 +404,9 @@ Partial Public Class CuttingPlanForm
 
         t01 = "No,  総合歩留  歩留基準  切断代"
 
-        App.Devices.MainContext.CatalogStore.ResultsForm.ResultList.Items.Clear()
-        App.Devices.MainContext.CatalogStore.ResultsForm.ResultList.Items.Add(t01)
-        App.Devices.MainContext.CatalogStore.ResultsForm.ResultList.Items.Add(" ")
+        App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Clear()
+        App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Add(t01)
+        App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Add(" ")
 
         Dim tyst1, tyst2, tyst3 As Decimal
         Dim f1, st1, st2, st3, t1 As String
@@ -435,7 +440,7 @@ Partial Public Class CuttingPlanForm
             f1 = lp.ToString.PadLeft(3, "0"c) & "    " & st2 & "      "
 
             t1 = f1 & st1 & " " & st3
-            App.Devices.MainContext.CatalogStore.ResultsForm.ResultList.Items.Add(t1)
+            App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Add(t1)
         Next
 
         ' The first trial after SortPlansByYield supplies the settings for the final normal
@@ -474,7 +479,7 @@ Partial Public Class CuttingPlanForm
     ''' <summary>
     ''' Sets the outer loop count for the automatic run. The run multiplies it by 5.
     ''' </summary>
-    Private Sub Select30Trials(sender As Object, e As EventArgs) Handles Trials30RadioButton.CheckedChanged
+    Private Sub Select30Trials(sender As Object, e As EventArgs) Handles RadioButtonThirtyPoints.CheckedChanged
         '----------------------------------------------------------------------------
         ' 取合い回数ラジオボタン
         '----------------------------------------------------------------------------
@@ -483,7 +488,7 @@ Partial Public Class CuttingPlanForm
 
     End Sub
 
-    Private Sub Select60Trials(sender As Object, e As EventArgs) Handles Trials60RadioButton.CheckedChanged
+    Private Sub Select60Trials(sender As Object, e As EventArgs) Handles RadioButtonSixtyPoints.CheckedChanged
         '----------------------------------------------------------------------------
         ' 取合い回数ラジオボタン
         _sortOrder = 60
@@ -491,14 +496,14 @@ Partial Public Class CuttingPlanForm
 
     End Sub
 
-    Private Sub SetZeroPointExplicit(sender As Object, e As EventArgs) Handles ZeroPointShowRadioButton.CheckedChanged
+    Private Sub SetZeroPointExplicit(sender As Object, e As EventArgs) Handles RadioButtonExplicitPoint.CheckedChanged
         '----------------------------------------------------------------------------
         ' 0ﾎﾟｲﾝﾄ明示ラジオボタン
         _printTitle = "0ﾎﾟｲﾝﾄを明示"
 
     End Sub
 
-    Private Sub SetZeroPointImplicit(sender As Object, e As EventArgs) Handles ZeroPointHideRadioButton.CheckedChanged
+    Private Sub SetZeroPointImplicit(sender As Object, e As EventArgs) Handles RadioButtonNoExplicitPoint.CheckedChanged
         '----------------------------------------------------------------------------
         ' 0ﾎﾟｲﾝﾄ明示ラジオボタン
         _printTitle = "0ﾎﾟｲﾝﾄを明示しない"

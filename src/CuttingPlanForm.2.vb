@@ -50,7 +50,12 @@ Partial Public Class CuttingPlanForm
     Friend WithEvents RadioButtonNoExplicitPoint As RadioButton
     Friend WithEvents RadioButtonExplicitPoint As RadioButton
 
-    Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+    Dim _searchText As String    ' 終了No / 終了OK
+    Dim _nameText As String
+    Dim _weight As Object
+    Dim _memoText As String
+
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
         ExitForm()
     End Sub
     ''' <summary>
@@ -67,12 +72,12 @@ Partial Public Class CuttingPlanForm
 
         ' The results window's position and height are captured only while it is visible.
         ' Otherwise Count17 to Count19 keep their loaded values and are saved unchanged.
-        If My.Forms.ResultsForm.ResultList.Visible = True Then
-            AppState.Count18 = My.Forms.ResultsForm.Top
-            AppState.Count17 = My.Forms.ResultsForm.Left
-            AppState.Count19 = My.Forms.ResultsForm.Height
+        If My.Forms.ResultListForm.ResultList.Visible = True Then
+            AppState.Count18 = My.Forms.ResultListForm.Top
+            AppState.Count17 = My.Forms.ResultListForm.Left
+            AppState.Count19 = My.Forms.ResultListForm.Height
             AppState.Text46 = "開いた状態"
-            My.Forms.ResultsForm.Hide()
+            My.Forms.ResultListForm.Hide()
         Else
             AppState.Text46 = "閉じた状態"
         End If
@@ -90,14 +95,14 @@ Partial Public Class CuttingPlanForm
         CuttingData.f10_ba_nyuryoku_kado_rnk_keisan = _nameText
         CuttingData.f10_ba_nyuryoku_loadPara = _weight
 
-        My.Forms.EditPanel.Show()
-        My.Forms.SectionListForm.Show()
-        My.Forms.MenuForm.Show()
-        My.Forms.EditPanel.InputGrid.Focus()
+        My.Forms.MainForm.Show()
+        My.Forms.MaterialMasterForm.Show()
+        My.Forms.MaterialForm.Show()
+        My.Forms.MainForm.DataGridView1.Focus()
 
         ' ItemsForm is owned by this form (set in OnLoad), so it is disposed together with it.
         Me.Dispose()
-        My.Forms.ItemsForm.Dispose()
+        My.Forms.MaterialPlanForm.Dispose()
 
     End Sub
 
@@ -124,9 +129,9 @@ Partial Public Class CuttingPlanForm
         AppState.SheetNames(7) = CStr(_quantity)
         AppState.SheetNames(8) = Top.ToString
         AppState.SheetNames(9) = Left.ToString
-        AppState.SheetNames(10) = My.Forms.ItemsForm.Top.ToString
-        AppState.SheetNames(11) = My.Forms.ItemsForm.Left.ToString
-        AppState.SheetNames(12) = My.Forms.ItemsForm.Height.ToString
+        AppState.SheetNames(10) = My.Forms.MaterialPlanForm.Top.ToString
+        AppState.SheetNames(11) = My.Forms.MaterialPlanForm.Left.ToString
+        AppState.SheetNames(12) = My.Forms.MaterialPlanForm.Height.ToString
         AppState.SheetNames(13) = AppState.Count18.ToString
         AppState.SheetNames(14) = AppState.Count17.ToString
         AppState.SheetNames(15) = AppState.Count19.ToString
@@ -158,9 +163,9 @@ Partial Public Class CuttingPlanForm
 
         LabelFunctionKey.Text = "F10" '使用画面
 
-        My.Forms.ItemsForm.Owner = Me
+        My.Forms.MaterialPlanForm.Owner = Me
 
-        My.Forms.ResultsForm.Owner = Me
+        My.Forms.ResultListForm.Owner = Me
 
         ClearResultDisplay()
 
@@ -182,7 +187,7 @@ Partial Public Class CuttingPlanForm
 
         '書名の設定
         Dim w_bf_shomeiHon As String = "F10"
-        My.Forms.Form9.bfrShomeiSet(w_bf_shomeiHon)
+        My.Forms.LogWindow.SetScreenId(w_bf_shomeiHon)
 
         Call LoadConditionFile()
 
@@ -209,10 +214,10 @@ Partial Public Class CuttingPlanForm
         ' Reopen the results window only if it was open when the screen last closed. Count17 is X,
         ' Count18 is Y.
         If AppState.Text46 = "開いた状態" Then
-            My.Forms.ResultsForm.Show()
-            My.Forms.ResultsForm.Location = New Point(AppState.Count17, AppState.Count18)
-            My.Forms.ResultsForm.Height = AppState.Count19
-            My.Forms.ResultsForm.LayoutControls()
+            My.Forms.ResultListForm.Show()
+            My.Forms.ResultListForm.Location = New Point(AppState.Count17, AppState.Count18)
+            My.Forms.ResultListForm.Height = AppState.Count19
+            My.Forms.ResultListForm.LayoutControls()
         End If
 
         ' Runs after the file is loaded, so on first use the defaults replace whatever was read.
@@ -268,19 +273,19 @@ Partial Public Class CuttingPlanForm
             AppState.Count19 = 408
 
             '結果一覧の表示及び位置設定
-            My.Forms.ResultsForm.Show()
-            My.Forms.ResultsForm.Location = New Point(AppState.Count17, AppState.Count18)
-            My.Forms.ResultsForm.Height = AppState.Count19
-            My.Forms.ResultsForm.LayoutControls()
+            My.Forms.ResultListForm.Show()
+            My.Forms.ResultListForm.Location = New Point(AppState.Count17, AppState.Count18)
+            My.Forms.ResultListForm.Height = AppState.Count19
+            My.Forms.ResultListForm.LayoutControls()
 
             AppState.Text46 = "閉じた状態"
-            My.Forms.ResultsForm.Hide()
+            My.Forms.ResultListForm.Hide()
 
             RadioButtonSixtyPoints.Checked = True
             RadioButtonExplicitPoint.Checked = True
 
             AppState.DetailText09 = Date.Now.ToString
-            My.Forms.EditPanel.bmSonota_bunruiChk()
+            My.Forms.MainForm.SaveInitData()
         End If
 
     End Sub
@@ -379,9 +384,9 @@ Partial Public Class CuttingPlanForm
         ' Any other value leaves the ItemsForm options as they are.
         Select Case AppState.Path07
             Case "最初の行を表示"
-                My.Forms.ItemsForm.btn_firstGyou.Checked = True
+                My.Forms.MaterialPlanForm.ShowFirstRowRadio.Checked = True
             Case "最後の行を表示"
-                My.Forms.ItemsForm.grv_shita.Checked = True
+                My.Forms.MaterialPlanForm.ShowLastRowRadio.Checked = True
         End Select
 
         ' Only 30 and 60 select a button. Any other stored value leaves the designer default.

@@ -184,8 +184,8 @@ Partial Public Class CuttingPlanForm
         accountType = LineInput(fileNo)     '　計上区分
         trialType = LineInput(fileNo)     '　試行区分
 
-        My.Forms.ItemsForm.InputCountLabel.Text = totalCount.ToString("####") + " 本"
-        My.Forms.ItemsForm.InputWeightLabel.Text = totalWeight.ToString("###,###") + " kg"
+        My.Forms.MaterialPlanForm.ProductCountValue.Text = totalCount.ToString("####") + " 本"
+        My.Forms.MaterialPlanForm.ProductWeightValue.Text = totalWeight.ToString("###,###") + " kg"
 
         separator = LineInput(fileNo)     '-----------------
         lineCount = LineInput(fileNo)     '　行数（改行数）
@@ -262,7 +262,7 @@ Partial Public Class CuttingPlanForm
         totalWeight = 0
         lengthText = 0
 
-        My.Forms.ItemsForm.WeightListBox.Items.Clear()
+        My.Forms.MaterialPlanForm.AuxiliaryList.Items.Clear()
 
         Dim itemNo As Object
         Dim unitWeight As Single
@@ -280,7 +280,7 @@ Partial Public Class CuttingPlanForm
             countText = CutItems(itemNo).Quantity.ToString().PadLeft(4, " "c)
             countText = countText + "本"
             lineText = indexText + " " + formattedLength + " " + countText
-            My.Forms.ItemsForm.WeightListBox.Items.Add(lineText)
+            My.Forms.MaterialPlanForm.AuxiliaryList.Items.Add(lineText)
 
             totalCount = totalCount + CutItems(itemNo).Quantity
 
@@ -290,7 +290,7 @@ Partial Public Class CuttingPlanForm
 
             ' WeightCalculator works through shared Calc fields, so each input must be set before
             ' the call that reads it, and CalcTotalWeight is read only after ComputeTotal.
-            CalcUnitWeight = Padding10
+            CuttingData.UnitWeight = Padding10
 
             Call WeightCalculator.ApplyRoundingMode()
 
@@ -305,8 +305,8 @@ Partial Public Class CuttingPlanForm
         Next
 
 
-        My.Forms.ItemsForm.ListCountLabel.Text = totalCount.ToString("####") + " 本"
-        My.Forms.ItemsForm.ListWeightLabel.Text = totalWeight.ToString("###,###") + " kg"
+        My.Forms.MaterialPlanForm.MaterialCountValue.Text = totalCount.ToString("####") + " 本"
+        My.Forms.MaterialPlanForm.MaterialWeightValue.Text = totalWeight.ToString("###,###") + " kg"
 
     End Sub
 
@@ -329,11 +329,11 @@ Partial Public Class CuttingPlanForm
         Dim cutMode As String
 
         Dim rowHeight As Integer = 19
-        Dim gridHeight As Integer = My.Forms.ItemsForm.ResultGrid.Height
+        Dim gridHeight As Integer = My.Forms.MaterialPlanForm.MaterialGrid.Height
 
         ' The grid stays hidden while cells are written so it does not repaint for each cell.
-        My.Forms.ItemsForm.ResultGrid.Enabled = False
-        My.Forms.ItemsForm.ResultGrid.Visible = False
+        My.Forms.MaterialPlanForm.MaterialGrid.Enabled = False
+        My.Forms.MaterialPlanForm.MaterialGrid.Visible = False
 
         ' PieceRows holds indexes 1 to 100, so one plan can list at most 100 link rows here.
         ReDim PieceRows(100)
@@ -341,7 +341,7 @@ Partial Public Class CuttingPlanForm
         comboText = ""
         rateText = ""
 
-        My.Forms.ItemsForm.ResultGrid.RowCount = CutRecordCount
+        My.Forms.MaterialPlanForm.MaterialGrid.RowCount = CutRecordCount
 
         For recordNo = 1 To CutRecordCount
             Dim rowIndex As Integer
@@ -352,16 +352,16 @@ Partial Public Class CuttingPlanForm
 
             rowIndex = recordNo - 1
 
-            My.Forms.ItemsForm.ResultGrid(0, rowIndex).Value() = recordNo
+            My.Forms.MaterialPlanForm.MaterialGrid(0, rowIndex).Value() = recordNo
 
             baseLength = CutRecords(recordNo).BaseLength
-            My.Forms.ItemsForm.ResultGrid(1, rowIndex).Value() = baseLength.ToString("##,##0.0")
+            My.Forms.MaterialPlanForm.MaterialGrid(1, rowIndex).Value() = baseLength.ToString("##,##0.0")
 
             stockLength = CutRecords(recordNo).StockLength
-            My.Forms.ItemsForm.ResultGrid(2, rowIndex).Value() = stockLength.ToString("##,##0.0")
+            My.Forms.MaterialPlanForm.MaterialGrid(2, rowIndex).Value() = stockLength.ToString("##,##0.0")
 
             quantity = CutRecords(recordNo).Quantity
-            My.Forms.ItemsForm.ResultGrid(3, rowIndex).Value() = quantity.ToString("#,###")
+            My.Forms.MaterialPlanForm.MaterialGrid(3, rowIndex).Value() = quantity.ToString("#,###")
 
             digits = 4
             ' Yield is used length over stock length. For example, 5400 of 6000 gives 90.0%, and
@@ -370,13 +370,13 @@ Partial Public Class CuttingPlanForm
             Call FormatOneDecimal(yieldRate, digits, rateText)
             rateCopy = rateText
 
-            My.Forms.ItemsForm.ResultGrid(4, rowIndex).Value() = yieldRate.ToString("##.0") + "%"
+            My.Forms.MaterialPlanForm.MaterialGrid(4, rowIndex).Value() = yieldRate.ToString("##.0") + "%"
 
             remainder = CutRecords(recordNo).StockLength - CutRecords(recordNo).UsedLength
-            My.Forms.ItemsForm.ResultGrid(5, rowIndex).Value() = remainder.ToString("##,##0.0")
+            My.Forms.MaterialPlanForm.MaterialGrid(5, rowIndex).Value() = remainder.ToString("##,##0.0")
 
             pieceCount = CutRecords(recordNo).PieceCount
-            My.Forms.ItemsForm.ResultGrid(6, rowIndex).Value() = pieceCount.ToString("###")
+            My.Forms.MaterialPlanForm.MaterialGrid(6, rowIndex).Value() = pieceCount.ToString("###")
 
             cutType = Trim(CutRecords(recordNo).CutType)
             ' Only "B" is shown and "New" leaves the cell blank. Any other value stops in the
@@ -385,7 +385,7 @@ Partial Public Class CuttingPlanForm
                 Case "New"
                     '
                 Case "B"
-                    My.Forms.ItemsForm.ResultGrid(7, rowIndex).Value() = cutType
+                    My.Forms.MaterialPlanForm.MaterialGrid(7, rowIndex).Value() = cutType
                 Case Else
                     Debugger.Break()
             End Select
@@ -395,7 +395,7 @@ Partial Public Class CuttingPlanForm
                 Case "自動"
                     '
                 Case "手動"
-                    My.Forms.ItemsForm.ResultGrid(8, rowIndex).Value() = cutMode
+                    My.Forms.MaterialPlanForm.MaterialGrid(8, rowIndex).Value() = cutMode
                 Case Else
                     Debugger.Break()
             End Select
@@ -424,19 +424,19 @@ Partial Public Class CuttingPlanForm
             ' The cell shows the combination and bar count, for example "{...}x3".
             cellText = "{" + comboText + "}x" + CStr(quantity)
 
-            My.Forms.ItemsForm.ResultGrid(9, rowIndex).Value() = cellText
-            My.Forms.ItemsForm.ResultGrid.Rows(rowIndex).Height = rowHeight
+            My.Forms.MaterialPlanForm.MaterialGrid(9, rowIndex).Value() = cellText
+            My.Forms.MaterialPlanForm.MaterialGrid.Rows(rowIndex).Height = rowHeight
 
         Next
 
         styleMode = 1
-        Call My.Forms.ItemsForm.ApplyGridStyle(styleMode)
+        Call My.Forms.MaterialPlanForm.ApplyGridStyle(styleMode)
 
 
-        My.Forms.ItemsForm.ResultGrid.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGoldenrodYellow
+        My.Forms.MaterialPlanForm.MaterialGrid.AlternatingRowsDefaultCellStyle.BackColor = Color.LightGoldenrodYellow
 
-        My.Forms.ItemsForm.ResultGrid.Visible = True
-        My.Forms.ItemsForm.ResultGrid.Enabled = True
+        My.Forms.MaterialPlanForm.MaterialGrid.Visible = True
+        My.Forms.MaterialPlanForm.MaterialGrid.Enabled = True
 
     End Sub
 
@@ -651,23 +651,23 @@ Partial Public Class CuttingPlanForm
     End Sub
 
     Private Sub ClearResultDisplay()
-        My.Forms.ItemsForm.InfoLabel1.Text = ""
-        My.Forms.ItemsForm.InfoLabel2.Text = ""
-        My.Forms.ItemsForm.InfoLabel3.Text = ""
+        My.Forms.MaterialPlanForm.SelectedPieceTitle.Text = ""
+        My.Forms.MaterialPlanForm.MaterialLengthText.Text = ""
+        My.Forms.MaterialPlanForm.MaterialCountText.Text = ""
 
-        My.Forms.ItemsForm.InfoLabel4.Text = ""
-        My.Forms.ItemsForm.InputCountLabel.Text = ""
-        My.Forms.ItemsForm.InputWeightLabel.Text = ""
-        My.Forms.ItemsForm.ListCountLabel.Text = ""
-        My.Forms.ItemsForm.ListWeightLabel.Text = ""
-        My.Forms.ItemsForm.InfoLabel5.Text = ""
-        My.Forms.ItemsForm.InfoLabel6.Text = ""
-        My.Forms.ItemsForm.InfoLabel7.Text = ""
+        My.Forms.MaterialPlanForm.ProductCountText.Text = ""
+        My.Forms.MaterialPlanForm.ProductCountValue.Text = ""
+        My.Forms.MaterialPlanForm.ProductWeightValue.Text = ""
+        My.Forms.MaterialPlanForm.MaterialCountValue.Text = ""
+        My.Forms.MaterialPlanForm.MaterialWeightValue.Text = ""
+        My.Forms.MaterialPlanForm.OverallYieldValue.Text = ""
+        My.Forms.MaterialPlanForm.ConvertedYieldValue.Text = ""
+        My.Forms.MaterialPlanForm.YieldText.Text = ""
 
-        My.Forms.ItemsForm.ConditionListBox.Items.Clear()
-        My.Forms.ItemsForm.WeightListBox.Items.Clear()
+        My.Forms.MaterialPlanForm.PieceList.Items.Clear()
+        My.Forms.MaterialPlanForm.AuxiliaryList.Items.Clear()
 
-        Call My.Forms.ItemsForm.ResetSummary()
+        Call My.Forms.MaterialPlanForm.ResetGrid()
 
     End Sub
 
@@ -861,8 +861,8 @@ Partial Public Class CuttingPlanForm
 
         LabelTwo.Text = Padding11
 
-        My.Forms.ItemsForm.InputCountLabel.Text = Stage.ToString("####") + " 本"
-        My.Forms.ItemsForm.InputWeightLabel.Text = Padding11.ToString("###,###") + " kg"
+        My.Forms.MaterialPlanForm.ProductCountValue.Text = Stage.ToString("####") + " 本"
+        My.Forms.MaterialPlanForm.ProductWeightValue.Text = Padding11.ToString("###,###") + " kg"
     End Sub
 
 End Class

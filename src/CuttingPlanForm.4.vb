@@ -125,7 +125,7 @@ Retry_:
     ''' index 6 stay unused.
     ''' </summary>
     Private Sub InitializeDefaultItems(ByVal sender As Object, _
-         ByVal e As System.EventArgs) Handles DefaultItemsButton.Click
+         ByVal e As System.EventArgs) Handles PrintButton.Click
         AppState.Count06 = 0
         ReDim CuttingData.Candidates(6)
         Dim sizm12 As Integer = 12000
@@ -144,7 +144,7 @@ Retry_:
 
 #Region " Private Sub 素材候補ファイル0読込み"
     Private Sub OnCandidateFile0Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles LoadCandidate0Button.Click
+                    ByVal e As System.EventArgs) Handles PreviousButton.Click
         ' Each load slot uses the same file name as the matching save slot, so slot n reads back
         ' what slot n wrote.
         _candidateFileName = "F10_素材候補0.DAT"
@@ -156,7 +156,7 @@ Retry_:
 
 #Region " Private Sub 素材候補ファイル1読込み"
     Private Sub OnCandidateFile1Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles LoadCandidate1Button.Click
+                    ByVal e As System.EventArgs) Handles RemoveButton.Click
         _candidateFileName = "F10_素材候補1.DAT"
         LoadCandidateFile()
         RefreshCandidateGrid()
@@ -166,7 +166,7 @@ Retry_:
 
 #Region " Private Sub 素材候補ファイル2読込み"
     Private Sub OnCandidateFile2Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles LoadCandidate2Button.Click
+                    ByVal e As System.EventArgs) Handles EditButton.Click
 
         _candidateFileName = "F10_素材候補2.DAT"
         LoadCandidateFile()
@@ -177,7 +177,7 @@ Retry_:
 
 #Region " Private Sub 素材候補ファイル3読込み"
     Private Sub OnCandidateFile3Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles LoadCandidate3Button.Click
+                    ByVal e As System.EventArgs) Handles DeleteButton.Click
         _candidateFileName = "F10_素材候補3.DAT"
         LoadCandidateFile()
         RefreshCandidateGrid()
@@ -186,7 +186,7 @@ Retry_:
 
 #Region " Private Sub 素材候補ファイル4読込み"
     Private Sub OnCandidateFile4Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles LoadCandidate4Button.Click
+                    ByVal e As System.EventArgs) Handles CopyButton.Click
         _candidateFileName = "F10_素材候補4.DAT"
         LoadCandidateFile()
         RefreshCandidateGrid()
@@ -195,7 +195,7 @@ Retry_:
 
 #Region " Private Sub 素材候補ファイル5読込み"
     Private Sub OnCandidateFile5Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles LoadCandidate5Button.Click
+                    ByVal e As System.EventArgs) Handles PasteButton.Click
         _candidateFileName = "F10_素材候補5.DAT"
         LoadCandidateFile()
         RefreshCandidateGrid()
@@ -205,7 +205,7 @@ Retry_:
 
 #Region " Private Sub 素材候補ファイル6読込み"
     Private Sub OnCandidateFile6Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles LoadCandidate6Button.Click
+                    ByVal e As System.EventArgs) Handles ResizeButton.Click
         _candidateFileName = "F10_素材候補6.DAT"
         LoadCandidateFile()
         RefreshCandidateGrid()
@@ -214,7 +214,7 @@ Retry_:
 
 #Region " Private Sub 素材候補ファイル7読込み"
     Private Sub OnCandidateFile7Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles LoadCandidate7Button.Click
+                    ByVal e As System.EventArgs) Handles RotateButton.Click
         _candidateFileName = "F10_素材候補7.DAT"
 
 
@@ -665,7 +665,7 @@ Retry_:
 
 #Region " 素材種類の修正入力"
     Private Sub OnEditClick(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles EditButton.Click
+                    ByVal e As System.EventArgs) Handles CloseButton.Click
         '素材候補が無いか未選択の時は案内を表示する
         If AppState.Count06 = 0 Or FilterTextBox.Text = "" Then
 
@@ -688,7 +688,7 @@ Retry_:
 
 #Region " 素材候補全クリヤー"
     Private Sub OnClearClick(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles ClearButton.Click
+                    ByVal e As System.EventArgs) Handles NextButton.Click
         FilterTextBox.BackColor = AppState.BackgroundColor '背景を白色へ
         FilterTextBox.Text = ""
         SearchTextBox.BackColor = AppState.BackgroundColor
@@ -713,7 +713,7 @@ Retry_:
     ''' sets Count06 to 3. Order is kept, so no re-sort is needed.
     ''' </summary>
     Private Sub OnDeleteClick(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles DeleteButton.Click
+                    ByVal e As System.EventArgs) Handles HelpButton.Click
         If AppState.Count06 = 0 Or FilterTextBox.Text = "" Then
 
             Dim _mssg As String
@@ -762,7 +762,7 @@ Retry_:
 
 #Region " 素材候補 書込み0"
     Private Sub OnSaveCandidateFile0Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles SaveCandidate0Button.Click
+                    ByVal e As System.EventArgs) Handles AddButton.Click
         _candidateFileName = "F10_素材候補0.DAT"
         SaveCandidateFile()
     End Sub
@@ -770,7 +770,7 @@ Retry_:
 
 #Region " 素材候補 書込み1"
     Private Sub OnSaveCandidateFile1Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles SaveCandidate1Button.Click
+                    ByVal e As System.EventArgs) Handles BrowseButton.Click
         _candidateFileName = "F10_素材候補1.DAT"
         SaveCandidateFile()
     End Sub
@@ -778,7 +778,7 @@ Retry_:
 
 #Region " 素材候補 書込み2"
     Private Sub OnSaveCandidateFile2Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles SaveCandidate2Button.Click
+                    ByVal e As System.EventArgs) Handles ApplyButton.Click
         _candidateFileName = "F10_素材候補2.DAT"
         SaveCandidateFile()
     End Sub
@@ -786,7 +786,7 @@ Retry_:
 
 #Region " 素材候補 書込み3"
     Private Sub OnSaveCandidateFile3Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles SaveCandidate3Button.Click
+                    ByVal e As System.EventArgs) Handles ResetButton.Click
         _candidateFileName = "F10_素材候補3.DAT"
         SaveCandidateFile()
     End Sub
@@ -794,7 +794,7 @@ Retry_:
 
 #Region " 素材候補 書込み4"
     Private Sub OnSaveCandidateFile4Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles SaveCandidate4Button.Click
+                    ByVal e As System.EventArgs) Handles UndoButton.Click
         _candidateFileName = "F10_素材候補4.DAT"
         SaveCandidateFile()
     End Sub
@@ -802,7 +802,7 @@ Retry_:
 
 #Region " 素材候補 書込み5"
     Private Sub OnSaveCandidateFile5Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles SaveCandidate5Button.Click
+                    ByVal e As System.EventArgs) Handles RedoButton.Click
         _candidateFileName = "F10_素材候補5.DAT"
         SaveCandidateFile()
     End Sub
@@ -810,7 +810,7 @@ Retry_:
 
 #Region " 素材候補 書込み6"
     Private Sub OnSaveCandidateFile6Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles SaveCandidate6Button.Click
+                    ByVal e As System.EventArgs) Handles ZoomOutButton.Click
         _candidateFileName = "F10_素材候補6.DAT"
         SaveCandidateFile()
     End Sub
@@ -818,7 +818,7 @@ Retry_:
 
 #Region " 素材候補 書込み7"
     Private Sub OnSaveCandidateFile7Click(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles SaveCandidate7Button.Click
+                    ByVal e As System.EventArgs) Handles ZoomInButton.Click
         _candidateFileName = "F10_素材候補7.DAT"
         SaveCandidateFile()
     End Sub
@@ -969,7 +969,7 @@ Retry_:
 
 #Region " 並び順の選択"
     Private Sub OnSortByPartSizeMaterialClick(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles PartSizeMaterialRadio.CheckedChanged
+                    ByVal e As System.EventArgs) Handles OptionThreeRadio.CheckedChanged
         AppState.Text07 = "部材・ｻｲｽﾞ・材質"
         ' A sample showing the chosen key order, member + size + material.
         AppState.Text08 = "H+500+SS400"
@@ -977,14 +977,14 @@ Retry_:
     End Sub
 
     Private Sub OnSortByMaterialPartSizeClick(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles MaterialPartSizeRadio.CheckedChanged
+                    ByVal e As System.EventArgs) Handles OptionTwoRadio.CheckedChanged
         AppState.Text07 = "材質・部材・ｻｲｽﾞ"
         AppState.Text08 = "SS400+H+500"
         BuildGroups()
     End Sub
 
     Private Sub OnSortByPartMaterialSizeClick(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles PartMaterialSizeRadio.CheckedChanged
+                    ByVal e As System.EventArgs) Handles OptionOneRadio.CheckedChanged
         AppState.Text07 = "部材・材質・ｻｲｽﾞ"
         AppState.Text08 = "H+SS400+500"
         BuildGroups()
@@ -993,12 +993,12 @@ Retry_:
 
 #Region " 大小の並び順の選択"
     Private Sub OnSortDescendingClick(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles DescendingRadio.CheckedChanged
+                    ByVal e As System.EventArgs) Handles FilterTwoRadio.CheckedChanged
         AppState.Text09 = "大きい順"
         BuildGroups()
     End Sub
     Private Sub OnSortAscendingClick(ByVal sender As Object, _
-                    ByVal e As System.EventArgs) Handles AscendingRadio.CheckedChanged
+                    ByVal e As System.EventArgs) Handles FilterOneRadio.CheckedChanged
         AppState.Text09 = "小さい順"
         BuildGroups()
     End Sub

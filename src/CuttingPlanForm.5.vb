@@ -221,7 +221,7 @@ Partial Public Class CuttingPlanForm
     End Sub
 
 
-    Private Sub OnPrintClick2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmhinsatu.Click
+    Private Sub OnPrintClick2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ShowButton.Click
 
         AppState.Text10 = "印刷"
 
@@ -229,7 +229,7 @@ Partial Public Class CuttingPlanForm
 
     End Sub
 
-    Private Sub OnPrintPreviewClick2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmhinsatupure.Click
+    Private Sub OnPrintPreviewClick2(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ButtonSearch.Click
 
         AppState.Text10 = "印刷ﾌﾟﾚﾋﾞｭｰ"
 
@@ -266,7 +266,7 @@ Partial Public Class CuttingPlanForm
             Case "印刷"
                 ReportDocument.Print() '印刷命令
             Case "印刷ﾌﾟﾚﾋﾞｭｰ"
-                My.Forms.PrintPreviewForm.PrintPreviewControl1.Document = ReportDocument
+                My.Forms.PrintPreviewForm.PreviewControl.Document = ReportDocument
 
                 AppState.Text45 = "Form10"
                 My.Forms.PrintPreviewForm.Show()
@@ -696,8 +696,8 @@ Partial Public Class CuttingPlanForm
         ImportButton.Visible = True
         Mes = "No,  総合歩留  歩留基準  切断代"
         ' The results list is cleared and given its header line only after nesting returns.
-        My.Forms.ResultsForm.ResultList.Items.Clear()
-        My.Forms.ResultsForm.ResultList.Items.Add(Mes)
-        My.Forms.ResultsForm.ResultList.Items.Add(" ")
+        My.Forms.ResultListForm.ResultList.Items.Clear()
+        My.Forms.ResultListForm.ResultList.Items.Add(Mes)
+        My.Forms.ResultListForm.ResultList.Items.Add(" ")
     End Sub
 End Class

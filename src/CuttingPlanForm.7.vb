@@ -9,23 +9,23 @@ Partial Public Class CuttingPlanForm
     ''' </summary>
     Private Sub FillDetailGrid()
 
-        My.Forms.ItemsForm.Text = "材料計画・詳細確認ﾌｫｰﾑ" & "     　　　　  " & Me._currentCode & " ( " & Me._codeText & " )"
+        My.Forms.MaterialPlanForm.Text = "材料計画・詳細確認ﾌｫｰﾑ" & "     　　　　  " & Me._currentCode & " ( " & Me._codeText & " )"
 
         Dim rowHeight As Integer = 19
-        Dim gridHeight As Integer = My.Forms.ItemsForm.DetailGrid.Height
+        Dim gridHeight As Integer = My.Forms.MaterialPlanForm.MaterialGrid.Height
 
         Dim rowIndex As Integer
 
         ' The grid stays hidden while rows are rebuilt and cells filled, and is shown again
         ' once filling and scrolling are done.
-        My.Forms.ItemsForm.DetailGrid.Visible = False
+        My.Forms.MaterialPlanForm.MaterialGrid.Visible = False
         ' Grid rows are 0-based and plan lines are 1-based, so line n goes to row n - 1.
-        My.Forms.ItemsForm.DetailGrid.RowCount = CuttingData.LastLineIndex
-        For lineNo As Integer = 1 To My.Forms.ItemsForm.DetailGrid.RowCount
+        My.Forms.MaterialPlanForm.MaterialGrid.RowCount = CuttingData.LastLineIndex
+        For lineNo As Integer = 1 To My.Forms.MaterialPlanForm.MaterialGrid.RowCount
             rowIndex = lineNo - 1
-            My.Forms.ItemsForm.DetailGrid.Rows(rowIndex).Height = rowHeight
+            My.Forms.MaterialPlanForm.MaterialGrid.Rows(rowIndex).Height = rowHeight
             For columnIndex As Integer = 0 To 11
-                My.Forms.ItemsForm.DetailGrid.Item(columnIndex, rowIndex).Value = ""
+                My.Forms.MaterialPlanForm.MaterialGrid.Item(columnIndex, rowIndex).Value = ""
             Next
         Next
 
@@ -70,16 +70,16 @@ Partial Public Class CuttingPlanForm
 
         For lineNo As Integer = 1 To CuttingData.LastLineIndex
             rowIndex = lineNo - 1
-            My.Forms.ItemsForm.DetailGrid.Item(0, rowIndex).Value = lineNo
+            My.Forms.MaterialPlanForm.MaterialGrid.Item(0, rowIndex).Value = lineNo
 
             requiredLength = CuttingData.Lines(lineNo).RequiredLength
-            My.Forms.ItemsForm.DetailGrid.Item(1, rowIndex).Value = requiredLength.ToString("##,##0.0")
+            My.Forms.MaterialPlanForm.MaterialGrid.Item(1, rowIndex).Value = requiredLength.ToString("##,##0.0")
 
             materialLength = CuttingData.Lines(lineNo).MaterialLength
-            My.Forms.ItemsForm.DetailGrid.Item(2, rowIndex).Value = materialLength.ToString("##,##0.0")
+            My.Forms.MaterialPlanForm.MaterialGrid.Item(2, rowIndex).Value = materialLength.ToString("##,##0.0")
 
             quantity = CuttingData.Lines(lineNo).Quantity
-            My.Forms.ItemsForm.DetailGrid.Item(3, rowIndex).Value = quantity.ToString("#,###")
+            My.Forms.MaterialPlanForm.MaterialGrid.Item(3, rowIndex).Value = quantity.ToString("#,###")
 
             width = 4
             ' Yield of the stock length, e.g. 5400 used of 6000 gives 90.0%.
@@ -88,22 +88,22 @@ Partial Public Class CuttingPlanForm
 
             percentText = formattedText
 
-            My.Forms.ItemsForm.DetailGrid.Item(4, rowIndex).Value = ratio.ToString("##.0") & "%"
+            My.Forms.MaterialPlanForm.MaterialGrid.Item(4, rowIndex).Value = ratio.ToString("##.0") & "%"
 
 
             ' Leftover per stock length, e.g. 6000 - 5400 = 600.0.
             remainder = CuttingData.Lines(lineNo).MaterialLength - CuttingData.Lines(lineNo).UsedLength
-            My.Forms.ItemsForm.DetailGrid.Item(5, rowIndex).Value = remainder.ToString("##,##0.0")
+            My.Forms.MaterialPlanForm.MaterialGrid.Item(5, rowIndex).Value = remainder.ToString("##,##0.0")
 
             cutCount = CuttingData.Lines(lineNo).CutCount
-            My.Forms.ItemsForm.DetailGrid.Item(6, rowIndex).Value = cutCount.ToString("###")
+            My.Forms.MaterialPlanForm.MaterialGrid.Item(6, rowIndex).Value = cutCount.ToString("###")
 
             ' Only "New" and "B" are expected; "New" leaves column 7 blank.
             status = Trim(CuttingData.Lines(lineNo).Status)
             Select Case status
                 Case "New"
                 Case "B"
-                    My.Forms.ItemsForm.DetailGrid.Item(7, rowIndex).Value = status
+                    My.Forms.MaterialPlanForm.MaterialGrid.Item(7, rowIndex).Value = status
                 Case Else
                     Stop
             End Select
@@ -114,7 +114,7 @@ Partial Public Class CuttingPlanForm
             Select Case methodText
                 Case "自動"
                 Case "手動", "混合"
-                    My.Forms.ItemsForm.DetailGrid.Item(8, rowIndex).Value = methodText
+                    My.Forms.MaterialPlanForm.MaterialGrid.Item(8, rowIndex).Value = methodText
                 Case Else
                     Stop
             End Select
@@ -141,7 +141,7 @@ Partial Public Class CuttingPlanForm
             quantity = CuttingData.Lines(lineNo).Quantity.ToString
             ' Example: quantity 3 gives "{" & combination & "}x3".
             cellText = "{" & combinationText & "}x" & quantity
-            My.Forms.ItemsForm.DetailGrid.Item(9, rowIndex).Value = cellText
+            My.Forms.MaterialPlanForm.MaterialGrid.Item(9, rowIndex).Value = cellText
 
 
             ' Quantities are totalled per material length using exact Single equality.
@@ -178,13 +178,13 @@ Partial Public Class CuttingPlanForm
             zeroPoint = CuttingData.Lines(lineNo).ZeroPoint
             Select Case zeroPoint
                 Case 0
-                    My.Forms.ItemsForm.DetailGrid.Item(10, rowIndex).Value = zeroPoint
+                    My.Forms.MaterialPlanForm.MaterialGrid.Item(10, rowIndex).Value = zeroPoint
             End Select
 
             markFlag = CuttingData.Lines(lineNo).MarkFlag
             Select Case markFlag
                 Case 5
-                    My.Forms.ItemsForm.DetailGrid.Item(11, rowIndex).Value = "M"
+                    My.Forms.MaterialPlanForm.MaterialGrid.Item(11, rowIndex).Value = "M"
             End Select
 
 
@@ -199,19 +199,19 @@ Partial Public Class CuttingPlanForm
             End If
         Next
 
-        Dim scrollIndex As Single = My.Forms.ItemsForm.DetailGrid.FirstDisplayedScrollingRowIndex
+        Dim scrollIndex As Single = My.Forms.MaterialPlanForm.MaterialGrid.FirstDisplayedScrollingRowIndex
         ' Any other Path07 value leaves the scroll position unchanged.
         Select Case AppState.Path07
             Case "最初の行を表示"
-                My.Forms.ItemsForm.DetailGrid.FirstDisplayedScrollingRowIndex = 0
+                My.Forms.MaterialPlanForm.MaterialGrid.FirstDisplayedScrollingRowIndex = 0
 
             Case "最後の行を表示"
-                My.Forms.ItemsForm.DetailGrid.FirstDisplayedScrollingRowIndex = CuttingData.LastLineIndex - 1
+                My.Forms.MaterialPlanForm.MaterialGrid.FirstDisplayedScrollingRowIndex = CuttingData.LastLineIndex - 1
 
         End Select
 
-        My.Forms.ItemsForm.DetailGrid.AlternatingRowsDefaultCellStyle.BackColor = System.Drawing.Color.LightGoldenrodYellow
-        My.Forms.ItemsForm.DetailGrid.Visible = True
+        My.Forms.MaterialPlanForm.MaterialGrid.AlternatingRowsDefaultCellStyle.BackColor = System.Drawing.Color.LightGoldenrodYellow
+        My.Forms.MaterialPlanForm.MaterialGrid.Visible = True
 
         ' Trims the array to the filled entries so its upper bound equals CutItemCount before
         ' sorting.
@@ -222,7 +222,7 @@ Partial Public Class CuttingPlanForm
 
         Dim totalRate As Single
 
-        My.Forms.ItemsForm.MaterialList.Items.Clear()
+        My.Forms.MaterialPlanForm.AuxiliaryList.Items.Clear()
 
         Dim totalCount As Integer = 0
         Dim totalWeight As Single = 0
@@ -248,7 +248,7 @@ Partial Public Class CuttingPlanForm
 
             listLine = indexText & " " & lengthText & " " & countText
 
-            My.Forms.ItemsForm.MaterialList.Items.Add(listLine)
+            My.Forms.MaterialPlanForm.AuxiliaryList.Items.Add(listLine)
 
             totalCount = totalCount + CuttingData.CutItems(itemNo).Quantity
 
@@ -265,8 +265,8 @@ Partial Public Class CuttingPlanForm
         CuttingData.WorkValue = savedValue
 
 
-        My.Forms.ItemsForm.CountLabel.Text = totalCount.ToString("####") & " 本"
-        My.Forms.ItemsForm.WeightLabel.Text = totalWeight.ToString("###,###") & " kg"
+        My.Forms.MaterialPlanForm.MaterialCountValue.Text = totalCount.ToString("####") & " 本"
+        My.Forms.MaterialPlanForm.MaterialWeightValue.Text = totalWeight.ToString("###,###") & " kg"
 
         AppState.CurrentProjectName = AppState.CurrentProjectName
 
@@ -283,8 +283,8 @@ Partial Public Class CuttingPlanForm
 
         Dim totalText As String = "総合 " & totalRate.ToString("###.0") & " %"
 
-        My.Forms.ItemsForm.TotalRateLabel.BackColor = System.Drawing.Color.Yellow
-        My.Forms.ItemsForm.TotalRateLabel.Text = totalText
+        My.Forms.MaterialPlanForm.OverallYieldValue.BackColor = System.Drawing.Color.Yellow
+        My.Forms.MaterialPlanForm.OverallYieldValue.Text = totalText
 
         TimeLabel.BackColor = System.Drawing.Color.Yellow
         TimeLabel.Text = totalText
@@ -302,8 +302,8 @@ Partial Public Class CuttingPlanForm
 
         Dim convertedText As String = "換算 " & AppState.Padding21.ToString("###.0") & " %"
 
-        My.Forms.ItemsForm.ConvertedRateLabel.BackColor = System.Drawing.Color.SkyBlue
-        My.Forms.ItemsForm.ConvertedRateLabel.Text = convertedText
+        My.Forms.MaterialPlanForm.ConvertedYieldValue.BackColor = System.Drawing.Color.SkyBlue
+        My.Forms.MaterialPlanForm.ConvertedYieldValue.Text = convertedText
 
         TotalLabel.BackColor = System.Drawing.Color.SkyBlue
         TotalLabel.Text = convertedText
@@ -319,7 +319,7 @@ Partial Public Class CuttingPlanForm
             Case "最後の行を表示"
                 selectRowNo = CuttingData.LastLineIndex
         End Select
-        My.Forms.ItemsForm.SelectRow(selectRowNo)
+        My.Forms.MaterialPlanForm.SelectRow(selectRowNo)
 
     End Sub
 

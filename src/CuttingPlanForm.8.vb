@@ -457,8 +457,8 @@ Partial Public Class CuttingPlanForm
         Loop
     End Sub
 
-    Private Sub OnAutoArrangeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AutoArrangeButton.Click
-        My.Forms.ResultsForm.ResultListBox.Items.Clear()
+    Private Sub OnAutoArrangeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SyncButton.Click
+        My.Forms.ResultListForm.ResultList.Items.Clear()
         TextBoxFileName.Text = ""
         Dim elapsed As New TimeSpan
         Dim startTime As DateTime = DateTime.Now
@@ -504,8 +504,8 @@ Partial Public Class CuttingPlanForm
                 progressCtl = LoadProgressBar
                 msgCtl = MessageLabel
             Case "複合取合"
-                progressCtl = My.Forms.CompositeCuttingForm.CompositeProgressBar
-                msgCtl = My.Forms.CompositeCuttingForm.CompositeStatusLabel
+                progressCtl = My.Forms.CuttingForm.LoadProgress
+                msgCtl = My.Forms.CuttingForm.DueLabel
         End Select
 
         status = ""
@@ -521,9 +521,9 @@ Partial Public Class CuttingPlanForm
                 Exit Sub
         End Select
 
-        My.Forms.ItemsForm.ResetList()
+        My.Forms.MaterialPlanForm.ResetGrid()
 
-        My.Forms.ItemsForm.ItemListBox.Items.Clear()
+        My.Forms.MaterialPlanForm.DetailList.Items.Clear()
 
         savedStd = AppState.Padding18
         cutAllowance = AppState.Padding17
@@ -590,9 +590,9 @@ Partial Public Class CuttingPlanForm
         SortPlansByYield(planCount)
 
         rowText = "No,  総合歩留  歩留基準  切断代"
-        My.Forms.ResultsForm.ResultListBox.Items.Clear()
-        My.Forms.ResultsForm.ResultListBox.Items.Add(rowText)
-        My.Forms.ResultsForm.ResultListBox.Items.Add(" ")
+        My.Forms.ResultListForm.ResultList.Items.Clear()
+        My.Forms.ResultListForm.ResultList.Items.Add(rowText)
+        My.Forms.ResultListForm.ResultList.Items.Add(" ")
         For ija = 1 To AppState.Count03
 
             ' Values without a decimal point get ".0" so every column shows one decimal, e.g. 88
@@ -621,7 +621,7 @@ Partial Public Class CuttingPlanForm
             ' The row number is padded to three digits, e.g. 001.
             rowText = ija.ToString.PadLeft(3, "0"c) & "    " & ije & "      "
             rowText = rowText & ijg & "      " & ijc
-            My.Forms.ResultsForm.ResultListBox.Items.Add(rowText)
+            My.Forms.ResultListForm.ResultList.Items.Add(rowText)
         Next ija
 
         '一般取り合い結果での収束
@@ -691,8 +691,8 @@ Partial Public Class CuttingPlanForm
         Loop
     End Sub
 
-    Private Sub OnSingleTenArrangeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SingleTenArrangeButton.Click
-        My.Forms.ResultsForm.ResultListBox.Items.Clear()
+    Private Sub OnSingleTenArrangeClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonOk.Click
+        My.Forms.ResultListForm.ResultList.Items.Clear()
         TextBoxFileName.Text = ""
         Dim elapsed As New TimeSpan
         Dim startTime As DateTime = DateTime.Now

@@ -21,8 +21,8 @@ Partial Public Class CuttingPlanForm
 
         Dim savedCycle As Single = CuttingData.CycleLength  'サイクル数保存
 
-        Call ItemsForm.ResetGrid()
-        ItemsForm.DetailList.Items.Clear()
+        Call MaterialPlanForm.ResetGrid()
+        MaterialPlanForm.DetailList.Items.Clear()
 
         Dim firstLen As Single = CuttingData.Products(1).Length
         Dim tmp, stcale, encaler, lenstart As Single
@@ -164,7 +164,7 @@ Partial Public Class CuttingPlanForm
         '表１作成
         Dim kyw As String
         kyw = "No,  歩留  切断代  素材長さ"
-        With ResultsForm.ResultList
+        With ResultListForm.ResultList
             .Items.Clear()
             .Items.Add(kyw)
             .Items.Add(" ")
@@ -196,7 +196,7 @@ Partial Public Class CuttingPlanForm
                     kyw = kyw & wdc
             End Select
 
-            ResultsForm.ResultList.Items.Add(kyw)
+            ResultListForm.ResultList.Items.Add(kyw)
         Next
 
         ' PlanResults(1) holds the best yield after the sort. Its length and allowance are applied
@@ -284,7 +284,7 @@ Partial Public Class CuttingPlanForm
     End Sub
 
 
-    Private Sub OnSelectAllClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles SelectAllButton.Click
+    Private Sub OnSelectAllClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
 
         ' Product n sits on grid row n-1. Column 5 holds the "○" mark the other routines test.
         For gsp As Integer = 1 To CuttingData.ProductCount Step 1
@@ -305,14 +305,14 @@ Partial Public Class CuttingPlanForm
             Call ResetTallyGrid()
         End If
 
-        Call ItemsForm.ResetGrid()
+        Call MaterialPlanForm.ResetGrid()
 
         _statusText = "非表示"
 
 
     End Sub
 
-    Private Sub OnClearAllClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearAllButton.Click
+    Private Sub OnClearAllClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearButton.Click
 
         Call ClearAllMarks()
 
@@ -336,7 +336,7 @@ Partial Public Class CuttingPlanForm
             Call ResetTallyGrid()
         End If
 
-        Call ItemsForm.ResetGrid()
+        Call MaterialPlanForm.ResetGrid()
 
         _statusText = "非表示"
 
@@ -413,7 +413,7 @@ Pnt2:
 
     End Sub
 
-    Private Sub OnStartCombinedCutClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles StartCombinedCutButton.Click
+    Private Sub OnStartCombinedCutClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
         ' Count09 is copied before any check, so it changes even when the click is refused below.
         AppState.Count09 = AppState.Count05
 
@@ -455,24 +455,24 @@ Pnt2:
         End Select
 
 
-        ItemsForm.MaterialGrid.RowCount = 1
+        MaterialPlanForm.MaterialGrid.RowCount = 1
 
-        For y As Integer = 1 To ItemsForm.MaterialGrid.RowCount Step 1
+        For y As Integer = 1 To MaterialPlanForm.MaterialGrid.RowCount Step 1
 
-            ItemsForm.MaterialGrid.Rows(y - 1).Height = 19
+            MaterialPlanForm.MaterialGrid.Rows(y - 1).Height = 19
             For x As Integer = 0 To 11
-                ItemsForm.MaterialGrid.Item(x, y - 1).Value = ""
+                MaterialPlanForm.MaterialGrid.Item(x, y - 1).Value = ""
             Next
 
         Next
-        ItemsForm.MaterialGrid.ClearSelection()
+        MaterialPlanForm.MaterialGrid.ClearSelection()
 
         _statusText = "非表示"
 
         Me.Hide()
-        ItemsForm.Hide()
-        ResultsForm.Hide()
-        CombinedCutForm.Show()
+        MaterialPlanForm.Hide()
+        ResultListForm.Hide()
+        CuttingForm.Show()
 
     End Sub
 
@@ -621,7 +621,7 @@ Pnt2:
 
     End Sub
 
-    Private Sub OnOpenPrintViewClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintViewButton.Click
+    Private Sub OnOpenPrintViewClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles RunButton.Click
         Dim otno As String
         Dim toskb As String
 
@@ -645,41 +645,41 @@ Pnt2:
 
         AppState.Text19 = Trim(CuttingData.ProductList(AppState.Mode01).DrawingName)
         Me.Hide()
-        ItemsForm.Hide()
-        ResultsForm.Hide()
+        MaterialPlanForm.Hide()
+        ResultListForm.Hide()
         AppState.Text15 = "未完了"
 
         AppState.Text16 = "Form10"
 
-        MainForm2.Show()
+        ReportForm.Show()
 
     End Sub
 
-    Private Sub OnSlot1Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Slot1Button.Click
+    Private Sub OnSlot1Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonDelete.Click
         _pageNumber = 1
 
         Call LoadSlotIntoFields()
 
     End Sub
-    Private Sub OnSlot2Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Slot2Button.Click
+    Private Sub OnSlot2Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRefresh.Click
         _pageNumber = 2
 
         Call LoadSlotIntoFields()
 
     End Sub
-    Private Sub OnSlot3Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Slot3Button.Click
+    Private Sub OnSlot3Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonHelp.Click
         _pageNumber = 3
 
         Call LoadSlotIntoFields()
 
     End Sub
-    Private Sub OnSlot4Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Slot4Button.Click
+    Private Sub OnSlot4Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRemove.Click
         _pageNumber = 4
 
         Call LoadSlotIntoFields()
 
     End Sub
-    Private Sub OnSlot5Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Slot5Button.Click
+    Private Sub OnSlot5Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNext.Click
         _pageNumber = 5
 
         Call LoadSlotIntoFields()
@@ -714,31 +714,31 @@ Pnt2:
 
     End Sub
 
-    Private Sub OnSaveSlot1Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSlot1Button.Click
+    Private Sub OnSaveSlot1Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonEdit.Click
         _pageNumber = 1
 
         Call SaveFieldsToSlot()
 
     End Sub
-    Private Sub OnSaveSlot2Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSlot2Button.Click
+    Private Sub OnSaveSlot2Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUnitSelect.Click
         _pageNumber = 2
 
         Call SaveFieldsToSlot()
 
     End Sub
-    Private Sub OnSaveSlot3Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSlot3Button.Click
+    Private Sub OnSaveSlot3Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonApply.Click
         _pageNumber = 3
 
         Call SaveFieldsToSlot()
 
     End Sub
-    Private Sub OnSaveSlot4Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSlot4Button.Click
+    Private Sub OnSaveSlot4Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonAdd.Click
         _pageNumber = 4
 
         Call SaveFieldsToSlot()
 
     End Sub
-    Private Sub OnSaveSlot5Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSlot5Button.Click
+    Private Sub OnSaveSlot5Clicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrevious.Click
         _pageNumber = 5
 
         Call SaveFieldsToSlot()
@@ -893,7 +893,7 @@ Pnt2:
 
     End Sub
 
-    Private Sub ShowAltClickHint(ByVal sender As Object, ByVal e As System.EventArgs) Handles HintGrid.Click
+    Private Sub ShowAltClickHint(ByVal sender As Object, ByVal e As System.EventArgs) Handles DetailGrid.Click
 
         Dim kyw As String = ""
 
@@ -908,6 +908,11 @@ Pnt2:
         MsgBox(kyw, , "7741_部材ｻｲｽﾞ欄をｸﾘｯｸ")
 
     End Sub
+    Private Sub OnShowClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonStart.Click
+        ' 表示: the print check (OnOpenPrintViewClicked) asks for this button to show a product again.
+        FindNextMarkedRow()
+    End Sub
+
     ''' <summary>
     ''' This looks from Mode01 itself onward for a row marked "○" whose file number is 1 or more,
     ''' and loads that product's cutting files.

@@ -776,15 +776,15 @@ Partial Public Class CuttingPlanForm
         ' The format "###.0" keeps one decimal but drops a leading zero, so 87.46 shows "87.5"
         ' and 0.4 shows ".4".
         totalText = "総合" & " " & AppState.Padding20.ToString("###.0") & " %"
-        My.Forms.ItemsForm.TotalRateLabel.BackColor = Color.Yellow
-        My.Forms.ItemsForm.TotalRateLabel.Text = totalText
+        My.Forms.MaterialPlanForm.OverallYieldValue.BackColor = Color.Yellow
+        My.Forms.MaterialPlanForm.OverallYieldValue.Text = totalText
 
         TimeLabel.BackColor = Color.Yellow
         TimeLabel.Text = totalText
 
         convertedText = "換算" & " " & AppState.Padding21.ToString("###.0") & " %"
-        My.Forms.ItemsForm.ConvertedRateLabel.BackColor = Color.SkyBlue
-        My.Forms.ItemsForm.ConvertedRateLabel.Text = convertedText
+        My.Forms.MaterialPlanForm.ConvertedYieldValue.BackColor = Color.SkyBlue
+        My.Forms.MaterialPlanForm.ConvertedYieldValue.Text = convertedText
 
         TotalLabel.BackColor = Color.SkyBlue
         TotalLabel.Text = convertedText

@@ -59,12 +59,12 @@ Module DataConverter
             '＜読み込まれたファイルのバージョンが旧バージョン＞
             Case "旧ﾊﾞｰｼﾞｮﾝ"
                 '未使用のフィールドの非表示
-                App.Devices.MainContext.CatalogStore.EditPanel.Hide()
-                App.Devices.MainContext.CatalogStore.SectionListForm.Hide()
-                App.Devices.MainContext.CatalogStore.SubPanel.Hide()
+                App.Devices.MainContext.CatalogStore.MainForm.Hide()
+                App.Devices.MainContext.CatalogStore.MaterialMasterForm.Hide()
+                App.Devices.MainContext.CatalogStore.MaterialForm.Hide()
 
                 '使用することになったフィールドの表示
-                App.Devices.MainContext.CatalogStore.ProjectCodePanel.Show()
+                App.Devices.MainContext.CatalogStore.MemberConversionForm.Show()
 
         End Select
 
@@ -165,8 +165,8 @@ Module DataConverter
         Loop
         FileClose(fileNo)
 
-        App.Devices.MainContext.CatalogStore.EditPanel.DesignerTextBox.Text = AppState.Designer
-        App.Devices.MainContext.CatalogStore.EditPanel.CheckerTextBox.Text = AppState.Checker
+        App.Devices.MainContext.CatalogStore.MainForm.Label2.Text = AppState.Designer
+        App.Devices.MainContext.CatalogStore.MainForm.Label3.Text = AppState.Checker
 
     End Sub
 
@@ -217,8 +217,8 @@ Module DataConverter
         Loop
         FileClose(fileNo)
 
-        App.Devices.MainContext.CatalogStore.EditPanel.DesignerTextBox.Text = AppState.Designer
-        App.Devices.MainContext.CatalogStore.EditPanel.CheckerTextBox.Text = AppState.Checker
+        App.Devices.MainContext.CatalogStore.MainForm.Label2.Text = AppState.Designer
+        App.Devices.MainContext.CatalogStore.MainForm.Label3.Text = AppState.Checker
 
     End Sub
 

@@ -40,9 +40,9 @@ Public Class DataCopyForm
         Me.Dispose()
 
         '他の画面を表示する
-        My.Forms.EditPanel.Show()
-        My.Forms.SectionListForm.Show()
-        My.Forms.Form3.Show()
+        My.Forms.MainForm.Show()
+        My.Forms.MaterialMasterForm.Show()
+        My.Forms.MaterialForm.Show()
 
     End Sub
 
@@ -217,10 +217,10 @@ Public Class DataCopyForm
 
 
         ' The open screens are refreshed only after every copy has finished.
-        My.Forms.EditPanel.hwiSB80()
+        My.Forms.MainForm.LoadMaterialMaster()
         CuttingData.ceiWS10kaisi = 1
-        My.Forms.SectionListForm.hwiSB08()
-        My.Forms.EditPanel.hwiSB50()
+        My.Forms.MaterialMasterForm.LoadGroupMaterials()
+        My.Forms.MainForm.LoadMaterials()
 
 
         Call Beep()

@@ -32,10 +32,10 @@ Public Class DataFolderForm
         Call F9_M360_SET_TEST_DATA_FOLDER_EXIT()
 
         Me.Close()
-        EditPanel.Show()
-        SectionListForm.Show()
-        Form04.Show()
-        EditPanel.TextBox1.Focus()
+        MainForm.Show()
+        MaterialMasterForm.Show()
+        MaterialForm.Show()
+        MainForm.TextBox1.Focus()
 
     End Sub
 
@@ -99,7 +99,7 @@ Public Class DataFolderForm
             AppState.DetailText08 = Date.Now.ToString
 
             'F02_手配           変更
-            Call EditPanel.M005_SAKUSEI_SUB()
+            Call MainForm.SaveInitData()
         End If
 
     End Sub
@@ -1007,12 +1007,12 @@ Public Class DataFolderForm
             ' Option06 is the full path of the chosen ".mei" file, and Option07 is its name
             ' without extension.
             AppState.Option06 = AppState.ReportFolder & "\" & AppState.Option07 & ".mei"
-            EditPanel.T2_cmb.Text = AppState.Option07
+            MainForm.Label5.Text = AppState.Option07
             AppState.DrawingNumber = "新規"
 
 
             bbbokan = "ＯＫ"
-            Call EditPanel.F02_T0_OVERWRITE(bbbokan)
+            Call MainForm.HandleImportResult(bbbokan)
 
             Call F9_syuuryou()
         End If

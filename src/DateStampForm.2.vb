@@ -34,7 +34,7 @@ Partial Public Class DateStampForm
     Private _coatingType As String
     Private _printSwitchB As String
 
-    Private Sub OnExitButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click
+    Private Sub OnExitButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
 
         '==================
         'o F21_EXIT
@@ -53,7 +53,7 @@ Partial Public Class DateStampForm
         AppState.PageCount = 0
         '
         ' データ入力モード
-        My.Forms.EditPanel.StatusLabel.Text = ""
+        My.Forms.MainForm.StatusLabel.Text = ""
         CuttingData.CurrentTitle = Nothing
         '
         ''==================
@@ -67,10 +67,10 @@ Partial Public Class DateStampForm
         ''==================
         '' Form移動Show
         ''==================
-        My.Forms.EditPanel.Show()
-        My.Forms.SectionListForm.Show()
-        My.Forms.OverviewForm.Show()
-        My.Forms.EditPanel.MenuList.Focus()
+        My.Forms.MainForm.Show()
+        My.Forms.MaterialMasterForm.Show()
+        My.Forms.MaterialForm.Show()
+        My.Forms.MainForm.MenuList.Focus()
         Me.Close()
         Me.Dispose()
 
@@ -202,7 +202,7 @@ Partial Public Class DateStampForm
             AppState.DetailText18 = DateAndTime.Now.ToString
 
             ' ﾃﾞｰﾀﾌｧｲﾙ書き込み
-            My.Forms.EditPanel.SaveDataFile()
+            My.Forms.MainForm.SaveInitData()
         End If
 
         AppState.CurrentProjectName = AppState.CurrentProjectName
@@ -453,7 +453,7 @@ Partial Public Class DateStampForm
 
     End Sub
 
-    Private Sub OnAddTitle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddTitleButton.Click
+    Private Sub OnAddTitle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearSelectionButton.Click
         'ﾃﾞｰﾀ追加
 
         ' メッセージ初期化
@@ -520,7 +520,7 @@ Partial Public Class DateStampForm
         byteLength = byteCount.ToString
         stampLine = stampLine & New String(" "c, 44 - byteLength)
         '
-        Dim filePath As String = AppState.MemoFolder & "\F21_総合管理_ﾀｲﾄﾙQQ.DAT"
+        Dim filePath As String = AppState.MemoFolder & "\F21_総合管理_ﾀｲﾄﾙ.DAT"
         Dim fileNo As String = FreeFile()
         FileOpen(CInt(fileNo), filePath, OpenMode.Output)
         Dim outText As String = ""
@@ -576,7 +576,7 @@ Partial Public Class DateStampForm
         Dim foundPath As String = ""
         fileName = ""
         ' ファイル検索
-        ReDim CuttingData.Records(500)
+        ReDim CuttingData.SourceRecords(500)
         count = 0
         Dim i As Integer
         Dim info As FileInfo
@@ -585,11 +585,11 @@ Partial Public Class DateStampForm
             ' Removing the folder prefix leaves a path relative to ReportFolder, which may include
             ' a subfolder.
             fileName = foundPath.Replace(prefix, "")
-            CuttingData.Records(count).FileName = fileName
-            CuttingData.Records(count).Number = count
+            CuttingData.SourceRecords(count).FileName = fileName
+            CuttingData.SourceRecords(count).SerialNumber = count
         Next
         SourceCount = count
-        ReDim Preserve CuttingData.Records(SourceCount)
+        ReDim Preserve CuttingData.SourceRecords(SourceCount)
         updated = ""
         indexTitle = ""
         indexNote = ""
@@ -597,16 +597,16 @@ Partial Public Class DateStampForm
         indexPath = ""
         spare = ""
         For i = 1 To SourceCount
-            parts = CuttingData.Records(i).FileName.Split(New Char() {"."c})
+            parts = CuttingData.SourceRecords(i).FileName.Split(New Char() {"."c})
             ' baseName is everything before the first dot, so "a.b.mei" gives "a".
             baseName = parts(0)
-            fullPath = AppState.ReportFolder & "\" & CuttingData.Records(i).FileName
+            fullPath = AppState.ReportFolder & "\" & CuttingData.SourceRecords(i).FileName
             info = New FileInfo(fullPath)
             ' 作成日
-            CuttingData.Records(i).CreatedDate = info.CreationTime
+            CuttingData.SourceRecords(i).CreatedDate = info.CreationTime
             ' 最終更新日
             updated = info.LastWriteTime.ToShortDateString
-            CuttingData.Records(i).UpdatedDate = updated
+            CuttingData.SourceRecords(i).CreatedAt = updated
             AppState.CurrentProjectName = AppState.CurrentProjectName
             indexPath = AppState.ReportFolder & "\" & baseName & ".ind"
             indexTitle = ""
@@ -615,8 +615,8 @@ Partial Public Class DateStampForm
             If My.Computer.FileSystem.FileExists(indexPath) Then
                 ReadIndexFile(indexPath, indexTitle, indexNote)
             End If
-            CuttingData.Records(i).IndexTitle = indexTitle
-            CuttingData.Records(i).IndexNote = indexNote
+            CuttingData.SourceRecords(i).Title = indexTitle
+            CuttingData.SourceRecords(i).Note = indexNote
             ' count is reused for the related files, since SourceCount already holds the total.
             count = 0
             AppState.CurrentProjectName = AppState.CurrentProjectName
@@ -627,7 +627,7 @@ Partial Public Class DateStampForm
                 fileName = foundPath.Replace(prefix, "")
                 AppState.CurrentProjectName = AppState.CurrentProjectName
             Next
-            CuttingData.Records(i).FileCount = count
+            CuttingData.SourceRecords(i).Quantity = count
             AppState.CurrentProjectName = AppState.CurrentProjectName
         Next
         HeaderTextBox.Text = CStr(SourceCount)
@@ -736,11 +736,11 @@ Partial Public Class DateStampForm
         fileCount = 0
         For i = 1 To SourceCount
             rowIndex = i - 1
-            fileName = CuttingData.Records(i).FileName
-            updated = CuttingData.Records(i).UpdatedDate
-            title = CuttingData.Records(i).IndexTitle
-            note = CuttingData.Records(i).IndexNote
-            fileCount = CuttingData.Records(i).FileCount
+            fileName = CuttingData.SourceRecords(i).FileName
+            updated = CuttingData.SourceRecords(i).CreatedAt
+            title = CuttingData.SourceRecords(i).Title
+            note = CuttingData.SourceRecords(i).Note
+            fileCount = CuttingData.SourceRecords(i).Quantity
             ' Grid row r shows record r + 1. The columns are number, file name, update date, index
             ' title, index note and related-file count.
             SourceGrid.Item(0, rowIndex).Value = i
@@ -756,11 +756,11 @@ Partial Public Class DateStampForm
 
     End Sub
 
-    Private Sub OnGridDataChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
+    Private Sub OnGridDataChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyMenuItem.Click
         Call ApplySelection()
     End Sub
 
-    Private Sub OnGridVisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectionButton.Click
+    Private Sub OnGridVisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OkButton.Click
         Call ApplySelection()
     End Sub
     Private Sub ApplySelection()
@@ -789,7 +789,7 @@ Partial Public Class DateStampForm
                         ' reads record 5.
                         rowText = Str(AppState.PageBreakPositions(i))
                         RecordCount += 1
-                        CuttingData.SelectedRecords(RecordCount) = CuttingData.Records(rowText + 1)
+                        CuttingData.SelectedRecords(RecordCount) = CuttingData.SourceRecords(rowText + 1)
                     Next i
                     '
                     Call RemoveDuplicateRecords()

@@ -100,14 +100,14 @@ Partial Public Class DateStampForm
 
                     i1 = i1 + 1
                     ' 先頭の項目はそのまま登録する。
-                    CuttingData.TempRecords(i1) = CuttingData.Records(j)
+                    CuttingData.TempRecords(i1) = CuttingData.SelectedRecords(j)
 
                 Case Else
 
                     sEntry = "不一致"
 
                     ' 比較対象の番号を取得する。
-                    swa = CuttingData.Records(j).SerialNumber
+                    swa = CuttingData.SelectedRecords(j).SerialNumber
 
                     For k1 = 1 To i1
                         ' 登録済みの番号と一致するかを判定する。
@@ -125,7 +125,7 @@ Partial Public Class DateStampForm
 
                             i1 = i1 + 1
                             ' 新しい項目を登録する。
-                            CuttingData.TempRecords(i1) = CuttingData.Records(j)
+                            CuttingData.TempRecords(i1) = CuttingData.SelectedRecords(j)
 
                     End Select
 
@@ -136,10 +136,10 @@ Partial Public Class DateStampForm
         ' RecordCount shrinks to the number of distinct serial numbers.
         RecordCount = i1
 
-        ReDim CuttingData.Records(RecordCount)
+        ReDim CuttingData.SelectedRecords(RecordCount)
 
         For j = 1 To RecordCount
-            CuttingData.Records(j) = CuttingData.TempRecords(j)
+            CuttingData.SelectedRecords(j) = CuttingData.TempRecords(j)
         Next j
 
         ' 一時配列を解放する。
@@ -246,10 +246,10 @@ Partial Public Class DateStampForm
 
             t = i - 1
 
-            t2a = CuttingData.Records(i).FileName
-            t2b = CuttingData.Records(i).CreatedAt
-            t3a = CuttingData.Records(i).Title
-            t3b = CuttingData.Records(i).Note
+            t2a = CuttingData.SelectedRecords(i).FileName
+            t2b = CuttingData.SelectedRecords(i).CreatedAt
+            t3a = CuttingData.SelectedRecords(i).Title
+            t3b = CuttingData.SelectedRecords(i).Note
 
             ' Column 0 shows the 1-based record number, while grid row t is i - 1.
             PreviewGrid.Item(0, t).Value = i
@@ -280,7 +280,7 @@ Partial Public Class DateStampForm
     ''' Sorting runs only when Status is "完了". Both the source list and the displayed list are
     ''' re-sorted.
     ''' </summary>
-    Private Sub OnSortAscendingClick(sender As Object, e As EventArgs) Handles SortAscendingRadioButton.CheckedChanged
+    Private Sub OnSortAscendingClick(sender As Object, e As EventArgs) Handles LandscapeRadio.CheckedChanged
 
         Select Case Status
 
@@ -305,7 +305,7 @@ Partial Public Class DateStampForm
 
 #Region "ヘッダークリック　新しい→古い"
 
-    Private Sub OnSortDescendingClick(sender As Object, e As EventArgs) Handles SortDescendingRadioButton.CheckedChanged
+    Private Sub OnSortDescendingClick(sender As Object, e As EventArgs) Handles PortraitRadio.CheckedChanged
 
         Select Case Status
 
@@ -453,10 +453,10 @@ Partial Public Class DateStampForm
                 swap = 0
 
                 For i = 1 To j
-                    If CuttingData.Records(i).CreatedAt > CuttingData.Records(i + gap).CreatedAt Then
-                        CuttingData.SwapRecords(1) = CuttingData.Records(i)
-                        CuttingData.Records(i) = CuttingData.Records(i + gap)
-                        CuttingData.Records(i + gap) = CuttingData.SwapRecords(1)
+                    If CuttingData.SelectedRecords(i).CreatedAt > CuttingData.SelectedRecords(i + gap).CreatedAt Then
+                        CuttingData.SwapRecords(1) = CuttingData.SelectedRecords(i)
+                        CuttingData.SelectedRecords(i) = CuttingData.SelectedRecords(i + gap)
+                        CuttingData.SelectedRecords(i + gap) = CuttingData.SwapRecords(1)
                         swap = i
                     End If
                 Next i
@@ -496,10 +496,10 @@ Partial Public Class DateStampForm
                 swap = 0
 
                 For i = 1 To j
-                    If CuttingData.Records(i).CreatedAt < CuttingData.Records(i + gap).CreatedAt Then
-                        CuttingData.SwapRecords(1) = CuttingData.Records(i)
-                        CuttingData.Records(i) = CuttingData.Records(i + gap)
-                        CuttingData.Records(i + gap) = CuttingData.SwapRecords(1)
+                    If CuttingData.SelectedRecords(i).CreatedAt < CuttingData.SelectedRecords(i + gap).CreatedAt Then
+                        CuttingData.SwapRecords(1) = CuttingData.SelectedRecords(i)
+                        CuttingData.SelectedRecords(i) = CuttingData.SelectedRecords(i + gap)
+                        CuttingData.SelectedRecords(i + gap) = CuttingData.SwapRecords(1)
                         swap = i
                     End If
                 Next i
@@ -518,7 +518,7 @@ Partial Public Class DateStampForm
 
 #Region "列選択　先頭クリック"
 
-    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles RefreshButton.Click
+    Private Sub OnRefreshClick(sender As Object, e As EventArgs) Handles CancelButton.Click
 
         DeleteUnselectedRecords()
 
@@ -528,7 +528,7 @@ Partial Public Class DateStampForm
 
 #Region "列選択　クリック"
 
-    Private Sub OnRefreshMenuClick(sender As Object, e As EventArgs) Handles RefreshMenuItem.Click
+    Private Sub OnRefreshMenuClick(sender As Object, e As EventArgs) Handles PasteMenuItem.Click
 
         DeleteUnselectedRecords()
 
@@ -554,7 +554,7 @@ Partial Public Class DateStampForm
 
                     PreviewGrid.ClearSelection()
                     ' エントリーをコピーする。
-                    CuttingData.TempRecords = CuttingData.Records.Clone()
+                    CuttingData.TempRecords = CuttingData.SelectedRecords.Clone()
 
                     Dim x1 As Short
                     Dim i As Integer
@@ -562,7 +562,7 @@ Partial Public Class DateStampForm
                     Dim iY As Integer
                     Dim jOn As String
 
-                    ReDim CuttingData.Records(RecordCount)
+                    ReDim CuttingData.SelectedRecords(RecordCount)
 
                     x1 = 0
 
@@ -589,7 +589,7 @@ Partial Public Class DateStampForm
 
                                 x1 = x1 + 1
                                 ' エントリーを複写する。
-                                CuttingData.Records(x1) = CuttingData.SourceRecords(i)
+                                CuttingData.SelectedRecords(x1) = CuttingData.TempRecords(i)
 
                         End Select
 
@@ -600,7 +600,7 @@ Partial Public Class DateStampForm
 
                     ' 件数を更新する。
                     RecordCount = x1
-                    ReDim Preserve CuttingData.Records(RecordCount)
+                    ReDim Preserve CuttingData.SelectedRecords(RecordCount)
 
                     ' With no record left, the grid shows one blank row instead of an empty grid.
                     Select Case RecordCount
@@ -729,7 +729,7 @@ Partial Public Class DateStampForm
 
 #Region "印刷する"
 
-    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles PrintButton.Click
+    Private Sub OnPrintClick(sender As Object, e As EventArgs) Handles AddColumnButton.Click
 
         AppState.Text38 = "印刷"
 
@@ -751,7 +751,7 @@ Partial Public Class DateStampForm
 
 #Region "印刷プレビュー"
 
-    Private Sub OnPrintPreviewClick(sender As Object, e As EventArgs) Handles PrintPreviewButton.Click
+    Private Sub OnPrintPreviewClick(sender As Object, e As EventArgs) Handles RemoveColumnButton.Click
 
         AppState.Text38 = "印刷ﾌﾟﾚﾋﾞｭｰ"
 
@@ -797,8 +797,9 @@ Partial Public Class DateStampForm
 
                 ' The preview control draws the document, which raises BeginPrint and PrintPage as
                 ' a real print would.
-                My.Forms.PreviewForm.PreviewControl.Document = Document
-                My.Forms.PreviewForm.Show()
+                My.Forms.PrintPreviewForm.PreviewControl.Document = Document
+                AppState.Text45 = "Form21"
+                My.Forms.PrintPreviewForm.Show()
                 ' プレビューを表示させるのでこの画面を隠す。
                 Hide()
 
@@ -937,16 +938,16 @@ Partial Public Class DateStampForm
 
         fr = "F21"
 
-        My.Forms.SettingsForm.LoadSettings(fr)
+        My.Forms.PartMaterialSortForm.LoadSettingsFile(fr)
 
         ' 一覧の各項目を処理する。
         For ija As Integer = 1 To RecordCount
 
-            key_current = CuttingData.Records(ija).FileName
-            proce = CuttingData.Records(ija).CreatedAt
-            ff = CuttingData.Records(ija).Title
-            it = CuttingData.Records(ija).Note
-            kosu = CuttingData.Records(ija).Quantity
+            key_current = CuttingData.SelectedRecords(ija).FileName
+            proce = CuttingData.SelectedRecords(ija).CreatedAt
+            ff = CuttingData.SelectedRecords(ija).Title
+            it = CuttingData.SelectedRecords(ija).Note
+            kosu = CuttingData.SelectedRecords(ija).Quantity
             kensu = ija
 
             ' Only the text before the first dot is kept, so "A100.dwg" gives "A100".
@@ -956,7 +957,7 @@ Partial Public Class DateStampForm
             ' ファイル呼び出しする。
             AppState.DrawingNumber = "新規"
             AppState.Option06 = AppState.ReportFolder & "\" & key_current
-            My.Forms.EditPanel.OpenDrawing()
+            My.Forms.MainForm.LoadRecordsFromFile()
             AppState.PageCount = AppState.CopyCount
             Call LoadRecords()
 

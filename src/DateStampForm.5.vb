@@ -108,6 +108,151 @@ Partial Public Class DateStampForm
 
     End Sub
 
+    ''' <summary>
+    ''' Prints rows PageFirstRow to PageLastRow of PrintRows into the grid DrawTable has drawn, one
+    ''' row per line under the heading line. A number, file name or title equal to the row above
+    ''' is left blank, as in the clipboard copy. PrintMode gives the name columns, PrintOption the
+    ''' 延べ長さ in 備考, and _printSwitchB the running number left of the frame.
+    ''' </summary>
+    Private Sub PrintItems(ByVal g As Object)
+
+        Dim colLeft(12) As Single
+        Dim lineNo As Integer
+        Dim textTop As Single
+        Dim fitText As String = ""
+        Dim recordOld As Integer = -1
+        Dim fileOld As String = "iuhhhygt"
+        Dim titleOld As String = "8974jhgf"
+        Dim noteOld As String = "esrf874t"
+        Dim value As Single
+
+        ' colLeft(i) is the left edge of column i; column 11 runs to the frame's right edge.
+        colLeft(1) = ColumnWidths(1)
+        For i As Integer = 2 To 11
+            colLeft(i) = colLeft(i - 1) + ColumnWidths(i)
+        Next
+        colLeft(12) = MarginLeft + PrintHeight
+
+        lineNo = 0
+        For ii As Integer = PageFirstRow To PageLastRow
+
+            lineNo = lineNo + 1
+            textTop = TableTop + RowHeight * lineNo + 1.3
+
+            If _printSwitchB = "印刷する" Then
+                CellText = ii.ToString
+                TextWidth = g.MeasureString(CellText, AppState.TinyFont).Width
+                g.DrawString(CellText, AppState.TinyFont, Brushes.Black, colLeft(1) - TextWidth - 0.5, textTop)
+            End If
+
+            ' 1: No
+            If CuttingData.PrintRows(ii).RecordNo <> 0 And CuttingData.PrintRows(ii).RecordNo <> recordOld Then
+                CellText = CuttingData.PrintRows(ii).RecordNo.ToString
+                TextWidth = g.MeasureString(CellText, AppState.CaptionFont).Width
+                g.DrawString(CellText, AppState.CaptionFont, Brushes.Black, colLeft(2) - TextWidth - 0.5, textTop)
+            End If
+            recordOld = CuttingData.PrintRows(ii).RecordNo
+
+            ' 2: ﾌｧｲﾙ名
+            CellText = CuttingData.PrintRows(ii).FileName
+            If CellText <> fileOld Then
+                fileOld = CellText
+                Call TruncateToWidth(g, ColumnWidths(3) - 1, fitText)
+                g.DrawString(fitText, AppState.CaptionFont, Brushes.Black, colLeft(2) + 0.5, textTop)
+            End If
+
+            ' 3, 4: 物件名称 / 区分名称
+            Select Case PrintMode
+                Case "両方印刷"
+                    CellText = CuttingData.PrintRows(ii).Title
+                    If CellText <> titleOld Then
+                        titleOld = CellText
+                        Call TruncateToWidth(g, ColumnWidths(4) - 1, fitText)
+                        g.DrawString(fitText, AppState.CaptionFont, Brushes.Black, colLeft(3) + 0.5, textTop)
+                    End If
+                    CellText = CuttingData.PrintRows(ii).Note
+                    If CellText <> noteOld Then
+                        noteOld = CellText
+                        Call TruncateToWidth(g, ColumnWidths(5) - 1, fitText)
+                        g.DrawString(fitText, AppState.CaptionFont, Brushes.Black, colLeft(4) + 0.5, textTop)
+                    End If
+                Case "両方（）", "物件名のみ", "区分名のみ"
+                    Select Case PrintMode
+                        Case "両方（）"
+                            If CuttingData.PrintRows(ii).Title = "" And CuttingData.PrintRows(ii).Note = "" Then
+                                CellText = ""
+                            Else
+                                CellText = CuttingData.PrintRows(ii).Title & "（" & CuttingData.PrintRows(ii).Note & "）"
+                            End If
+                        Case "物件名のみ"
+                            CellText = CuttingData.PrintRows(ii).Title
+                        Case "区分名のみ"
+                            CellText = CuttingData.PrintRows(ii).Note
+                    End Select
+                    If CellText <> titleOld Then
+                        titleOld = CellText
+                        Call TruncateToWidth(g, ColumnWidths(4) + ColumnWidths(5) - 1, fitText)
+                        g.DrawString(fitText, AppState.CaptionFont, Brushes.Black, colLeft(3) + 0.5, textTop)
+                    End If
+            End Select
+
+            ' 5: No
+            If CuttingData.PrintRows(ii).ItemNo <> 0 Then
+                CellText = CuttingData.PrintRows(ii).ItemNo.ToString
+                TextWidth = g.MeasureString(CellText, AppState.CaptionFont).Width
+                g.DrawString(CellText, AppState.CaptionFont, Brushes.Black, colLeft(6) - TextWidth - 0.5, textTop)
+            End If
+
+            ' 6: 材質
+            CellText = CuttingData.PrintRows(ii).Material
+            Call TruncateToWidth(g, ColumnWidths(7) - 1, fitText)
+            g.DrawString(fitText, AppState.CaptionFont, Brushes.Black, colLeft(6) + 0.5, textTop)
+
+            ' 7: 部材サイズ (the 小計 and 合計 rows carry their label here)
+            CellText = CuttingData.PrintRows(ii).ItemName
+            Call TruncateToWidth(g, ColumnWidths(8) - 1, fitText)
+            g.DrawString(fitText, AppState.CaptionFont, Brushes.Black, colLeft(7) + 0.5, textTop)
+
+            ' 8: 製品重量, 9: 歩留, 10: 材料重量, right-aligned; 0 prints blank.
+            For col As Integer = 8 To 10
+                Select Case col
+                    Case 8
+                        value = CuttingData.PrintRows(ii).Amount
+                        CellText = Format(value, "#,###")
+                    Case 9
+                        value = CuttingData.PrintRows(ii).Rate
+                        CellText = Format(value, "###.0")
+                    Case 10
+                        value = CuttingData.PrintRows(ii).Total
+                        CellText = Format(value, "#,###")
+                End Select
+                If value <> 0 Then
+                    TextWidth = g.MeasureString(CellText, AppState.CaptionFont).Width
+                    g.DrawString(CellText, AppState.CaptionFont, Brushes.Black, colLeft(col + 1) - TextWidth - 0.5, textTop)
+                End If
+            Next
+
+            ' 11: 備考
+            Select Case PrintOption
+                Case "印刷する"
+                    value = CuttingData.PrintRows(ii).Ratio
+                    If value <> 0 Then
+                        CellText = Format(value, "#,##0.0")
+                        TextWidth = g.MeasureString(CellText, AppState.CaptionFont).Width
+                        g.DrawString(CellText, AppState.CaptionFont, Brushes.Black, colLeft(12) - TextWidth - 0.5, textTop)
+                    End If
+                Case Else
+                    CellText = CuttingData.PrintRows(ii).Remark
+                    Call TruncateToWidth(g, colLeft(12) - colLeft(11) - 1, fitText)
+                    g.DrawString(fitText, AppState.CaptionFont, Brushes.Black, colLeft(11) + 0.5, textTop)
+            End Select
+
+        Next
+
+        Call DrawWatermark(g, MarginLeft + 60, MarginLeft)
+
+    End Sub
+
     Private Sub LoadConditions()
 
         Dim key As String

@@ -8,7 +8,7 @@ Partial Public Class DateStampForm
     '全コピーへコード
     Private Sub CopyToClipboard(
      ByVal sender As System.Object, ByVal e As System.EventArgs) _
-    Handles 全コピToolStripMenuItem.Click
+    Handles ResetButton.Click
         Dim rowNo As Short
         Dim kubun_name As String
         Dim buzai_name As String
@@ -89,7 +89,7 @@ Partial Public Class DateStampForm
 
             rowNo = rowNo + 1
 
-            buzaisize = CuttingData.PrintRows(ii).ItemNo
+            buzaisize = CuttingData.PrintRows(ii).RecordNo
 
             ' An item number equal to the previous row's is left blank, and 0 always prints blank.
             If kaid_old = buzaisize Then
@@ -123,7 +123,7 @@ Partial Public Class DateStampForm
 
                 Case "両方印刷"
                     '区分名称
-                    CellText = CuttingData.PrintRows(ii).ProjectName
+                    CellText = CuttingData.PrintRows(ii).Title
                     ' Each name column blanks against its own previous value. A changed project
                     ' name does not force an unchanged category to print.
                     If zairyou_old = CellText Then
@@ -138,7 +138,7 @@ Partial Public Class DateStampForm
                         fmat = fmat & CellText & ChrW(9)
                     End If
                     '材質
-                    CellText = CuttingData.PrintRows(ii).CategoryName
+                    CellText = CuttingData.PrintRows(ii).Note
                     If buzai_old = CellText Then
                         CellText = ""
                     Else
@@ -154,8 +154,8 @@ Partial Public Class DateStampForm
                 Case "両方（）", "物件名のみ", "区分名のみ"
                     Select Case PrintMode
                         Case "両方（）"
-                            kubun_name = CuttingData.PrintRows(ii).ProjectName
-                            buzai_name = CuttingData.PrintRows(ii).CategoryName
+                            kubun_name = CuttingData.PrintRows(ii).Title
+                            buzai_name = CuttingData.PrintRows(ii).Note
                             ' The cell is blank only when both names are empty. One empty name
                             ' still gives, e.g., "A（）".
                             If kubun_name = "" And buzai_name = "" Then
@@ -164,9 +164,9 @@ Partial Public Class DateStampForm
                                 CellText = kubun_name & "（" & buzai_name & "）"
                             End If
                         Case "物件名のみ"
-                            CellText = CuttingData.PrintRows(ii).ProjectName
+                            CellText = CuttingData.PrintRows(ii).Title
                         Case "区分名のみ"
-                            CellText = CuttingData.PrintRows(ii).CategoryName
+                            CellText = CuttingData.PrintRows(ii).Note
                     End Select
 
                     If zairyou_old = CellText Then
@@ -184,7 +184,7 @@ Partial Public Class DateStampForm
             End Select
 
 
-            buzaisize = CuttingData.PrintRows(ii).PartNo
+            buzaisize = CuttingData.PrintRows(ii).ItemNo
             If buzaisize = 0 Then
                 fmat = fmat & ChrW(9)
             Else
@@ -197,14 +197,14 @@ Partial Public Class DateStampForm
             Else
                 fmat = fmat & CellText & ChrW(9)
             End If
-            CellText = CuttingData.PrintRows(ii).PartSize
+            CellText = CuttingData.PrintRows(ii).ItemName
             If CellText = "" Then
                 fmat = fmat & ChrW(9)
             Else
                 fmat = fmat & CellText & ChrW(9)
             End If
 
-            buzaisize = CuttingData.PrintRows(ii).ProductWeight
+            buzaisize = CuttingData.PrintRows(ii).Amount
             If buzaisize = 0 Then
                 fmat = fmat & ChrW(9)
             Else
@@ -213,7 +213,7 @@ Partial Public Class DateStampForm
                 fmat = fmat & CellText & ChrW(9)
             End If
 
-            buzaisize = CuttingData.PrintRows(ii).YieldRate
+            buzaisize = CuttingData.PrintRows(ii).Rate
             If buzaisize = 0 Then
                 fmat = fmat & ChrW(9)
             Else
@@ -222,7 +222,7 @@ Partial Public Class DateStampForm
                 fmat = fmat & CellText & ChrW(9)
             End If
 
-            buzaisize = CuttingData.PrintRows(ii).MaterialWeight
+            buzaisize = CuttingData.PrintRows(ii).Total
             If buzaisize = 0 Then
                 fmat = fmat & ChrW(9)
             Else
@@ -234,7 +234,7 @@ Partial Public Class DateStampForm
                 Case "印刷しない"
 
                 Case "印刷する"
-                    buzaisize = CuttingData.PrintRows(ii).OptionalWeight
+                    buzaisize = CuttingData.PrintRows(ii).Ratio
                     If buzaisize = 0 Then
                         fmat = fmat & ChrW(9)
                     Else
@@ -386,7 +386,7 @@ Partial Public Class DateStampForm
         AppState.Flag03 = 0
         '　計上を開始
 
-        Call App.Devices.MainContext.CatalogStore.NetTotals.Clear()
+        Call Array.Clear(CuttingData.Summaries, 0, CuttingData.Summaries.Length)
 
         ' flag must start empty. For part 1 the first Select adds the row and leaves flag as "",
         ' so the second Select skips it and the part is not added twice.

@@ -1,6 +1,24 @@
 Partial Class DateStampForm
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeControls()
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso _components IsNot Nothing Then
+                _components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private _components As System.ComponentModel.IContainer
+
+
     Friend WithEvents ApplyButton As System.Windows.Forms.Button
     Friend WithEvents OptionsTabs As System.Windows.Forms.TabControl
     Friend WithEvents GeneralTab As System.Windows.Forms.TabPage

@@ -85,7 +85,7 @@ Module DecimalRounder
         tailLength = textLength - digitCount - 1
         If tailLength >= 1 Then
             fractionText = Right(valueText, tailLength)
-            App.Devices.MainContext.CatalogStore.EditPanel.FractionTextBox.Text = fractionText
+            App.Devices.MainContext.CatalogStore.MainForm.FractionTextBox.Text = fractionText
         End If
 
         Select Case AppState.LabelText04

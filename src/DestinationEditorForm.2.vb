@@ -282,7 +282,7 @@ Partial Public Class DestinationEditorForm
             ' A timestamp never equals "未実施", so the check at the top of this method fails from
             ' now on.
             AppState.DetailText22 = Now.ToString
-            Call My.Forms.EditPanel.ReloadSettings()
+            Call My.Forms.MainForm.SaveInitData()
 
             AppState.CurrentProjectName = AppState.CurrentProjectName
         End If
@@ -493,7 +493,7 @@ Partial Public Class DestinationEditorForm
 
         Me.Dispose()
 
-        My.Forms.EditPanel.Show()
+        My.Forms.MainForm.Show()
 
     End Sub
 
@@ -713,7 +713,7 @@ Partial Public Class DestinationEditorForm
             Next
 
             ' EditPanel is updated before the check below, so it sees the list before any reset.
-            My.Forms.EditPanel.UpdateSelectionStatus()
+            My.Forms.MainForm.SortRowIndices()
 
             status = ""
 
@@ -734,7 +734,7 @@ Partial Public Class DestinationEditorForm
     ''' so SerialNo must equal the item's position there. ChangeCount is not cleared afterwards, so
     ''' pressing again applies to the same grid rows.
     ''' </summary>
-    Private Sub MarkSelectedAsThermal(sender As Object, e As EventArgs) Handles MarkSelectedThermalButton.Click
+    Private Sub MarkSelectedAsThermal(sender As Object, e As EventArgs) Handles ExportButton.Click
         Dim selectionIndex As Integer, gridRow As Integer, itemIndex As Integer
 
         ' The warning is shown when no rows have been collected by SelectRowsFromGrid.
@@ -754,7 +754,7 @@ Partial Public Class DestinationEditorForm
 
     End Sub
 
-    Private Sub MarkSelectedAsNo(sender As Object, e As EventArgs) Handles MarkSelectedNoButton.Click
+    Private Sub MarkSelectedAsNo(sender As Object, e As EventArgs) Handles PrintButton.Click
         Dim selectionIndex As Integer, gridRow As Integer, itemIndex As Integer
 
         If AppState.ChangeCount = 0 Then
@@ -778,7 +778,7 @@ Partial Public Class DestinationEditorForm
     ''' Only visible items are marked, and hidden items keep their flag. _rowLimit is recounted
     ''' because RefreshGrid sizes the grid from it.
     ''' </summary>
-    Private Sub MarkAllVisibleAsThermal(sender As Object, e As EventArgs) Handles MarkAllThermalButton.Click
+    Private Sub MarkAllVisibleAsThermal(sender As Object, e As EventArgs) Handles AddButton.Click
         Dim displayState As String
         Dim index As Integer
         '表示中の行数を設定
@@ -834,7 +834,7 @@ Partial Public Class DestinationEditorForm
         RefreshGrid()
     End Sub
 
-    Private Sub ShowAllRows(sender As Object, e As EventArgs) Handles ShowAllButton.Click
+    Private Sub ShowAllRows(sender As Object, e As EventArgs) Handles DeleteButton.Click
         Dim index As Integer
 
         ' Gate off so that re-checking the boxes does not filter before every item is set to
@@ -1147,9 +1147,9 @@ Partial Public Class DestinationEditorForm
                 supplierName = Trim(fields(1))
                 contact = Trim(fields(2))
 
-                CuttingData.Suppliers(AppState.Count13).Code = code
-                CuttingData.Suppliers(AppState.Count13).Name = supplierName
-                CuttingData.Suppliers(AppState.Count13).Contact = contact
+                CuttingData.Suppliers(AppState.Count13).CompanyName = code
+                CuttingData.Suppliers(AppState.Count13).ContactName = supplierName
+                CuttingData.Suppliers(AppState.Count13).StandardFlag = contact
 
             End If
 

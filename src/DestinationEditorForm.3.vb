@@ -78,7 +78,7 @@ Partial Public Class DestinationEditorForm
 		HistoryGrid.Visible = True
 	End Sub
 	''' <summary>
-	''' Reads delivery addresses into Deliveries(1 To Count14). Quotes are stripped before the ";"
+	''' Reads delivery addresses into DeliveryList(1 To Count14). Quotes are stripped before the ";"
 	''' test, so quoted comment lines are also skipped.
 	''' </summary>
 	Private Sub LoadDeliveryDestinations()
@@ -104,7 +104,7 @@ Partial Public Class DestinationEditorForm
 		ReDim fields(4)
 		' Room for 100 records; the array is trimmed to the actual count after reading. An empty
 		' file leaves Count14 at 0.
-		ReDim CuttingData.Deliveries(100)
+		ReDim CuttingData.DeliveryList(100)
 		AppState.Count14 = 0
 		fileNumber = FreeFile()
 		filePath = AppState.MemoFolder & "\F31_手配書_納入先.DAT"
@@ -125,15 +125,15 @@ Partial Public Class DestinationEditorForm
 			phone = Trim(fields(2))
 			contact = Trim(fields(3))
 			standardFlag = Trim(fields(4))
-			CuttingData.Deliveries(AppState.Count14).DeliveryName = deliveryName
-			CuttingData.Deliveries(AppState.Count14).Address = address
-			CuttingData.Deliveries(AppState.Count14).Phone = phone
-			CuttingData.Deliveries(AppState.Count14).Contact = contact
-			CuttingData.Deliveries(AppState.Count14).StandardFlag = standardFlag
+			CuttingData.DeliveryList(AppState.Count14).CompanyName = deliveryName
+			CuttingData.DeliveryList(AppState.Count14).ContactName = address
+			CuttingData.DeliveryList(AppState.Count14).Address = phone
+			CuttingData.DeliveryList(AppState.Count14).Phone = contact
+			CuttingData.DeliveryList(AppState.Count14).StandardMark = standardFlag
 NextLine: 
 		Loop 
 		FileClose(fileNumber)
-		ReDim Preserve CuttingData.Deliveries(AppState.Count14)
+		ReDim Preserve CuttingData.DeliveryList(AppState.Count14)
 		AppState.CurrentProjectName = AppState.CurrentProjectName
 	End Sub
 	Private Sub PopulateDeliveryGrid()
@@ -174,11 +174,11 @@ NextLine:
 		mark = ""
 		For i = 1 To AppState.Count14
 			rowIndex = i - 1
-			deliveryName = CuttingData.Deliveries(i).DeliveryName
-			address = CuttingData.Deliveries(i).Address
-			phone = CuttingData.Deliveries(i).Phone
-			contact = CuttingData.Deliveries(i).Contact
-			standardFlag = CuttingData.Deliveries(i).StandardFlag
+			deliveryName = CuttingData.DeliveryList(i).CompanyName
+			address = CuttingData.DeliveryList(i).ContactName
+			phone = CuttingData.DeliveryList(i).Address
+			contact = CuttingData.DeliveryList(i).Phone
+			standardFlag = CuttingData.DeliveryList(i).StandardMark
 			If standardFlag = "標準" Then
 				mark = "○"
 				StatusTextBox.Text = deliveryName
@@ -228,7 +228,7 @@ NextLine:
 	''' A company name that, after trimming, matches an existing supplier is not added and no
 	''' message is shown.
 	''' </summary>
-	Private Sub AddDestinationClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddButton.Click
+	Private Sub AddDestinationClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RestoreButton.Click
 		Dim i As Integer
 		Dim buttonName As String
 		Dim result As String
@@ -308,7 +308,7 @@ Finish:
 		result = "内容ＯＫ"
 	End Sub
 	
-	Private Sub ClearInputClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearButton.Click
+	Private Sub ClearInputClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ResetButton.Click
 		CodeTextBox.Text = ""
 		OwnerTextBox.Text = ""
 		HistoryGrid.ClearSelection()
@@ -320,7 +320,7 @@ Finish:
 	''' without the selected one. For example, deleting row 2 of 4 makes old rows 1, 3, 4 the new
 	''' rows 1, 2, 3.
 	''' </summary>
-	Private Sub DeleteRowClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
+	Private Sub DeleteRowClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ArchiveButton.Click
 		Dim message As String
 		Dim newIndex As Integer
 		Dim rowMessage As String
@@ -366,7 +366,7 @@ SkipRow:
 		_pageWidth = 0
 	End Sub
 	
-	Private Sub UpdateRowClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdateButton.Click
+	Private Sub UpdateRowClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyButton.Click
 		Dim buttonName As String
 		Dim result As String
 		
@@ -386,7 +386,7 @@ SkipRow:
 		End Select
 	End Sub
 	
-	Private Sub MoveUpClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoveUpButton.Click
+	Private Sub MoveUpClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImportButton.Click
 		Dim message As String
 		Dim previousRow As Integer
 		
@@ -413,7 +413,7 @@ SkipRow:
 		Call SwapRows(previousRow)
 	End Sub
 	
-	Private Sub MoveDownClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoveDownButton.Click
+	Private Sub MoveDownClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
 		Dim message As String
 		Dim previousRow As Integer
 		
@@ -466,7 +466,7 @@ SkipRow:
 	''' <summary>
 	''' Leaves exactly one supplier flagged "標準" and sets every other one to "選択".
 	''' </summary>
-	Private Sub SetStandardClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetStandardButton.Click
+	Private Sub SetStandardClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles RejectButton.Click
 		Dim flag As String
 		Dim message As String
 		Dim i As Integer
@@ -493,7 +493,7 @@ SkipRow:
 		NameTextBox.Text = ""
 	End Sub
 	
-	Private Sub ClearStandardClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearStandardButton.Click
+	Private Sub ClearStandardClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApproveButton.Click
 		Dim message As String
 		
 		If _pageWidth = 0 Then
@@ -612,6 +612,10 @@ SkipRow:
 		' "gg" gives the Japanese era name and "yy" the year within that era, because the
 		' culture's calendar is replaced by JapaneseCalendar.
 		CommentTextBox.Text = IssueDate.ToString("ggyy年MM月dd日", culture)
+	End Sub
+	
+	Private Sub ClearDueDate(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+		CommentTextBox.Text = ""
 	End Sub
 	
 	

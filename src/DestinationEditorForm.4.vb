@@ -171,7 +171,7 @@ Partial Public Class DestinationEditorForm
         '
     End Sub
 
-    Private Sub OnAddClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
+    Private Sub OnAddClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintLogButton.Click
         ' <追加ボタン>
         Dim i As Integer
         Dim ida As Integer
@@ -223,7 +223,7 @@ Partial Public Class DestinationEditorForm
         '
     End Sub
 
-    Private Sub OnClearClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
+    Private Sub OnClearClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportLogButton.Click
         '<クリアボタン>
 
         '入力文字のクリア
@@ -234,7 +234,7 @@ Partial Public Class DestinationEditorForm
 
     End Sub
 
-    Private Sub OnDeleteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
+    Private Sub OnDeleteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SortLogButton.Click
         ' <削除ボタン>
         Dim data1$
         Dim i As Integer
@@ -307,7 +307,7 @@ Partial Public Class DestinationEditorForm
 
     End Sub
 
-    Private Sub OnEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditButton.Click
+    Private Sub OnEditClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterLogButton.Click
         '<修正ボタン>
         Dim box2_name As String
 
@@ -334,7 +334,7 @@ Partial Public Class DestinationEditorForm
         '
     End Sub
 
-    Private Sub OnMoveUpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveUpButton.Click
+    Private Sub OnMoveUpClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MailLogButton.Click
         '<この上へボタン>
 
         Dim foo As String
@@ -368,7 +368,7 @@ Partial Public Class DestinationEditorForm
 
     End Sub
 
-    Private Sub OnMoveDownClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MoveDownButton.Click
+    Private Sub OnMoveDownClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowLogButton.Click
         '<この下へボタン>
 
         Dim foo As String
@@ -402,7 +402,7 @@ Partial Public Class DestinationEditorForm
 
     End Sub
 
-    Private Sub OnSetStandardClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SetStandardButton.Click
+    Private Sub OnSetStandardClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveLogButton.Click
         '<標準納入先ボタン>
         Dim foo As String
         Dim nozoki$
@@ -434,7 +434,7 @@ Partial Public Class DestinationEditorForm
 
     End Sub
 
-    Private Sub OnClearStandardClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearStandardButton.Click
+    Private Sub OnClearStandardClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearLogButton.Click
         '<標準解除ボタン>
         Dim foo As String
 
@@ -587,12 +587,12 @@ Partial Public Class DestinationEditorForm
         '
     End Sub
 
-    Private Sub OnPreviewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewButton.Click
+    Private Sub OnPreviewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton2.Click
         AppState.PreviewLabel = "ﾌﾟﾚﾋﾞｭｰ"
         PrintOrderSheet()
     End Sub
 
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewButton.Click
         AppState.PreviewLabel = "印刷"
         PrintOrderSheet()
     End Sub
@@ -669,8 +669,8 @@ Partial Public Class DestinationEditorForm
                 End Select
             Case Is = "ﾌﾟﾚﾋﾞｭｰ"
                 AppState.Path01 = "Form31"
-                App.Devices.MainContext.CatalogStore.PreviewWindow.PreviewControl.Document = Document
-                App.Devices.MainContext.CatalogStore.PreviewWindow.Show()
+                App.Devices.MainContext.CatalogStore.PrintPreviewForm.PreviewControl.Document = Document
+                App.Devices.MainContext.CatalogStore.PrintPreviewForm.Show()
                 Me.Hide()
         End Select
 

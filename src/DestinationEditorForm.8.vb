@@ -25,59 +25,60 @@ Partial Public Class DestinationEditorForm
     Private _originalContact As String
     Private _operatorName As String
     Private _departmentName As String
+    Private _rowHeight, _balanceY, _insuranceX, _insuranceY As Single
 
-    Private Sub SelectScreenAsIs(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles igo.CheckedChanged
+    Private Sub SelectScreenAsIs(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonochromeRadio.CheckedChanged
         AppState.Text47 = "そのままの画面"
     End Sub
-    Private Sub SelectReturnNow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ign.CheckedChanged
+    Private Sub SelectReturnNow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ColorRadio.CheckedChanged
         AppState.Text47 = "直ちに戻る"
     End Sub
-    Private Sub SetTargetToSupplier(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles igl.CheckedChanged
+    Private Sub SetTargetToSupplier(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QualityHighRadio.CheckedChanged
         BasicCondition6 = "手配先"
     End Sub
-    Private Sub SetTargetToDelivery(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles igk.CheckedChanged
+    Private Sub SetTargetToDelivery(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QualityNormalRadio.CheckedChanged
         BasicCondition6 = "納入先"
     End Sub
-    Private Sub SetTargetToTerms(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles iik.CheckedChanged
+    Private Sub SetTargetToTerms(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoRotateRadio.CheckedChanged
         BasicCondition6 = "諸条件"
     End Sub
-    Private Sub SetTargetToDetails(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles igj.CheckedChanged
+    Private Sub SetTargetToDetails(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QualityDraftRadio.CheckedChanged
         BasicCondition6 = "手配明細"
     End Sub
-    Private Sub SetPrintLeft(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles igh.CheckedChanged
+    Private Sub SetPrintLeft(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarginCustomRadio.CheckedChanged
         _printPosition = "左に印刷"
     End Sub
-    Private Sub SetPrintTop(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles igg.CheckedChanged
+    Private Sub SetPrintTop(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarginWideRadio.CheckedChanged
         _printPosition = "上に印刷"
     End Sub
-    Private Sub SetPrintBoth(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles igf.CheckedChanged
+    Private Sub SetPrintBoth(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarginNormalRadio.CheckedChanged
         _printPosition = "両方に印刷"
     End Sub
-    Private Sub SetPrintNone(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ige.CheckedChanged
+    Private Sub SetPrintNone(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarginNarrowRadio.CheckedChanged
         _printPosition = "印刷しない"
     End Sub
-    Private Sub SelectBasicFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles igc.CheckedChanged
+    Private Sub SelectBasicFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaperLetterRadio.CheckedChanged
         ' The style change recalculates the layout at once, unlike the other print options.
         FormStyle = "基本様式"
         CalculateLayout()
     End Sub
-    Private Sub SelectKmFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles igb.CheckedChanged
+    Private Sub SelectKmFormat(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaperA4Radio.CheckedChanged
         FormStyle = "KM様式"
         CalculateLayout()
     End Sub
-    Private Sub SetSortLongFirst(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ifz.CheckedChanged
+    Private Sub SetSortLongFirst(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LandscapeRadio.CheckedChanged
         _sortOrder = "長い順"
     End Sub
-    Private Sub SetSortShortFirst(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ify.CheckedChanged
+    Private Sub SetSortShortFirst(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PortraitRadio.CheckedChanged
         _sortOrder = "短い順"
     End Sub
-    Private Sub SetPropertyInfoOff(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ifn.CheckedChanged
+    Private Sub SetPropertyInfoOff(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondOptionRadio.CheckedChanged
         _propertyInfoOption = "物件情報は書かない"
     End Sub
-    Private Sub SetPropertyInfoOn(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ifm.CheckedChanged
+    Private Sub SetPropertyInfoOn(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstOptionRadio.CheckedChanged
         _propertyInfoOption = "物件情報を書く"
     End Sub
-    Private Sub HandleAddressValidating(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ifq.Click
+    Private Sub HandleAddressValidating(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
         Call ValidateAddress()
     End Sub
     Private Sub ValidateAddress()
@@ -87,13 +88,13 @@ Partial Public Class DestinationEditorForm
         Dim maxBytes As String = CType(60, String)
         inputText = ""
         byteCount = 0
-        inputText = Trim(StatusTextBox.Text)
+        inputText = Trim(CopiesBox.Text)
         ' Shift_JIS counts a half-width character as one byte and a full-width one as two, so the
         ' 60 limit fits 60 half-width or 30 full-width characters. That is why the message speaks
         ' of half-width characters.
         byteCount = System.Text.Encoding.GetEncoding("shift_jis").GetByteCount(inputText)
         If byteCount <= CType(maxBytes, Double) Then
-            _companyAddress = Trim(StatusTextBox.Text)
+            _companyAddress = Trim(CopiesBox.Text)
         Else
             Dim message As String = ""
             message += "会社住所は半角 " & maxBytes.ToString & " 文字以内です。" & vbCrLf & vbCrLf
@@ -101,19 +102,19 @@ Partial Public Class DestinationEditorForm
             MsgBox(message, vbOKOnly, "会社住所が長すぎる")
             ' An over-long entry puts the box back to its original text and leaves _companyAddress
             ' unchanged.
-            StatusTextBox.Text = _originalCompanyAddress
+            CopiesBox.Text = _originalCompanyAddress
         End If
         ' All four input boxes go back to white, not only the one checked here.
         ResetInputBackColors()
         EditButton.Focus()
     End Sub
     Private Sub ResetInputBackColors()
-        StatusTextBox.BackColor = Color.White
+        CopiesBox.BackColor = Color.White
         ToPageBox.BackColor = Color.White
         FromPageBox.BackColor = Color.White
         SettingsPathTextBox.BackColor = Color.White
     End Sub
-    Private Sub HandleCompanyNameValidating(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ifp.Click
+    Private Sub HandleCompanyNameValidating(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         Call ValidateCompanyName()
     End Sub
     Private Sub ValidateCompanyName()
@@ -137,7 +138,7 @@ Partial Public Class DestinationEditorForm
         ResetInputBackColors()
         EditButton.Focus()
     End Sub
-    Private Sub HandleContactValidating(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ifo.Click
+    Private Sub HandleContactValidating(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
         Call ValidateContact()
     End Sub
     Private Sub ValidateContact()
@@ -160,7 +161,7 @@ Partial Public Class DestinationEditorForm
         ResetInputBackColors()
         EditButton.Focus()
     End Sub
-    Private Sub HandleMailValidating(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ifi.Click
+    Private Sub HandleMailValidating(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSettingsButton.Click
         Call ValidateMail()
     End Sub
     Private Sub ValidateMail()
@@ -183,7 +184,7 @@ Partial Public Class DestinationEditorForm
         ResetInputBackColors()
         EditButton.Focus()
     End Sub
-    Private Sub HandleTabChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles iec.Selected
+    Private Sub HandleTabChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles MainTabs.Selected
         ' Only tabs 0 and 1 are recorded; other tabs change nothing.
         Select Case MainTabs.SelectedIndex
             Case Is = 0
@@ -278,7 +279,7 @@ Partial Public Class DestinationEditorForm
         target.ResetTransform()
         target.TranslateTransform((AppState.Measure01) * (-1), (AppState.Measure02) * (-1))
     End Sub
-    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles iho.CheckedChanged
+    Private Sub HandleFormLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DuplexShortEdgeRadio.CheckedChanged
         BasicCondition12 = "入力順"
         Call ResetSummaryOptions()
         '   印刷データの入力順出力部分はここから始まります。
@@ -299,7 +300,7 @@ Partial Public Class DestinationEditorForm
         End If
         MainGrid.Focus()
     End Sub
-    Private Sub HandleSortPartsClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ihn.CheckedChanged
+    Private Sub HandleSortPartsClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DuplexLongEdgeRadio.CheckedChanged
         BasicCondition12 = "部材順V"
         If CompletionStatus = "完了" Then
             If DuplexLongEdgeRadio.Checked = True Then
@@ -318,7 +319,7 @@ Partial Public Class DestinationEditorForm
             End If
         End If
     End Sub
-    Private Sub HandleSortPartsSummaryClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ihm.CheckedChanged
+    Private Sub HandleSortPartsSummaryClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DuplexNoneRadio.CheckedChanged
         BasicCondition12 = "部材順集計V"
         If CompletionStatus = "完了" Then
             If DuplexNoneRadio.Checked = True Then

@@ -75,7 +75,7 @@ Handles MediaComboBox.SelectedIndexChanged
     ''' the stored value is right only if the newly checked partner's event runs after this one.
     ''' </summary>
     Private Sub OnDrawingYesChecked(ByVal sender As Object, ByVal e As System.EventArgs) _
-  Handles DrawingYesRadioButton.CheckedChanged
+  Handles CollateOffRadio.CheckedChanged
         If CompletionStatus = "完了" Then
             ''2.作図する場合
             BasicCondition17 = "作図する"
@@ -83,28 +83,28 @@ Handles MediaComboBox.SelectedIndexChanged
     End Sub
 
     Private Sub OnDrawingNoChecked(ByVal sender As Object, ByVal e As System.EventArgs) _
-Handles DrawingNoRadioButton.CheckedChanged
+Handles CollateOnRadio.CheckedChanged
         If CompletionStatus = "完了" Then
             BasicCondition17 = "作図なし"
         End If
     End Sub
 
     Private Sub OnUsageYesChecked(ByVal sender As Object, ByVal e As System.EventArgs) _
-Handles UsageYesRadioButton.CheckedChanged
+Handles FitToPageRadio.CheckedChanged
         If CompletionStatus = "完了" Then
             BasicCondition19 = "使用する"
         End If
     End Sub
 
     Private Sub OnUsageNoChecked(ByVal sender As Object, ByVal e As System.EventArgs) _
-Handles UsageNoRadioButton.CheckedChanged
+Handles ActualSizeRadio.CheckedChanged
         If CompletionStatus = "完了" Then
             BasicCondition19 = "使用なし"
         End If
     End Sub
 
     Private Sub OnSaveButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) _
-  Handles SaveButton.Click
+  Handles CloseButton2.Click
         '処理時間を短縮するため、最小回数しか実行されない所に書き込み
 
         Call SaveMemo()
@@ -145,10 +145,10 @@ Handles UsageNoRadioButton.CheckedChanged
     Private Sub OnPreviewRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles OutputPathBox.TextChanged
 
     End Sub
-    Private Sub OnPageSetupRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageSetupTextBox.TextChanged
+    Private Sub OnPageSetupRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileNameBox.TextChanged
 
     End Sub
-    Private Sub OnPrintRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintTextBox.TextChanged
+    Private Sub OnPrintRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageRangeBox.TextChanged
 
     End Sub
 

@@ -24,10 +24,10 @@ Public Class DetailPrintForm
         CuttingData.PrintDetails = Nothing
         CuttingData.PartOrder = Nothing
         ' Shows again the three forms that Load hid.
-        My.Forms.EditPanel.Show()
-        My.Forms.SectionListForm.Show()
-        My.Forms.PartListForm.Show()
-        My.Forms.EditPanel.EntryBox.Focus()
+        My.Forms.MainForm.Show()
+        My.Forms.MaterialMasterForm.Show()
+        My.Forms.MaterialForm.Show()
+        My.Forms.MainForm.TextBox3.Focus()
         Dispose()
     End Sub
 
@@ -67,16 +67,16 @@ Public Class DetailPrintForm
         '画面を中央に表示する
         CenterToScreen()
 
-        My.Forms.EditPanel.Hide()
-        My.Forms.SectionListForm.Hide()
-        My.Forms.PartListForm.Hide()
+        My.Forms.MainForm.Hide()
+        My.Forms.MaterialMasterForm.Hide()
+        My.Forms.MaterialForm.Hide()
 
         ' The settings file must exist, since FileOpen raises an error otherwise. It is read
         ' before ApplyFirstRunDefaults so that first-run defaults can overwrite the loaded values.
         LoadPrintSettings()
 
-        My.Forms.StatusPanel.SetFormId("F07")
-        My.Forms.StatusPanel.RefreshStatus()
+        My.Forms.LogWindow.SetScreenId("F07")
+        My.Forms.LogWindow.WriteAccessLog()
 
         LoadCalcOrderList()
 
@@ -118,7 +118,7 @@ Public Class DetailPrintForm
             ' Storing the time means DetailText06 no longer equals 未実施, so the defaults are
             ' applied once. SaveSettings keeps that across runs.
             AppState.DetailText06 = DateTime.Now.ToString()
-            My.Forms.EditPanel.SaveSettings()
+            My.Forms.MainForm.SaveInitData()
         End If
     End Sub
 
@@ -520,8 +520,8 @@ Public Class DetailPrintForm
             Case "明細書のﾌﾟﾚﾋﾞｭｰ"
                 AppState.PreviewLabel = "ﾌﾟﾚﾋﾞｭｰ"
                 AppState.Path01 = "Form07"
-                My.Forms.PreviewWindow.PreviewControl.Document = PrintDocument
-                My.Forms.PreviewWindow.ShowDialog()
+                My.Forms.PrintPreviewForm.PreviewControl.Document = PrintDocument
+                My.Forms.PrintPreviewForm.ShowDialog()
             Case "明細書の印刷"
                 AppState.PreviewLabel = "実際の印刷"
                 PrintDocument.Print()

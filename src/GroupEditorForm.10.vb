@@ -7,7 +7,7 @@ Partial Public Class GroupEditorForm
     ''' Makes the chosen member the only one in the special weight group, then saves the whole
     ''' member master.
     ''' </summary>
-    Private Sub RegisterGroupToMaster(ByVal sender As Object, ByVal e As System.EventArgs) Handles RegisterGroupButton.Click
+    Private Sub RegisterGroupToMaster(ByVal sender As Object, ByVal e As System.EventArgs) Handles CalcLengthButton.Click
 
 
         ' Reserved codes are refused in both letter cases.
@@ -82,7 +82,7 @@ Partial Public Class GroupEditorForm
     ''' <summary>
     ''' Switches the form to symbol editing, with the other controls off and the list refilled.
     ''' </summary>
-    Private Sub BeginSymbolEdit(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditSymbolsButton.Click
+    Private Sub BeginSymbolEdit(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearInputsButton.Click
 
         '-------------------------------------------------------
         '付加記号の編集
@@ -131,7 +131,7 @@ Partial Public Class GroupEditorForm
 
     End Sub
 
-    Private Sub ShowMasterManagement(ByVal sender As Object, ByVal e As System.EventArgs) Handles MasterManagementButton.Click
+    Private Sub ShowMasterManagement(ByVal sender As Object, ByVal e As System.EventArgs) Handles ApplyButton.Click
 
         '-------------------------------------------------------
         '部材ﾏｽﾀｰの管理
@@ -176,7 +176,7 @@ Partial Public Class GroupEditorForm
     ''' Appends one symbol after the length check, then rewrites the remarks file and refreshes the
     ''' list.
     ''' </summary>
-    Private Sub AddSymbol(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddSymbolButton.Click
+    Private Sub AddSymbol(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddItemButton.Click
 
         Dim message As String = ""
         Dim symbolText As String
@@ -300,7 +300,7 @@ Partial Public Class GroupEditorForm
     ''' Removes the selected symbol, keeps the rest in their order, and rewrites the file.
     ''' </summary>
     Private Sub DeleteSymbol(ByVal sender As Object, ByVal e As System.EventArgs) _
-                                             Handles DeleteSymbolButton.Click
+                                             Handles RemoveItemButton.Click
 
         Dim message As String = ""
         Dim result As Short
@@ -364,7 +364,7 @@ Partial Public Class GroupEditorForm
     End Sub
 
     Private Sub BrowseExportFolder(ByVal sender As Object, ByVal e As System.EventArgs) _
-                                             Handles BrowseFolderButton.Click
+                                             Handles StartPrintButton.Click
 
         PrintFolderDialog.Description = "諸ﾃﾞｰﾀを保存する場所を指定して下さい。"
         Dim answer As DialogResult
@@ -392,7 +392,7 @@ Partial Public Class GroupEditorForm
     ''' Backs up the template folder to MSTDR and the member master to 諸設定.
     ''' </summary>
     Private Sub ExportMemberFiles(ByVal sender As Object, ByVal e As System.EventArgs) _
-                                                         Handles ExportMemberButton.Click
+                                                         Handles OpenFolderButton.Click
         Dim message As String = ""
 
         If _externalFolder = "保存場所未指定" Then
@@ -488,7 +488,7 @@ Partial Public Class GroupEditorForm
     ''' <summary>
     ''' Restores the template folder from MSTDR, then the member master from 諸設定.
     ''' </summary>
-    Private Sub ImportMemberFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImportMemberButton.Click
+    Private Sub ImportMemberFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseSaveButton.Click
 
         Dim message As String = ""
 
@@ -638,7 +638,7 @@ Partial Public Class GroupEditorForm
         result = "読込みＯＫ"
     End Sub
 
-    Private Sub ExportMaterialFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExportMaterialButton.Click
+    Private Sub ExportMaterialFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviewButton2.Click
         Dim message As String = ""
         If _externalFolder = "保存場所未指定" Then
             Beep()
@@ -656,7 +656,7 @@ Partial Public Class GroupEditorForm
         CopyToSettingsFolder(fileName)
     End Sub
 
-    Private Sub ExportSymbolFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExportSymbolButton.Click
+    Private Sub ExportSymbolFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles OkButton.Click
         Dim message As String = ""
         If _externalFolder = "保存場所未指定" Then
             Beep()
@@ -673,7 +673,7 @@ Partial Public Class GroupEditorForm
         CopyToSettingsFolder(fileName)
 
     End Sub
-    Private Sub ImportMaterialFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImportMaterialButton.Click
+    Private Sub ImportMaterialFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton2.Click
         Dim message As String = ""
         If _externalFolder = "保存場所未指定" Then
             Beep()
@@ -701,5 +701,20 @@ Partial Public Class GroupEditorForm
         End If
     End Sub
 
+
+    Private Sub ImportSymbolFiles(ByVal sender As Object, ByVal e As System.EventArgs) Handles HelpButton.Click
+        _columnName = "部材付加記号の読み込み"
+        Dim fileName As String
+        fileName = "F16_部材管理_備考.DAT"
+
+        Dim readResult As String = "読み込み失敗"
+        TryReadSettingsFile(fileName, readResult)
+    End Sub
+
+    Private Sub OnManagementFinished(ByVal sender As Object, ByVal e As System.EventArgs) Handles CloseButton2.Click
+
+        DispatchCommand()
+
+    End Sub
 
 End Class

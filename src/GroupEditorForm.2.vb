@@ -29,6 +29,9 @@ Partial Public Class GroupEditorForm
     Friend WithEvents BrowseSaveButton As System.Windows.Forms.Button
     Friend WithEvents SaveLocationBox As System.Windows.Forms.TextBox
     Friend WithEvents StartPrintButton As System.Windows.Forms.Button
+    ''' <summary>
+    ''' The two folder dialogs are independent, so each keeps its own last selected path.
+    ''' </summary>
     Friend WithEvents PrintFolderDialog As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents SaveFolderDialog As System.Windows.Forms.FolderBrowserDialog
     Friend WithEvents SaveCaptionLabel As System.Windows.Forms.Label
@@ -71,32 +74,32 @@ Partial Public Class GroupEditorForm
     ''' This runs on every CheckedChanged, both when the button is checked and when it is cleared,
     ''' because Checked is not tested.
     ''' </summary>
-    Private Sub SetLengthUnitDescription(ByVal sender As Object, ByVal e As EventArgs) Handles LengthUnitRadio.CheckedChanged
+    Private Sub SetLengthUnitDescription(ByVal sender As Object, ByVal e As EventArgs) Handles SingleSidedRadio.CheckedChanged
         Me._calcMethod = "単位重量(Kg/m)に、長さを掛ける"
         Me._calcFormula = "(Kg/m)x長さ"
     End Sub
 
-    Private Sub SetAreaUnitDescription(ByVal sender As Object, ByVal e As EventArgs) Handles AreaUnitRadio.CheckedChanged
+    Private Sub SetAreaUnitDescription(ByVal sender As Object, ByVal e As EventArgs) Handles DuplexRadio.CheckedChanged
         Me._calcMethod = "縦・横寸法に、単位重量(Kg/㎡)を掛ける"
         Me._calcFormula = "縦x横x(Kg/㎡)"
     End Sub
 
-    Private Sub SetAreaWeightDescription(ByVal sender As Object, ByVal e As EventArgs) Handles AreaWeightRadio.CheckedChanged
+    Private Sub SetAreaWeightDescription(ByVal sender As Object, ByVal e As EventArgs) Handles FitToPageRadio.CheckedChanged
         Me._calcMethod = "面積(㎡)に、単位重量(Kg/㎡)を掛ける"
         Me._calcFormula = "(㎡)x(Kg/㎡)"
     End Sub
 
-    Private Sub SetCountDescription(ByVal sender As Object, ByVal e As EventArgs) Handles CountUnitRadio.CheckedChanged
+    Private Sub SetCountDescription(ByVal sender As Object, ByVal e As EventArgs) Handles ActualSizeRadio.CheckedChanged
         Me._calcMethod = "本数（数量）に、重量(Kg/本)を掛ける"
         Me._calcFormula = "本数x(Kg/本)"
     End Sub
 
-    Private Sub SetUnspecifiedDescription(ByVal sender As Object, ByVal e As EventArgs) Handles UnspecifiedRadio.CheckedChanged
+    Private Sub SetUnspecifiedDescription(ByVal sender As Object, ByVal e As EventArgs) Handles ShrinkRadio.CheckedChanged
         ' _calcFormula is not changed here, so it keeps whatever the previous choice set.
         Me._calcMethod = "未指定"
     End Sub
 
-    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExitButton.Click
+    Private Sub OnExitClick(ByVal sender As Object, ByVal e As EventArgs) Handles ImportButton.Click
 
         Call CloseAndReturn()
 
@@ -113,12 +116,12 @@ Partial Public Class GroupEditorForm
         Me.Dispose()
         ' After Dispose only the main screens are touched. The section combo is reset to its first
         ' entry before the screens are shown, and focus goes to the code box last.
-        App.Devices.MainContext.CatalogStore.EditPanel.RefreshView()
-        App.Devices.MainContext.CatalogStore.SectionListForm.SectionCombo.SelectedIndex = 0
-        App.Devices.MainContext.CatalogStore.EditPanel.Show()
-        App.Devices.MainContext.CatalogStore.SectionListForm.Show()
-        App.Devices.MainContext.CatalogStore.SummaryForm.Show()
-        App.Devices.MainContext.CatalogStore.EditPanel.CodeTextBox.Focus()
+        App.Devices.MainContext.CatalogStore.MainForm.LoadMaterialMaster()
+        App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.SelectedIndex = 0
+        App.Devices.MainContext.CatalogStore.MainForm.Show()
+        App.Devices.MainContext.CatalogStore.MaterialMasterForm.Show()
+        App.Devices.MainContext.CatalogStore.MaterialForm.Show()
+        App.Devices.MainContext.CatalogStore.MainForm.EntryBox.Focus()
 
     End Sub
 
@@ -228,7 +231,7 @@ Partial Public Class GroupEditorForm
             PrintSetup.SavedPrinterName = "Canon98765"
             Call PrintSetup.InitPrinters()
             AppState.DetailText14 = Date.Now.ToString
-            Call App.Devices.MainContext.CatalogStore.EditPanel.ReloadPrintSettings()
+            Call App.Devices.MainContext.CatalogStore.MainForm.SaveInitData()
 
         End If
     End Sub

@@ -214,7 +214,7 @@ Partial Public Class GroupEditorForm
         End If
         Dim rawKey As String
         rawKey = combined
-        MainContext.CatalogStore.EditPanel.FormatDimensionKey(rawKey, formatted)
+        MainContext.CatalogStore.MainForm.FormatDimensionKey(rawKey, formatted)
         result = formatted
 
     End Sub
@@ -307,7 +307,7 @@ Partial Public Class GroupEditorForm
 
     End Sub
 
-    Private Sub AddMaterial(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddButton.Click
+    Private Sub AddMaterial(ByVal sender As Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
 
         ' Size and unit weight are both required. If either is blank, nothing happens.
         If TitleBox.Text = "" Or AuthorBox.Text = "" Then
@@ -518,7 +518,7 @@ Partial Public Class GroupEditorForm
         Next
     End Sub
 
-    Private Sub DeleteMaterial(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
+    Private Sub DeleteMaterial(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenButton.Click
 
         If TitleBox.Text = "" Or AuthorBox.Text = "" Then
         Else

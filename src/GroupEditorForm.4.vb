@@ -161,19 +161,19 @@ CCWWEEEDD:
         SourceBox.Text = _categoryNames(idx)
     End Sub
 
-    Private Sub OnPrintLeftChecked(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles PrintLeftRadio.CheckedChanged
+    Private Sub OnPrintLeftChecked(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles GrayscaleRadio.CheckedChanged
         _keyword = "左に印刷"
     End Sub
-    Private Sub OnPrintTopChecked(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles PrintTopRadio.CheckedChanged
+    Private Sub OnPrintTopChecked(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles ColorRadio.CheckedChanged
         _keyword = "上に印刷"
     End Sub
-    Private Sub OnPrintBothChecked(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles PrintBothRadio.CheckedChanged
+    Private Sub OnPrintBothChecked(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles LandscapeRadio.CheckedChanged
         _keyword = "両方に印刷"
     End Sub
-    Private Sub OnPrintNoneChecked(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles PrintNoneRadio.CheckedChanged
+    Private Sub OnPrintNoneChecked(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles PortraitRadio.CheckedChanged
         _keyword = "印刷しない"
     End Sub
-    Private Sub OnCompleteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrinterList.SelectedIndexChanged
+    Private Sub OnCompleteClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionsList.SelectedIndexChanged
         If _printStatus = "完了" Then
             PrintSetup.SelectPrinter()
 
@@ -193,7 +193,7 @@ CCWWEEEDD:
 
 
 #Region "グループの編集"
-    Private Sub OnNewGroupClick(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles NewGroupButton.Click
+    Private Sub OnNewGroupClick(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles ExportButton.Click
         '新しいグループの入力
         _logText = "ｸﾞﾙｰﾌﾟの新規作成"
         MainTabs.Visible = False
@@ -438,7 +438,7 @@ CCWWEEEDD:
         Exit Sub
     End Sub
 
-    Private Sub OnRenameClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RenameButton.Click
+    Private Sub OnRenameClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshButton.Click
         'グループの名称の変更
         Dim wstr As String, msgstyle As Short
         ' This exact-case list blocks renaming of the reserved groups.
@@ -539,7 +539,7 @@ CCWWEEEDD:
 
     End Sub
 
-    Private Sub OnDeleteClick(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
+    Private Sub OnDeleteClick(ByVal sendr As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
         '画面上に表示されているグループを削除する
         Dim wstr As String, msgstyle As Short
         Select Case _selectedCode

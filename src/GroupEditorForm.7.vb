@@ -200,6 +200,10 @@ Partial Public Class GroupEditorForm
                 LoadMaterialMaster()
                 ItemsList.SelectedIndex = GroupCount - 1
 
+            Case "部材ﾏｽﾀｰの管理"
+                EndMasterManagement()
+                LoadMaterialMaster()
+
         End Select
 
     End Sub
@@ -389,6 +393,26 @@ Partial Public Class GroupEditorForm
         Dim list As Control = SourceList
         ' The list is cleared first so that opening this editor again does not add the remarks a
         ' second time.
+        Call LoadRemarksIntoList(list)
+
+    End Sub
+    Private Sub EndMasterManagement()
+
+        OutputGroup.Location = New System.Drawing.Point(14, 880)
+
+        Dim enabled As Boolean = True
+        SetAllControlsEnabled(enabled)
+
+        _cursorX = Me.Left + MainTabs.Left + ApplyButton.Left + ApplyButton.Width / 2
+        _cursorY = Me.Top + _cursorYOffset + MainTabs.Top + _maxValue + ApplyButton.Top + ApplyButton.Height / 2
+
+        Dim cursorPoint As New System.Drawing.Point(_cursorX, _cursorY)
+        System.Windows.Forms.Cursor.Position = cursorPoint
+
+        MainTabs.Visible = True
+
+        SourceList.Items.Clear()
+        Dim list As Control = SourceList
         Call LoadRemarksIntoList(list)
 
     End Sub

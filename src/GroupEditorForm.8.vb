@@ -2,7 +2,7 @@ Partial Public Class GroupEditorForm
     Inherits Form
 
     'ｸﾞﾙｰﾌﾟ作成
-    Private Sub SubmitGroupInput(ByVal as回路X As Object, ByVal by回路Y As System.EventArgs) Handles CreateGroupButton.Click
+    Private Sub SubmitGroupInput(ByVal as回路X As Object, ByVal by回路Y As System.EventArgs) Handles PrintButton.Click
         Dim do要素Y As String '-# 作成メッセージ要素
         Dim do要素X As String '-# 処理メッセージ要素
 
@@ -294,7 +294,7 @@ Partial Public Class GroupEditorForm
         Me.ItemsList.SelectedIndex = CuttingData.GroupCount - 1
     End Sub
 
-    Private Sub DeleteSelectedGroup(ByVal as回路X As Object, ByVal by回路Y As System.EventArgs) Handles DeleteGroupButton.Click
+    Private Sub DeleteSelectedGroup(ByVal as回路X As Object, ByVal by回路Y As System.EventArgs) Handles SaveButton.Click
         Dim ia回路X As Short
         Dim ia要素Y As String = ""
 

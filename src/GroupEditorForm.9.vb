@@ -1,6 +1,6 @@
 Partial Public Class GroupEditorForm
     Inherits System.Windows.Forms.Form
-    Private Sub ConfirmGroupRename(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RenameGroupButton.Click
+    Private Sub ConfirmGroupRename(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadButton.Click
         ' Built from the current FileCode before FileCode is overwritten with the new name below,
         ' so it still names the group's existing data file when the rename runs.
         Dim oldFileName As String = "\" + Trim(CuttingData.Groups(PageWidth).FileCode) + ".DAT"
@@ -102,7 +102,7 @@ NextStep:
         Global.App.Devices.MainContext.FileHelper.FileSystem.RenameFile(oldFilePath, newFileName)
         DispatchCommand()
     End Sub
-    Private Sub BeginBulkCodeChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeCodeButton.Click
+    Private Sub BeginBulkCodeChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click
         Dim enabledFlag As Boolean
         Dim answer As Short
         Dim message As String
@@ -162,7 +162,7 @@ NextStep:
         Me.LeftBox.Focus()
         GroupCount = PageWidth
     End Sub
-    Private Sub BeginCalcMethodChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeCalcButton.Click
+    Private Sub BeginCalcMethodChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcAreaButton.Click
         Dim enabledFlag As Boolean
         Dim answer As Short
         Dim message As String
@@ -215,7 +215,7 @@ NextStep:
         Cursor.Position = New Point(CInt(_cursorX), CInt(_cursorY))
         GroupCount = PageWidth
     End Sub
-    Private Sub BeginSortOrderChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeSortButton.Click
+    Private Sub BeginSortOrderChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintPreviewButton.Click
         Dim enabledFlag As Boolean
         Dim answer As Short
         Dim message As String
@@ -264,7 +264,7 @@ NextStep:
         Cursor.Position = New Point(CInt(_cursorX), CInt(_cursorY))
         GroupCount = PageWidth
     End Sub
-    Private Sub BeginSpecialGroupChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpecialGroupButton.Click
+    Private Sub BeginSpecialGroupChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcCountButton.Click
         _logText = "ﾏｲｽﾍﾟｼｬﾙｸﾞﾙｰﾌﾟに変更"
         Me.MainTabs.Visible = False
         Me.CalcLengthButton.Top = 300
@@ -451,5 +451,16 @@ NextStep:
         Next
         FileClose(fileNumber)
         DispatchCommand()
+    End Sub
+    Private Sub SetSortModeAuto(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TopPrintRadio.CheckedChanged
+        _sortMode = "AutSort"
+    End Sub
+    Private Sub SetSortModeNone(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LeftPrintRadio.CheckedChanged
+        _sortMode = "SortNon"
+    End Sub
+    Private Sub OpenManualReorder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSettingsButton.Click
+        CuttingData.flnpat = CuttingData.GroupFilePath
+        My.Forms.ReorderForm.Show()
+        Me.Hide()
     End Sub
 End Class

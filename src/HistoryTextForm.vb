@@ -50,11 +50,11 @@ Public Class HistoryTextForm
 
         Me.Dispose()
 
-        EditPanel.Show()
-        SectionListForm.Show()
-        Form3.Show()
+        MainForm.Show()
+        MaterialMasterForm.Show()
+        MaterialForm.Show()
         ' Focus is set only after the editing windows are shown again.
-        EditPanel.TextBox1.Focus()
+        MainForm.TextBox1.Focus()
 
     End Sub
 

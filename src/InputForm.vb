@@ -9,9 +9,9 @@ Public Class InputForm
 
         FormCodeLabel.Text = "F06"
 
-        My.Forms.EditPanel.Enabled = False
-        My.Forms.SectionListForm.Enabled = False
-        My.Forms.MenuForm.Enabled = False
+        My.Forms.MainForm.Enabled = False
+        My.Forms.MaterialMasterForm.Enabled = False
+        My.Forms.MaterialForm.Enabled = False
 
         ' The title suffix shows the mode F06_重量の計算 uses: (四) takes the rounded value, (J) the
         ' truncated one.
@@ -38,8 +38,8 @@ Public Class InputForm
         ' The list selections are saved 1-based so a close without completed input can put
         ' them back, since the lookup changes both. With nothing selected, 0 is stored and -1
         ' restored.
-        AppState.LayoutMode01 = My.Forms.SectionListForm.ComboBox1.SelectedIndex + 1
-        AppState.LayoutMode02 = My.Forms.SectionListForm.ComboBox2.SelectedIndex + 1
+        AppState.LayoutMode01 = My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex + 1
+        AppState.LayoutMode02 = My.Forms.MaterialMasterForm.MaterialListBox.SelectedIndex + 1
         ' Until a size passes all checks, Confirm takes the restore path.
         AppState.TagText02 = "正規の手続きでの入力完了ではない"
     End Sub
@@ -235,9 +235,9 @@ LOOP_NEXT:
 
     Public Sub CompleteAndClose()
 
-        My.Forms.EditPanel.Enabled = True
-        My.Forms.SectionListForm.Enabled = True
-        My.Forms.MenuForm.Enabled = True
+        My.Forms.MainForm.Enabled = True
+        My.Forms.MaterialMasterForm.Enabled = True
+        My.Forms.MaterialForm.Enabled = True
 
         ' The settings file is written on every close, including cancel, so the input mode
         ' chosen is kept for the next load.
@@ -245,9 +245,9 @@ LOOP_NEXT:
 
         Select Case AppState.LabelText01
             Case "行う"
-                My.Forms.EditPanel.RadioButton2.Focus()
+                My.Forms.MainForm.RadioButton2.Focus()
             Case "行わない"
-                Call My.Forms.EditPanel.既登録ﾅﾝﾊﾞｰの表示()
+                Call 既登録ナンバーの表示()
         End Select
         Me.Close()
     End Sub
@@ -261,8 +261,8 @@ LOOP_NEXT:
     Private Sub F06_正規の手続きでの入力に不足()
 
         ' Puts back the selections saved at load.
-        My.Forms.SectionListForm.ComboBox1.SelectedIndex = AppState.LayoutMode01 - 1
-        My.Forms.SectionListForm.ComboBox2.SelectedIndex = AppState.LayoutMode02 - 1
+        My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = AppState.LayoutMode01 - 1
+        My.Forms.MaterialMasterForm.MaterialListBox.SelectedIndex = AppState.LayoutMode02 - 1
 
         CompleteAndClose()
 
@@ -511,6 +511,8 @@ LOOP_NEXT:
                             Call F06_BTの単位重量の計算()
                     End Select
                     Call F06_既登録ﾃﾞｰﾀの点検()
+                    AppState.TagText02 = "正規の手続きでの入力完了"
+                    ConfirmButton.BackColor = Color.Yellow
                     ConfirmButton.Focus()
                 End If
             Case "*"c
@@ -791,8 +793,8 @@ LOOP_NEXT:
             Application.DoEvents()
             Continue Do
         Loop
-        My.Forms.SectionListForm.ComboBox1.Items.Clear()
-        Call My.Forms.EditPanel.フレームの表示()
+        My.Forms.MaterialMasterForm.GroupListBox.Items.Clear()
+        Call My.Forms.MainForm.LoadMaterialMaster()
         Dim NA, FOUNDBC, FOUNDGL As Short
         Dim FOUNDBUHIN As Boolean
         Dim FOUNDBUHINSAIZU As Boolean
@@ -801,17 +803,17 @@ LOOP_NEXT:
         ' The BH row is selected for BT entries too. With no BH row, FOUNDGL stays 0 and the
         ' selection is cleared with -1.
         For NGL = 1 To CuttingData.RowCount
-            MojiretuF = Trim(My.Forms.SectionListForm.ComboBox1.Items(NGL - 1))
+            MojiretuF = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NGL - 1))
             If MojiretuF = "BH" Then
                 FOUNDGL = NGL
                 Exit For
             End If
         Next NGL
-        My.Forms.SectionListForm.ComboBox1.SelectedIndex = FOUNDGL - 1
+        My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = FOUNDGL - 1
         Application.DoEvents()
         AppState.LineThickness5 = AppState.LineThickness5 + 1
         For NBUHIN = 1 To CuttingData.ColumnCount
-            MojiretuF = Trim(My.Forms.SectionListForm.ComboBox2.Items(NBUHIN - 1))
+            MojiretuF = Trim(My.Forms.MaterialMasterForm.MaterialListBox.Items(NBUHIN - 1))
             ' Contains is a substring test, so the first item whose text includes both strings
             ' is taken, even with more text around them.
             FOUNDBUHIN = MojiretuF.Contains(AppState.Caption08)
@@ -824,7 +826,7 @@ LOOP_NEXT:
         Next NBUHIN
         NA = NA
         ' With no match FOUNDBC is 0, and the index becomes -1, clearing the selection.
-        My.Forms.SectionListForm.ComboBox2.SelectedIndex = FOUNDBC - 1
+        My.Forms.MaterialMasterForm.MaterialListBox.SelectedIndex = FOUNDBC - 1
         NA = NA
 
     End Sub
@@ -961,17 +963,17 @@ LOOP_NEXT:
                         Exit For
                     End If
                 Next NLOOP
-                Call My.Forms.EditPanel.登録状況のクリア()
+                Call 登録状況のクリア()
 
                 For NLOOP As Integer = 1 To CuttingData.RowCount
-                    Mojiretu_W = Trim(My.Forms.SectionListForm.ComboBox1.Items(NLOOP - 1))
+                    Mojiretu_W = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NLOOP - 1))
                     If Mojiretu_W = "BH" Then
                     Else
                         GYO = NLOOP
                         Exit For
                     End If
                 Next NLOOP
-                My.Forms.SectionListForm.ComboBox1.SelectedIndex = GYO - 1
+                My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = GYO - 1
                 Application.DoEvents()
 
                 Dim ジュニア(1000), ジュニア_L(1000) As CuttingData.PartRecord
@@ -1014,19 +1016,19 @@ LOOP_NEXT:
                     FilePut(IFILENO, CuttingData.CurrentRecord, NLOOP)
                 Next NLOOP
                 FileClose(IFILENO)
-                My.Forms.SectionListForm.ComboBox1.Items.Clear()
-                Call My.Forms.EditPanel.フレームの表示()
+                My.Forms.MaterialMasterForm.GroupListBox.Items.Clear()
+                Call My.Forms.MainForm.LoadMaterialMaster()
                 For NGL As Integer = 1 To CuttingData.RowCount
-                    Mojiretu_W = Trim(My.Forms.SectionListForm.ComboBox1.Items(NGL - 1))
+                    Mojiretu_W = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NGL - 1))
                     If Mojiretu_W = "BH" Then
                         GYO = NGL
                         Exit For
                     End If
                 Next NGL
-                My.Forms.SectionListForm.ComboBox1.SelectedIndex = GYO - 1
+                My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = GYO - 1
                 Application.DoEvents()
                 ' Selects the first item of the rebuilt list.
-                My.Forms.SectionListForm.ComboBox2.SelectedIndex = 0
+                My.Forms.MaterialMasterForm.MaterialListBox.SelectedIndex = 0
                 Call CompleteAndClose()
             Case 7 'Noだった場合
         End Select
@@ -1062,17 +1064,17 @@ LOOP_NEXT:
                         Exit For
                     End If
                 Next NLOOP
-                Call My.Forms.EditPanel.登録状況のクリア()
+                Call 登録状況のクリア()
 
                 For NLOOP As Integer = 1 To CuttingData.RowCount
-                    Mojiretu_W = Trim(My.Forms.SectionListForm.ComboBox1.Items(NLOOP - 1))
+                    Mojiretu_W = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NLOOP - 1))
                     If Mojiretu_W = "BH" Then
                     Else
                         GYO = NLOOP
                         Exit For
                     End If
                 Next NLOOP
-                My.Forms.SectionListForm.ComboBox1.SelectedIndex = GYO - 1
+                My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = GYO - 1
                 Application.DoEvents()
 
                 Dim ジュニア(1000), ジュニア_L(1000) As CuttingData.PartRecord
@@ -1115,18 +1117,18 @@ LOOP_NEXT:
                     FilePut(IFILENO, CuttingData.CurrentRecord, NLOOP)
                 Next NLOOP
                 FileClose(IFILENO)
-                My.Forms.SectionListForm.ComboBox1.Items.Clear()
-                Call My.Forms.EditPanel.フレームの表示()
+                My.Forms.MaterialMasterForm.GroupListBox.Items.Clear()
+                Call My.Forms.MainForm.LoadMaterialMaster()
                 For NGL As Integer = 1 To CuttingData.RowCount
-                    Mojiretu_W = Trim(My.Forms.SectionListForm.ComboBox1.Items(NGL - 1))
+                    Mojiretu_W = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NGL - 1))
                     If Mojiretu_W = "BH" Then
                         GYO = NGL
                         Exit For
                     End If
                 Next NGL
-                My.Forms.SectionListForm.ComboBox1.SelectedIndex = GYO - 1
+                My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = GYO - 1
                 Application.DoEvents()
-                My.Forms.SectionListForm.ComboBox2.SelectedIndex = 0
+                My.Forms.MaterialMasterForm.MaterialListBox.SelectedIndex = 0
                 Call CompleteAndClose()
             Case 7 'Noだった場合
         End Select
@@ -1182,6 +1184,14 @@ LOOP_NEXT:
         End Select
         ConfirmButton.BackColor = CancelButton.BackColor
         AppState.TagText02 = "正規の手続きでの入力完了ではない"
+    End Sub
+
+    ''' <summary>
+    ''' Clears the registration status shown for the last size (ﾘｽﾄの中に同一ｻｲｽﾞが存在？) back
+    ''' to its load-time value, after a bulk delete reset the group's stored status.
+    ''' </summary>
+    Private Sub 登録状況のクリア()
+        DuplicateStatusLabel.Text = "不明"
     End Sub
 
 End Class

@@ -10,7 +10,7 @@ Partial Public Class MainForm
     ''' Makes no checks of its own. Every exit through this handler goes straight to
     ''' ExitApplication, so any confirmation must happen before it is raised.
     ''' </summary>
-    Private Sub OnExitClicked(sender As Object, e As EventArgs)
+    Private Sub OnExitClicked(sender As Object, e As EventArgs) Handles ToolStripButton13.Click
 
         ExitApplication()
 
@@ -45,8 +45,8 @@ Partial Public Class MainForm
         SaveInitData()
         ' The two list windows are closed explicitly before End, because End stops the process at
         ' once without running the normal close sequence of forms still open.
-        App.Devices.MainContext.CatalogStore.SectionListForm.Close()
-        App.Devices.MainContext.CatalogStore.SectionDetailForm.Close()
+        App.Devices.MainContext.CatalogStore.MaterialMasterForm.Close()
+        App.Devices.MainContext.CatalogStore.MaterialForm.Close()
         End
     End Sub
 End Class

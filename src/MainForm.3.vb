@@ -9,7 +9,7 @@ Partial Public Class MainForm
 
 
     '-------------------------------------------------------------------------
-    Private Sub SaveInitData()
+    Public Sub SaveInitData()
 
         ' Writes DetailText03 to DetailText22 into SheetNames(1) to SheetNames(20), leaving slot 0
         ' unused, then shrinks SheetNames again once the file is written.
@@ -388,9 +388,9 @@ Partial Public Class MainForm
         Me.Text = "  よろずや 2019     ( " & AppState.CustomerName & " ) "
 
         '-----------------------------------------------
-        My.Forms.SectionListForm.Owner = Me
+        My.Forms.MaterialMasterForm.Owner = Me
         ' As owned forms these stay above this window and minimize and close with it.
-        My.Forms.DataListForm.Owner = Me
+        My.Forms.MaterialForm.Owner = Me
 
         '-----------------
         Call LoadConditionTable()
@@ -441,7 +441,7 @@ Partial Public Class MainForm
         NoteBox.Text = ""
         TitleBox.Text = ""
         FileNameBox.Text = ""
-        CountLabel.Text = ""
+        RowCountLabel.Text = ""
         MessageLabel.Text = ""
 
         '----------------
@@ -478,7 +478,7 @@ Partial Public Class MainForm
     End Sub
 
     '------------------------------------------------------------------------
-    Private Sub OnStartupTimerTick(sender As Object, e As System.EventArgs)
+    Private Sub OnStartupTimerTick(sender As Object, e As System.EventArgs) Handles Timer1.Tick
 
         '----------------------------------------------
         StartupTimer.Enabled = False
@@ -491,7 +491,7 @@ Partial Public Class MainForm
     End Sub
 
     '------------------------------------------------------------------------
-    Private Sub OnNewClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnNewClick(sender As System.Object, e As System.EventArgs) Handles ToolStripButton2.Click
 
         '+++++++++++++++++++++++++++++++++++++++++++++
         AppState.DrawingNumber = "新規"
@@ -504,7 +504,7 @@ Partial Public Class MainForm
     End Sub
 
     '------------------------------------------------------------------------
-    Private Sub OnAddClick(sender As System.Object, e As System.EventArgs)
+    Private Sub OnAddClick(sender As System.Object, e As System.EventArgs) Handles ToolStripButton4.Click
 
         '+++++++++++++++++++++++++++++++++++++++++++++
         AppState.DrawingNumber = "追加"
@@ -574,7 +574,7 @@ Partial Public Class MainForm
                 '------------------------------
                 If AppState.Approver = "ｲﾝﾃﾞｯｸｽﾌｧｲﾙ無し" Then
                     AppState.NoteText05 = "ｲﾝﾃﾞｯｸｽだけの新規作成"
-                    My.Forms.IndexFileForm.Show()
+                    My.Forms.ItemRegistrationForm.Show()
                 End If
                 '--------------
 
@@ -610,7 +610,7 @@ Partial Public Class MainForm
         Select Case dr
             Case Windows.Forms.DialogResult.OK
                 '-----------
-                AppState.Option06 = OpenDataDialog.FileName
+                AppState.Option06 = OpenDataDialog.FileName.Replace("/", "\")
                 '-----------
                 data = Split(AppState.Option06, "\")
                 nl% = UBound(data)
@@ -644,12 +644,12 @@ Partial Public Class MainForm
                 Dim asdf As String
                 Dim sw As String
 
-                ' Only a path starting with a drive letter from A: to Z: gets "ＯＫ". A path
+                ' Only a path starting with a drive letter from A: to Z: (or a local "/" path) gets "ＯＫ". A path
                 ' starting with "\\" never matches and returns "ＮＧ" after the message.
                 asdf = UCase(AppState.Option06.Substring(0, 2))
                 baseCode = Asc("A")
                 hen = ""
-                sw = "不一致"
+                If OpenDataDialog.FileName.StartsWith("/") Then sw = "一致" Else sw = "不一致"
                 For nl2 = 1 To 27
                     hen = CStr(Chr(baseCode - 1 + nl2)) & ":"
                     If hen = asdf Then
@@ -760,13 +760,13 @@ Partial Public Class MainForm
         ReDim Preserve CuttingData.Records(AppState.PageCount)
 
         '-----------------------
-        CountLabel.Text = CStr(Str(AppState.PageCount)) & " 件"
+        RowCountLabel.Text = CStr(Str(AppState.PageCount)) & " 件"
 
     End Sub
 
 
     '------------------------------------------------------------------------
-    Private Sub OnColumnWidthChanged(sender As Object, e As System.Windows.Forms.DataGridViewColumnEventArgs)
+    Private Sub OnColumnWidthChanged(sender As Object, e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGridView1.ColumnWidthChanged
 
         ' Every change rechecks all nine columns, not only e.Column, and stores each width into
         ' GridColumns, so RewriteConditionFile writes the user's widths back. While StartupStatus
@@ -805,7 +805,7 @@ Partial Public Class MainForm
     End Sub
 
     '------------------------------------------------------------------------
-    Private Sub OnRowHeaderWidthChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub OnRowHeaderWidthChanged(sender As System.Object, e As System.EventArgs) Handles DataGridView1.RowHeadersWidthChanged
 
         ' The row header shares GridColumns(8) with grid column 8 for both the limits and the
         ' stored ColumnWidth, so whichever of the two changes last decides the saved value.

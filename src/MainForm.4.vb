@@ -1,7 +1,7 @@
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleNewProjectClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HandleNewProjectClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
 
         ' The default is "必要", so every state except "保存は不必要" saves before the data is cleared.
         Dim w保存要否 As String = "必要"
@@ -44,7 +44,7 @@ Partial Public Class MainForm
 
         OutputFolderName = "新規物件入力中"
         NoteText05 = "ﾌｧｲﾙの新規作成"
-        InputForm.Show()
+        ItemRegistrationForm.Show()
 
     End Sub
 
@@ -118,7 +118,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub OnGridCellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
 
         Dim wStop As Integer
         Dim y As Integer

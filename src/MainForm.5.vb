@@ -257,7 +257,7 @@ Partial Public Class MainForm
         ' that call throws, it stays "許可しない".
         AppState.PathPart05 = "許可しない"
 
-        My.Forms.MaterialsForm.FinalizeMaterials()
+        My.Forms.MaterialForm.SelectCurrentMaterial()
 
         AppState.PathPart05 = "許可する"
 
@@ -300,11 +300,11 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub OnResetRequested(sender As Object, e As EventArgs)
+    Private Sub OnResetRequested(sender As Object, e As EventArgs) Handles 各設定値の初期化FDﾄﾞﾗｲﾌﾞの変更ToolStripMenuItem.Click
         Call RestoreLayout()
     End Sub
 
-    Private Sub OnRestartRequested(sender As Object, e As EventArgs)
+    Private Sub OnRestartRequested(sender As Object, e As EventArgs) Handles ToolStripButton12.Click
         Call RestoreLayout()
     End Sub
 
@@ -313,8 +313,8 @@ Partial Public Class MainForm
         ' The forms stay hidden while layout, folders and options are reset. They are shown again
         ' only after SettingsButton_Click has run.
         Me.Hide()
-        My.Forms.SectionListForm.Hide()
-        My.Forms.MaterialsForm.Hide()
+        My.Forms.MaterialMasterForm.Hide()
+        My.Forms.MaterialForm.Hide()
 
         ' Settings 04-06, 10-12 and 16-18 take the values of 01-03, 07-09 and 13-15.
         AppState.ShortSetting04 = AppState.ShortSetting01
@@ -328,8 +328,8 @@ Partial Public Class MainForm
         AppState.ShortSetting18 = AppState.ShortSetting15
 
         Call ApplyWindowLayout()
-        My.Forms.SectionListForm.ResetLayout()
-        My.Forms.MaterialsForm.ResetLayout()
+        My.Forms.MaterialMasterForm.LayoutControls()
+        My.Forms.MaterialForm.ResizeMaterialList()
 
         AppState.ReportFolder = AppState.BackupFolder
 
@@ -346,16 +346,16 @@ Partial Public Class MainForm
         Call SettingsButton_Click(SettingsButton, New EventArgs())
 
         Me.Show()
-        My.Forms.SectionListForm.Show()
-        My.Forms.MaterialsForm.Show()
+        My.Forms.MaterialMasterForm.Show()
+        My.Forms.MaterialForm.Show()
 
-        My.Forms.MainForm.Top = 100
-        My.Forms.MainForm.Left = 100
+        My.Forms.CuttingPlanForm.Top = 100
+        My.Forms.CuttingPlanForm.Left = 100
         ' ItemsForm sits 5 pixels under the main form. A main form 300 high puts its top at 100 +
         ' 300 + 5 = 405.
-        My.Forms.ItemsForm.Top = My.Forms.MainForm.Top + My.Forms.MainForm.Height + 5
-        My.Forms.ItemsForm.Left = My.Forms.MainForm.Left
-        My.Forms.ItemsForm.Height = 358
+        My.Forms.MaterialPlanForm.Top = My.Forms.CuttingPlanForm.Top + My.Forms.CuttingPlanForm.Height + 5
+        My.Forms.MaterialPlanForm.Left = My.Forms.CuttingPlanForm.Left
+        My.Forms.MaterialPlanForm.Height = 358
 
         AppState.DetailText03 = DateTime.Now.ToString()
         AppState.DetailText04 = "未完了"
@@ -428,7 +428,7 @@ Partial Public Class MainForm
     ''' cells, then sorts them ascending. Slot 0 is never filled. Cells in rows 5, 2 and 5 give
     ''' ChangeCount = 2 and rows 2, 5.
     ''' </summary>
-    Private Sub TrackSelectedRows(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)  'ソートキー作成、シェルソートモジュールの呼び出し
+    Private Sub TrackSelectedRows(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DataGridView1.MouseUp  'ソートキー作成、シェルソートモジュールの呼び出し
 
         Dim strbuf As String
         Dim j, i, egol, egor As Integer

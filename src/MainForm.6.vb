@@ -1,10 +1,8 @@
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents batchMaterialMenuItem As ToolStripMenuItem
-
     Private Sub HandleLengthKeyPress(ByVal sender As Object,
-                  ByVal e As System.Windows.Forms.KeyPressEventArgs)
+                  ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
 
         'フォームロードの状態か、判定する
         If AppState.OutputFolderName = "ﾌｫｰﾑﾛｰﾄﾞ状態" Then
@@ -117,11 +115,11 @@ Partial Public Class MainForm
                 'ヘルプ呼び出し
                 e.KeyChar = Chr(0)  '入力された文字
                 gao.Text = ""    '表示クリア
-                App.Devices.MainContext.CatalogStore.fxu.Show()
+                App.Devices.MainContext.CatalogStore.HistoryTextForm.Show()
         End Select
     End Sub
 
-    Private Sub HandleLengthClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleLengthClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox5.MouseClick
         '製品 長さ
         qm()     'フォーカス設定を除く、必要な初期設定
         'Focusは、テキストボックスをクリックして移動する
@@ -130,7 +128,7 @@ Partial Public Class MainForm
         gao.SelectionStart = gao.Text.Length
     End Sub
 
-    Private Sub HandleLengthKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleLengthKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyDown
         ' The left arrow resets the entry state and returns focus to the length box.
         If e.KeyCode = Keys.Left Then
             qm()     'フォーカス設定を除く、必要な初期設定
@@ -141,7 +139,7 @@ Partial Public Class MainForm
 
     '*****************************************************************************************************************
     Private Sub HandleCountKeyPress(ByVal sender As Object,
-                  ByVal e As System.Windows.Forms.KeyPressEventArgs)
+                  ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox6.KeyPress
 
         'フォームロードの状態か、判定する
         If AppState.OutputFolderName = "ﾌｫｰﾑﾛｰﾄﾞ状態" Then
@@ -231,7 +229,7 @@ Partial Public Class MainForm
     End Sub
 
     '*****************************************************************************************************************
-    Private Sub HandleCountClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub HandleCountClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox6.MouseClick
         '製品 本数
         qm()     'フォーカス設定を除く、必要な初期設定
         'Focusは、テキストボックスをクリックして移動する
@@ -291,7 +289,7 @@ Partial Public Class MainForm
     End Sub
 
     '--------------------------------------------------------------------------------------------
-    Private Sub HandleCountKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub HandleCountKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox6.KeyDown
         ' The left arrow resets the entry state and returns focus to the count box.
         If e.KeyCode = Keys.Left Then
             qm()     'フォーカス設定を除く、必要な初期設定
@@ -302,7 +300,7 @@ Partial Public Class MainForm
 
     '*****************************************************************************************************************
     Private Sub HandleBundleKeyPress(ByVal sender As Object,
-                  ByVal e As System.Windows.Forms.KeyPressEventArgs)
+                  ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox10.KeyPress
         Dim KEY1 As String
         KEY1 = CStr(e.KeyChar)
         ' The typed key is echoed centred first. A valid key replaces it with ○ or ●; any

@@ -37,13 +37,13 @@ Partial Public Class MainForm
                 Exit Sub
         End Select
     End Sub
-    Private Sub ShowRenameForm(sender As System.Object, e As System.EventArgs) Handles RenameButton.Click
+    Private Sub ShowRenameForm(sender As System.Object, e As System.EventArgs) Handles ToolbarButtonOne.Click
         AppState.NoteText05 = "ﾌｧｲﾙの名称など変更"
-        App.Devices.MainContext.CatalogStore.RenameForm.Show()
+        App.Devices.MainContext.CatalogStore.ItemRegistrationForm.Show()
     End Sub
 
 
-    Private Sub SaveDetailFileClick(sender As System.Object, e As System.EventArgs)
+    Private Sub SaveDetailFileClick(sender As System.Object, e As System.EventArgs) Handles ToolStripButton3.Click
         SaveDetailFile()
     End Sub
     ''' <summary>
@@ -63,7 +63,7 @@ Partial Public Class MainForm
         DetailSaveDialog.Filter = "よろずやﾌｧｲﾙ(*.MEI)|*.MEI"
         DetailSaveDialog.FileName = AppState.Option07 & ".MEI"
         If DetailSaveDialog.ShowDialog() = DialogResult.OK Then
-            AppState.Option06 = DetailSaveDialog.FileName
+            AppState.Option06 = DetailSaveDialog.FileName.Replace("/", "\")
             sp0 = Split(AppState.Option06, "\")
             m8 = UBound(sp0, 1)
             Dim ex_ As String
@@ -172,10 +172,10 @@ Partial Public Class MainForm
                 MsgBox(ip, , "新しいｲﾝﾃﾞｯｸｽﾌｧｲﾙを作成")
         End Select
     End Sub
-    Private Sub AppendAfterButtonClick(sender As System.Object, e As System.EventArgs) Handles AppendAfterButton.Click
+    Private Sub AppendAfterButtonClick(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         AppendRowAfterCurrent()
     End Sub
-    Private Sub AppendAfterMenuClick(sender As System.Object, e As System.EventArgs)
+    Private Sub AppendAfterMenuClick(sender As System.Object, e As System.EventArgs) Handles FileMenuOpen.Click
         AppendRowAfterCurrent()
     End Sub
     ''' <summary>
@@ -185,7 +185,7 @@ Partial Public Class MainForm
     Private Sub AppendRowAfterCurrent()
         If AppState.PageCount < 1 Then Exit Sub
         AppState.RefreshCount = 0
-        StatusLabel.Text = "後ろに追加中"
+        MessageLabel.Text = "後ろに追加中"
         ClearInput()
         Dim c1 As Integer
         Dim c2 As Integer
@@ -196,10 +196,10 @@ Partial Public Class MainForm
         AppState.OutputFolderName = "後ろに追加中"
         ShowInputForm()
     End Sub
-    Private Sub AppendLastButtonClick(sender As System.Object, e As System.EventArgs) Handles AppendLastButton.Click
+    Private Sub AppendLastButtonClick(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         AppendRowAtLast()
     End Sub
-    Private Sub AppendLastMenuClick(sender As System.Object, e As System.EventArgs)
+    Private Sub AppendLastMenuClick(sender As System.Object, e As System.EventArgs) Handles FileMenuNew.Click
         AppendRowAtLast()
     End Sub
     Private Sub AppendRowAtLast()
@@ -208,17 +208,17 @@ Partial Public Class MainForm
         ' Moves the current cell to the last grid row, so the grid shows where the new row will
         ' go.
         DetailGrid.CurrentCell = DetailGrid(0, AppState.PageCount - 1)
-        StatusLabel.Text = "最後に追加中"
+        MessageLabel.Text = "最後に追加中"
         ClearInput()
         AppState.CopyCount = AppState.PageCount
         AppState.PaperHeight = 0
         AppState.OutputFolderName = "最後に追加中"
         ShowInputForm()
     End Sub
-    Private Sub DeleteRowsButtonClick(sender As System.Object, e As System.EventArgs) Handles DeleteRowsButton.Click
+    Private Sub DeleteRowsButtonClick(sender As System.Object, e As System.EventArgs) Handles Button3.Click
         DeleteSelectedRows()
     End Sub
-    Private Sub DeleteRowsMenuClick(sender As System.Object, e As System.EventArgs)
+    Private Sub DeleteRowsMenuClick(sender As System.Object, e As System.EventArgs) Handles FileMenuSave.Click
         DeleteSelectedRows()
     End Sub
     ''' <summary>
@@ -321,13 +321,13 @@ Partial Public Class MainForm
         Exit Sub
 950:    m25 = m25
     End Sub
-    Private Sub EditRowButtonClick(sender As System.Object, e As System.EventArgs) Handles EditRowButton.Click
+    Private Sub EditRowButtonClick(sender As System.Object, e As System.EventArgs) Handles Button4.Click
         ' The confirm mode is stored before it is overridden, so the previous value is not lost.
         _savedConfirmMode = AppState.LabelText06
         AppState.LabelText06 = "確認無し"
         EditCurrentRow()
     End Sub
-    Private Sub EditRowMenuClick(sender As System.Object, e As System.EventArgs)
+    Private Sub EditRowMenuClick(sender As System.Object, e As System.EventArgs) Handles FileMenuSaveAs.Click
         _savedConfirmMode = AppState.LabelText06
         AppState.LabelText06 = "確認無し"
         EditCurrentRow()
@@ -401,12 +401,12 @@ Partial Public Class MainForm
         ShowInputForm()
 950:
     End Sub
-    Private Sub LocateRowButtonClick(sender As System.Object, e As System.EventArgs) Handles LocateRowButton.Click
+    Private Sub LocateRowButtonClick(sender As System.Object, e As System.EventArgs) Handles Button5.Click
         _savedConfirmMode = AppState.LabelText06
         AppState.LabelText06 = "確認無し"
         LocateCurrentRowInLists()
     End Sub
-    Private Sub LocateRowMenuClick(sender As System.Object, e As System.EventArgs)
+    Private Sub LocateRowMenuClick(sender As System.Object, e As System.EventArgs) Handles EditMenuUndo.Click
         _savedConfirmMode = AppState.LabelText06
         AppState.LabelText06 = "確認無し"
         LocateCurrentRowInLists()
@@ -447,8 +447,8 @@ Partial Public Class MainForm
 
         ev0 = "見つからない"
         ' The section list is matched against the ProductName text before the first space.
-        For ex0 = 0 To App.Devices.MainContext.CatalogStore.SectionListForm.SectionList.Items.Count - 1
-            gj = Trim$(App.Devices.MainContext.CatalogStore.SectionListForm.SectionList.Items(ex0))
+        For ex0 = 0 To App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.Items.Count - 1
+            gj = Trim$(App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.Items(ex0))
             If kfn = gj Then
                 mz = ex0
                 ev0 = "見つかった"
@@ -456,7 +456,7 @@ Partial Public Class MainForm
             End If
         Next ex0
         If ev0 = "見つかった" Then
-            App.Devices.MainContext.CatalogStore.SectionListForm.SectionList.SelectedIndex = mz
+            App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.SelectedIndex = mz
         End If
 
         t2u = Trim$(CuttingData.DetailRows(ln + 1).UnitType)
@@ -495,7 +495,7 @@ Partial Public Class MainForm
         Next i
         If eg1y = "見つかった" Then
             ' Parts is 1-based and PartList is 0-based, so the selected index is i - 1.
-            App.Devices.MainContext.CatalogStore.SectionListForm.PartList.SelectedIndex = m1 - 1
+            App.Devices.MainContext.CatalogStore.MaterialMasterForm.MaterialListBox.SelectedIndex = m1 - 1
         Else
             Dim kk As String
             kk = "入力された製品ﾏｰｸと同じ部材を探しましたが" & vbCrLf & vbCrLf
@@ -513,8 +513,8 @@ Partial Public Class MainForm
         Dim zvv0 As String
 
         zvv0 = "見つからない"
-        For ex0 = 0 To App.Devices.MainContext.CatalogStore.SizeListForm.SizeList.Items.Count - 1
-            t2ss = Trim$(App.Devices.MainContext.CatalogStore.SizeListForm.SizeList.Items(ex0))
+        For ex0 = 0 To App.Devices.MainContext.CatalogStore.MaterialForm.MaterialList.Items.Count - 1
+            t2ss = Trim$(App.Devices.MainContext.CatalogStore.MaterialForm.MaterialList.Items(ex0))
             t2xx = Len(t2ss)
             For m1 = 1 To t2xx
                 w1 = Mid(t2ss, m1, 1)
@@ -532,16 +532,16 @@ Partial Public Class MainForm
             zxv0 = "" : zxv0 = zxv0
         Next ex0
         If zvv0 = "見つかった" Then
-            App.Devices.MainContext.CatalogStore.SizeListForm.SizeList.SelectedIndex = mz
+            App.Devices.MainContext.CatalogStore.MaterialForm.MaterialList.SelectedIndex = mz
         End If
         ' EditCurrentRow parses the row again and resets OffsetX and OffsetY before filling them.
         EditCurrentRow()
 950:
     End Sub
-    Private Sub ChangeMarkButtonClick(sender As System.Object, e As System.EventArgs) Handles ChangeMarkButton.Click
+    Private Sub ChangeMarkButtonClick(sender As System.Object, e As System.EventArgs) Handles Button6.Click
         ChangeMarkForSelectedRows()
     End Sub
-    Private Sub ChangeMarkMenuClick(sender As System.Object, e As System.EventArgs)
+    Private Sub ChangeMarkMenuClick(sender As System.Object, e As System.EventArgs) Handles ToolMenuItemNine.Click
         ChangeMarkForSelectedRows()
     End Sub
     ''' <summary>
@@ -612,10 +612,10 @@ Partial Public Class MainForm
         End Select
 950:
     End Sub
-    Private Sub ExecuteActionButtonClick(sender As System.Object, e As System.EventArgs) Handles ExecuteActionButton.Click
+    Private Sub ExecuteActionButtonClick(sender As System.Object, e As System.EventArgs) Handles Button7.Click
         BatchChangeSize()
     End Sub
-    Private Sub ExecuteActionMenuClick(sender As System.Object, e As System.EventArgs)
+    Private Sub ExecuteActionMenuClick(sender As System.Object, e As System.EventArgs) Handles ToolMenuItemTen.Click
         BatchChangeSize()
     End Sub
 End Class

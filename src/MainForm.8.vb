@@ -61,11 +61,11 @@ Partial Public Class MainForm
                   sizeParts = Split(sizeText, "x")
                   Dim newSizeText As String = CuttingData.SelectedSize & "x" & sizeParts(1) & "x" & sizeParts(2)
                   AppState.ScaleX = CSng(sizeParts(1))
-                  My.Forms.SelectionPanel.WidthTextBox.Text = sizeParts(1)
-                  My.Forms.SelectionPanel.UnitWeightTextBox.Text = sizeParts(2)
+                  My.Forms.PlateEntryForm.PlateWidthBox.Text = sizeParts(1)
+                  My.Forms.PlateEntryForm.PlateHeightBox.Text = sizeParts(2)
                   ' CalcUnitWeight is read after UpdateCalculation, so the panel boxes must be
                   ' filled before this call.
-                  My.Forms.SelectionPanel.UpdateCalculation()
+                  My.Forms.PlateEntryForm.CalculateWeight()
                   CuttingData.Rows(rowIndex + 1).SizeText = newSizeText
                   CuttingData.Rows(rowIndex + 1).SizeFactor = CuttingData.SelectedSizeFactor
                   CuttingData.Rows(rowIndex + 1).UnitWeight = CuttingData.CalcUnitWeight
@@ -125,12 +125,12 @@ Partial Public Class MainForm
 
 #Region "材質の変更"
 
-  Private Sub OnMaterialChangeItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles MaterialChangeMenuItem.Click
+  Private Sub OnMaterialChangeItemClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolMenuItemEleven.Click
     BatchChangeMaterial()
 
   End Sub
 
-  Private Sub OnMaterialChangeButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub OnMaterialChangeButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles Button8.Click
     BatchChangeMaterial()
 
   End Sub
@@ -181,7 +181,7 @@ Partial Public Class MainForm
 
 #Region "コピー"
 
-  Private Sub OnCopyRowsClick(ByVal sender As Object, ByVal e As EventArgs) Handles CopyRowsMenuItem.Click
+  Private Sub OnCopyRowsClick(ByVal sender As Object, ByVal e As EventArgs) Handles FileMenuPrint.Click
     'コピー
 
     '表示されている副の最終行番号を設定
@@ -224,7 +224,7 @@ Partial Public Class MainForm
 
 #Region "前に貼付け"
 
-  Private Sub OnPasteBeforeClick(ByVal sender As Object, ByVal e As EventArgs) Handles PasteBeforeMenuItem.Click
+  Private Sub OnPasteBeforeClick(ByVal sender As Object, ByVal e As EventArgs) Handles FileMenuPageSetup.Click
     '貼り付け先の前にデータを貼り付け
 
     If AppState.PageCount >= 1 And AppState.ChangeCount >= 1 Then
@@ -310,7 +310,7 @@ Partial Public Class MainForm
 
 #Region "後に貼付け"
 
-  Private Sub OnPasteAfterClick(ByVal sender As Object, ByVal e As EventArgs) Handles PasteAfterMenuItem.Click
+  Private Sub OnPasteAfterClick(ByVal sender As Object, ByVal e As EventArgs) Handles FileMenuClose.Click
     '貼り付け先の後にデータを貼り付け
 
     If AppState.PageCount >= 1 And AppState.ChangeCount >= 1 Then
@@ -396,7 +396,7 @@ Partial Public Class MainForm
 
 #Region "切取り"
 
-  Private Sub OnCutRowsClick(ByVal sender As Object, ByVal e As EventArgs) Handles CutRowsMenuItem.Click
+  Private Sub OnCutRowsClick(ByVal sender As Object, ByVal e As EventArgs) Handles FileMenuQuit.Click
     '選択行の切り取り(メニューを開いた後行った操作と違う操作の可能性があるため)
 
     If AppState.PageCount >= 1 And AppState.ChangeCount >= 1 Then
@@ -497,12 +497,12 @@ Partial Public Class MainForm
 
 #Region "ﾏｰｸの重複確認"
 
-  Private Sub OnOpenViewerClick(ByVal sender As Object, ByVal e As EventArgs) Handles OpenViewerMenuItem.Click
-    My.Forms.ViewerForm.Show()
+  Private Sub OnOpenViewerClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolbarButtonTwo.Click
+    My.Forms.DetailPrintForm.Show()
 
   End Sub
 
-  Private Sub OnCheckDuplicateMarksClick(ByVal sender As Object, ByVal e As EventArgs) Handles CheckDuplicateMarksMenuItem.Click
+  Private Sub OnCheckDuplicateMarksClick(ByVal sender As Object, ByVal e As EventArgs) Handles HelpMenuAbout.Click
     '同じﾏｰｸを確認
 
     CuttingData.DuplicateCount = 0
@@ -577,7 +577,7 @@ Partial Public Class MainForm
   ''' CheckedChanged fires on both checking and unchecking, so this handler and the option handlers
   ''' below set their value even when the item is cleared.
   ''' </summary>
-  Private Sub OnKeepAllMarksClick(ByVal sender As Object, ByVal e As EventArgs) Handles KeepAllMarksMenuItem.CheckedChanged
+  Private Sub OnKeepAllMarksClick(ByVal sender As Object, ByVal e As EventArgs) Handles DetailsRadioTwo.CheckedChanged
     AppState.NoteText06 = "全ﾏｰｸを保持"
 
   End Sub
@@ -586,7 +586,7 @@ Partial Public Class MainForm
 
 #Region "すべてのﾏｰｸを削除"
 
-  Private Sub OnEraseMarksClick(ByVal sender As Object, ByVal e As EventArgs) Handles EraseMarksMenuItem.CheckedChanged
+  Private Sub OnEraseMarksClick(ByVal sender As Object, ByVal e As EventArgs) Handles DetailsRadioThree.CheckedChanged
     AppState.NoteText06 = "ﾏｰｸを消去"
 
   End Sub
@@ -595,7 +595,7 @@ Partial Public Class MainForm
 
 #Region "頭のﾏｰｸを保持"
 
-  Private Sub OnKeepHeadMarksClick(ByVal sender As Object, ByVal e As EventArgs) Handles KeepHeadMarksMenuItem.CheckedChanged
+  Private Sub OnKeepHeadMarksClick(ByVal sender As Object, ByVal e As EventArgs) Handles DetailsRadioOne.CheckedChanged
     AppState.NoteText06 = "頭ﾏｰｸを保持"
 
   End Sub
@@ -604,7 +604,7 @@ Partial Public Class MainForm
 
 #Region "元のﾃﾞｰﾀを保持"
 
-  Private Sub OnKeepOriginalDataClick(ByVal sender As Object, ByVal e As EventArgs) Handles KeepOriginalDataMenuItem.CheckedChanged
+  Private Sub OnKeepOriginalDataClick(ByVal sender As Object, ByVal e As EventArgs) Handles FilterRadioOne.CheckedChanged
     AppState.NoteText07 = "元のﾃﾞｰﾀを保持"
 
   End Sub
@@ -613,7 +613,7 @@ Partial Public Class MainForm
 
 #Region "新しいﾃﾞｰﾀで上書き"
 
-  Private Sub OnAlwaysEraseClick(ByVal sender As Object, ByVal e As EventArgs) Handles AlwaysEraseMenuItem.CheckedChanged
+  Private Sub OnAlwaysEraseClick(ByVal sender As Object, ByVal e As EventArgs) Handles FilterRadioTwo.CheckedChanged
     AppState.NoteText07 = "常に消去"
 
   End Sub
@@ -622,7 +622,7 @@ Partial Public Class MainForm
 
 #Region "同じﾏｰｸの変換"
 
-  Private Sub OnSetBlankFillClick(ByVal sender As Object, ByVal e As EventArgs) Handles BlankFillMenuItem.CheckedChanged
+  Private Sub OnSetBlankFillClick(ByVal sender As Object, ByVal e As EventArgs) Handles SecondRadioTwo.CheckedChanged
     AppState.PathPart06 = "空白"
 
   End Sub
@@ -631,7 +631,7 @@ Partial Public Class MainForm
 
 #Region "ﾏｰｸを反映しない"
 
-  Private Sub OnSetDashFillClick(ByVal sender As Object, ByVal e As EventArgs) Handles DashFillMenuItem.CheckedChanged
+  Private Sub OnSetDashFillClick(ByVal sender As Object, ByVal e As EventArgs) Handles SecondRadioOne.CheckedChanged
     AppState.PathPart06 = "----"
 
   End Sub
@@ -642,7 +642,7 @@ Partial Public Class MainForm
 
 #Region "機能1グループ"
 
-  Private Sub OnOpenEditScreenClick(ByVal sender As Object, ByVal e As EventArgs) Handles OpenEditScreenMenuItem.Click
+  Private Sub OnOpenEditScreenClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolbarButtonFive.Click
     'ファイルの読み込み
 
     If AppState.PageCount >= 1 Then
@@ -654,13 +654,13 @@ Partial Public Class MainForm
     End If
 
     Hide()
-    My.Forms.SectionListForm.Hide()
-    My.Forms.SubListForm.Hide()
-    My.Forms.EditForm.Show()
+    My.Forms.MaterialMasterForm.Hide()
+    My.Forms.MaterialForm.Hide()
+    My.Forms.DataFolderForm.Show()
 
   End Sub
 
-  Private Sub OnOpenIntegratedScreenClick(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub OnOpenIntegratedScreenClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton9.Click
     '単組管理Excelの実行
 
     Dim message As String = ""
@@ -673,21 +673,21 @@ Partial Public Class MainForm
     End If
 
     Me.Hide()
-    My.Forms.SectionListForm.Hide()
-    My.Forms.SubListForm.Hide()
-    My.Forms.IntegratedForm.Show()
+    My.Forms.MaterialMasterForm.Hide()
+    My.Forms.MaterialForm.Hide()
+    My.Forms.DateStampForm.Show()
 
   End Sub
 
-  Private Sub OnOpenMaterialScreensClick(ByVal sender As Object, ByVal e As EventArgs) Handles OpenMaterialScreensMenuItem.Click
+  Private Sub OnOpenMaterialScreensClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolbarButtonThree.Click
     '材料取合作業
 
     If AppState.PageCount >= 1 Then
       Me.Hide()
-      My.Forms.SectionListForm.Hide()
-      My.Forms.SubListForm.Hide()
-      My.Forms.MainForm.Show()
-      My.Forms.ItemsForm.Show()
+      My.Forms.MaterialMasterForm.Hide()
+      My.Forms.MaterialForm.Hide()
+      My.Forms.CuttingPlanForm.Show()
+      My.Forms.MaterialPlanForm.Show()
 
     Else
       Dim message As String
@@ -699,27 +699,27 @@ Partial Public Class MainForm
 
   End Sub
 
-  Private Sub OnOpenPanelEClick(ByVal sender As Object, ByVal e As EventArgs) Handles OpenPanelEMenuItem.Click
+  Private Sub OnOpenPanelEClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolbarButtonFour.Click
     'ファイルの確認
 
     Me.Hide()
-    My.Forms.SectionListForm.Hide()
-    My.Forms.SubListForm.Hide()
-    My.Forms.PanelEForm.Show()
+    My.Forms.MaterialMasterForm.Hide()
+    My.Forms.MaterialForm.Hide()
+    My.Forms.GroupEditorForm.Show()
 
   End Sub
 
-  Private Sub OnOpenPanelGClick(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub OnOpenPanelGClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButton11.Click
     '原価計算
 
     Me.Hide()
-    My.Forms.SectionListForm.Hide()
-    My.Forms.SubListForm.Hide()
-    My.Forms.PanelGForm.Show()
+    My.Forms.MaterialMasterForm.Hide()
+    My.Forms.MaterialForm.Hide()
+    My.Forms.ClipboardImportForm.Show()
 
   End Sub
 
-  Private Sub OnRunPendingActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles RunPendingActionMenuItem.Click
+  Private Sub OnRunPendingActionClick(ByVal sender As Object, ByVal e As EventArgs) Handles ApplyButton.Click
     '1日日報の作成
 
     If AppState.Option07 = "" Then
@@ -731,23 +731,23 @@ Partial Public Class MainForm
 
   End Sub
 
-  Private Sub OnOpenPanelNClick(ByVal sender As Object, ByVal e As EventArgs)
+  Private Sub OnOpenPanelNClick(ByVal sender As Object, ByVal e As EventArgs) Handles よろずや改善内容ToolStripMenuItem.Click
     '製造日報の一括作成
 
     Me.Hide()
-    My.Forms.SectionListForm.Hide()
-    My.Forms.SubListForm.Hide()
-    My.Forms.PanelNForm.Show()
+    My.Forms.MaterialMasterForm.Hide()
+    My.Forms.MaterialForm.Hide()
+    My.Forms.ChangeLogForm.Show()
 
   End Sub
 
-  Private Sub OnOpenPanelQClick(ByVal sender As Object, ByVal e As EventArgs) Handles OpenPanelQMenuItem.Click
+  Private Sub OnOpenPanelQClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolMenuItemTwelve.Click
     '作業日報集計
 
     Me.Hide()
-    My.Forms.SectionListForm.Hide()
-    My.Forms.SubListForm.Hide()
-    My.Forms.PanelQForm.Show()
+    My.Forms.MaterialMasterForm.Hide()
+    My.Forms.MaterialForm.Hide()
+    My.Forms.HistoryTextForm.Show()
 
   End Sub
 
@@ -771,12 +771,12 @@ Partial Public Class MainForm
 
 #Region "単組の一括変更"
 
-  Private Sub OnApplyUnitSlashClick(ByVal sender As Object, ByVal e As EventArgs) Handles UnitSlashContextMenuItem.Click
+  Private Sub OnApplyUnitSlashClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolMenuItemFour.Click
     ApplyUnitGroupSlash()
 
   End Sub
 
-  Private Sub OnApplyUnitSlashMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles UnitSlashMenuItem.Click
+  Private Sub OnApplyUnitSlashMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolMenuItemTwo.Click
     ApplyUnitGroupSlash()
 
   End Sub
@@ -845,12 +845,12 @@ Partial Public Class MainForm
 
 #Region "単組Ⅱの一括変更"
 
-  Private Sub OnApplyUnitDashClick(ByVal sender As Object, ByVal e As EventArgs) Handles UnitDashContextMenuItem.Click
+  Private Sub OnApplyUnitDashClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolMenuItemFive.Click
     ApplyUnitGroupDash()
 
   End Sub
 
-  Private Sub OnApplyUnitDashMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles UnitDashMenuItem.Click
+  Private Sub OnApplyUnitDashMenuClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolMenuItemThree.Click
     ApplyUnitGroupDash()
 
   End Sub
@@ -918,23 +918,23 @@ Partial Public Class MainForm
 
 #End Region
 
-  Private Sub OnOpenPanelDClick(ByVal sender As Object, ByVal e As EventArgs) Handles OpenPanelDMenuItem.Click
+  Private Sub OnOpenPanelDClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolMenuItemEight.Click
     'ﾘﾚｰ数の一括変更
 
     Me.Hide()
-    My.Forms.SectionListForm.Hide()
-    My.Forms.SubListForm.Hide()
-    My.Forms.PanelDForm.Show()
+    My.Forms.MaterialMasterForm.Hide()
+    My.Forms.MaterialForm.Hide()
+    My.Forms.RegistrationForm.Show()
 
   End Sub
 
-  Private Sub OnOpenPanelPClick(ByVal sender As Object, ByVal e As EventArgs) Handles OpenPanelPMenuItem.Click
+  Private Sub OnOpenPanelPClick(ByVal sender As Object, ByVal e As EventArgs) Handles ToolbarButtonSix.Click
     'ﾘﾚｰ時間の一括変更
 
     Me.Hide()
-    My.Forms.SectionListForm.Hide()
-    My.Forms.SubListForm.Hide()
-    My.Forms.PanelPForm.Show()
+    My.Forms.MaterialMasterForm.Hide()
+    My.Forms.MaterialForm.Hide()
+    My.Forms.PartMaterialSortForm.Show()
 
   End Sub
 

@@ -3,36 +3,36 @@ Partial Public Class MainForm
 
     '印刷する所__________________
     Private Sub HandleToolStripItemClick(ByVal as1 As Object,
-                   ByVal by1 As System.Windows.Forms.ToolStripItemClickedEventArgs)
+                   ByVal by1 As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ToolStrip1.ItemClicked
 
     End Sub
 
 
     Private Sub GoToMainPanel(ByVal as1 As Object,
                    ByVal by1 As System.EventArgs) _
-                                Handles gfb.Click
+                                Handles ToolMenuItemThirteen.Click
 
         ' This form and both list screens are hidden before the main panel opens, leaving only one
         ' screen visible.
         Me.Hide()
-        App.Devices.MainContext.CatalogStore.SectionListForm.Hide()
-        App.Devices.MainContext.CatalogStore.DetailListForm.Hide()
+        App.Devices.MainContext.CatalogStore.MaterialMasterForm.Hide()
+        App.Devices.MainContext.CatalogStore.MaterialForm.Hide()
 
-        App.Devices.MainContext.CatalogStore.MainPanelForm.Show()
+        App.Devices.MainContext.CatalogStore.DataCopyForm.Show()
 
     End Sub
 
 
     Private Sub OpenPrintPanel(ByVal as1 As Object,
-                   ByVal by1 As System.EventArgs) Handles gfc.Click
+                   ByVal by1 As System.EventArgs) Handles ToolMenuItemFourteen.Click
 
         ' A page count of zero means no file is loaded, so the print panel stays closed and a
         ' message is shown instead.
         If AppState.PageCount >= 1 Then
             Me.Hide()
-            App.Devices.MainContext.CatalogStore.SectionListForm.Hide()
-            App.Devices.MainContext.CatalogStore.DetailListForm.Hide()
-            App.Devices.MainContext.CatalogStore.PrintPanelForm.Show()
+            App.Devices.MainContext.CatalogStore.MaterialMasterForm.Hide()
+            App.Devices.MainContext.CatalogStore.MaterialForm.Hide()
+            App.Devices.MainContext.CatalogStore.DestinationEditorForm.Show()
 
 
         Else

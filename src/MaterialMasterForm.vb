@@ -17,7 +17,7 @@ Public Class MaterialMasterForm
             Case "ﾌｫｰﾑ非表示中"
                 '何も起きさせるな
             Case "ﾌｫｰﾑ表示中"
-                My.Forms.SelectionPanel.Focus()         '他のフォームにﾌｫｰｶｽを与える
+                My.Forms.PlateEntryForm.Focus()         '他のフォームにﾌｫｰｶｽを与える
         End Select
     End Sub
 
@@ -215,8 +215,8 @@ Public Class MaterialMasterForm
             CuttingData.部材画面状態表示文字列 &= "(" & Trim(CuttingData.部材文字テーブル(Key_2).部材名) & ")"  'さらに部材名を加える
         End If
         CuttingData.選択された部材寸法 = CuttingData.部材文字テーブル(Key_2).型062
-        My.Forms.EditPanel.TextBoxS.Text = CuttingData.部材画面状態表示文字列
-        My.Forms.EditPanel.TextBox_部材名.Text = CStr(CuttingData.選択された部材寸法)
+        My.Forms.MainForm.TextBox4.Text = CuttingData.部材画面状態表示文字列
+        My.Forms.MainForm.TextBox_部材名.Text = CStr(CuttingData.選択された部材寸法)
         CountLabel.Text = "(" & Trim(Str(Key_2)) & "/" &
                              Trim(Str(CuttingData.部材レコード件数)) & ")"        'ListBox2の現在位置表示
         ' The index is saved 1-based, as text, in the group table, so reopening the group brings
@@ -229,11 +229,11 @@ Public Class MaterialMasterForm
                 If AppState.CopyCount >= 1 Then           'レコード開始番号より大きいなら
                     AppState.CopyCount -= 1S                 '１を差っ引く
                 End If
-                If My.Forms.EditPanel.PictureBox5_リストボックス.Visible Then    'ﾘｽﾄﾎﾞﾂｸｽが表に出ているなら
-                    My.Forms.EditPanel.PictureBox5_リストボックス.Visible = False       'ﾘｽﾄﾎﾞﾂｸｽをしまう
+                If My.Forms.MainForm.PictureBox5_リストボックス.Visible Then    'ﾘｽﾄﾎﾞﾂｸｽが表に出ているなら
+                    My.Forms.MainForm.PictureBox5_リストボックス.Visible = False       'ﾘｽﾄﾎﾞﾂｸｽをしまう
                 End If
                 マーク画面状態表示()
-                My.Forms.EditPanel.最下限行lelボタンに印()
+                My.Forms.MainForm.最下限行lelボタンに印()
             Case "ﾌｫｰﾑﾛｰﾄﾞ状態"      'ｱﾌﾟﾘ起動時ﾌｫｰﾑを読み込んだ時に起きる状態
             ' Any other input state reaches Stop.
             Case Else
@@ -266,17 +266,17 @@ Public Class MaterialMasterForm
         Select Case AppState.Caption01
             Case "ﾌｫｰﾑ非表示中"
             Case "ﾌｫｰﾑ表示中"
-                My.Forms.SelectionPanel.Lbl計算結果表示ラベル.Text = CuttingData.部材画面状態表示文字列
-                My.Forms.SelectionPanel.Lbl選択された部材長さ表示ラベル.Text = CStr(CuttingData.選択された部材寸法)
-                My.Forms.SelectionPanel.lbl単位以降表示ラベル.Text = AppState.LabelText04
+                My.Forms.PlateEntryForm.PartNameLabel.Text = CuttingData.部材画面状態表示文字列
+                My.Forms.PlateEntryForm.QuantityLabel.Text = CStr(CuttingData.選択された部材寸法)
+                My.Forms.PlateEntryForm.UnitModeLabel.Text = AppState.LabelText04
                 ' If the weight is already calculated, it is recalculated so the shown result
                 ' follows the new part.
                 Select Case AppState.Caption02     '重量計算済みか否か
                     Case "重量計算前"
                     Case "重量計算済"
-                        My.Forms.SelectionPanel.再計算()
+                        My.Forms.PlateEntryForm.CalculateWeight()
                 End Select
-                My.Forms.SelectionPanel.Focus()
+                My.Forms.PlateEntryForm.Focus()
         End Select
     End Sub
 
@@ -362,18 +362,18 @@ Public Class MaterialMasterForm
     Private Sub マーク画面状態表示()
         Select Case AppState.NoteText06
             Case "全ﾏｰｸを保持"
-                My.Forms.EditPanel.TextBox4.Focus() 'TextBox4にfocusを寄せる
-                My.Forms.EditPanel.TextBox4.SelectionStart = My.Forms.EditPanel.TextBox4.Text.Length         'カーソルを最後尾に移動
+                My.Forms.MainForm.TextBox3.Focus() 'TextBox3にfocusを寄せる
+                My.Forms.MainForm.TextBox3.SelectionStart = My.Forms.MainForm.TextBox3.Text.Length         'カーソルを最後尾に移動
             Case "ﾏｰｸを消去"
-                My.Forms.EditPanel.TextBox4.Text = ""           'ﾏｰｸ文字ボックス上の文字を消去し、
-                My.Forms.EditPanel.TextBox4.Focus()             ' Focusを設定。
+                My.Forms.MainForm.TextBox3.Text = ""           'ﾏｰｸ文字ボックス上の文字を消去し、
+                My.Forms.MainForm.TextBox3.Focus()             ' Focusを設定。
             Case "頭ﾏｰｸを保持"
-                My.Forms.EditPanel.TextBox4.Text = ""
+                My.Forms.MainForm.TextBox3.Text = ""
                 Select Case AppState.LabelText01
                     Case "行う"
-                        My.Forms.EditPanel.TextBox4.Text = My.Forms.EditPanel.TextBox_部材属性.Text            '部材_名種類を
-                        My.Forms.EditPanel.TextBox4.Focus()                     'ﾏｰｸに移し
-                        My.Forms.EditPanel.TextBox4.SelectionStart = My.Forms.EditPanel.TextBox4.Text.Length       'Caretを右端に寄せ
+                        My.Forms.MainForm.TextBox3.Text = My.Forms.MainForm.TextBox1.Text            '部材_名種類を
+                        My.Forms.MainForm.TextBox3.Focus()                     'ﾏｰｸに移し
+                        My.Forms.MainForm.TextBox3.SelectionStart = My.Forms.MainForm.TextBox3.Text.Length       'Caretを右端に寄せ
                     Case "行わない"
 
                 End Select

@@ -68,16 +68,16 @@ Public Class MaterialPlanForm
         If AppState.DetailText10 = "未実施" Then
 
             ' The form goes 2 px below the main form's bottom edge, aligned to its left edge.
-            Me.Top = (App.Devices.MainContext.CatalogStore.MainForm.Top _
-                           + App.Devices.MainContext.CatalogStore.MainForm.Height + 2)
+            Me.Top = (App.Devices.MainContext.CatalogStore.CuttingPlanForm.Top _
+                           + App.Devices.MainContext.CatalogStore.CuttingPlanForm.Height + 2)
             Me.Height = 320
-            Me.Left = App.Devices.MainContext.CatalogStore.MainForm.Left
+            Me.Left = App.Devices.MainContext.CatalogStore.CuttingPlanForm.Left
             Me.ShowFirstRowRadio.Checked = True
 
             AppState.DetailText10 = System.DateTime.Now.ToString
 
             '----- 製品名文字列を取得 -----
-            App.Devices.MainContext.CatalogStore.EditPanel.製品名文字列取得処理()
+            App.Devices.MainContext.CatalogStore.MainForm.SaveInitData()
         End If
     End Sub
     Private Sub MaterialGrid_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MaterialGrid.CellClick
@@ -133,7 +133,7 @@ Public Class MaterialPlanForm
             作業製品長 = CuttingData.LinkRecords(i).f製品長さ
             製品行位置 = 7
             歩留計算単位数 = 作業製品長
-            App.Devices.MainContext.CatalogStore.MainForm.FormatOneDecimal(歩留計算単位数, 製品行位置, 計画内容)
+            App.Devices.MainContext.CatalogStore.CuttingPlanForm.FormatOneDecimal(歩留計算単位数, 製品行位置, 計画内容)
             作業描画情報 = 計画内容
 
             ﾎﾟｲﾝﾄ単位数 = CuttingData.LinkRecords(i).f最大ポイント
@@ -178,6 +178,19 @@ Public Class MaterialPlanForm
         Me.MaterialGrid.ColumnHeadersHeight = 36
         MaterialGrid.Visible = True
     End Sub
+    '----- 指定行(1から)を選択し、その素材の情報を上部に表示する -----
+    Public Sub SelectRow(ByVal rowNo As Int32)
+        MaterialGrid.ClearSelection()
+        MaterialGrid.Rows(rowNo - 1).Selected = True
+        ShowPieceDetails(rowNo)
+    End Sub
+
+    '----- 書き終えたMaterialGridの表示形式を整える -----
+    Public Sub ApplyGridStyle(ByVal styleMode As Int32)
+        MaterialGrid.ClearSelection()
+        Me.MaterialGrid.ColumnHeadersHeight = 36
+    End Sub
+
     Private Sub AutoSelectLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoSelectLabel.Click
         If fs状態 = "表示完了" Then
             ToggleDetailWindow()
@@ -196,22 +209,22 @@ Public Class MaterialPlanForm
                 Case "開いた状態"
                     ' Top, Left and Height are saved before Hide so the "閉じた状態" branch can restore
                     ' them.
-                    AppState.Count18 = App.Devices.MainContext.CatalogStore.ResultsForm.Top
-                    AppState.Count17 = App.Devices.MainContext.CatalogStore.ResultsForm.Left
-                    AppState.Count19 = App.Devices.MainContext.CatalogStore.ResultsForm.Height
-                    App.Devices.MainContext.CatalogStore.ResultsForm.Hide()
+                    AppState.Count18 = App.Devices.MainContext.CatalogStore.ResultListForm.Top
+                    AppState.Count17 = App.Devices.MainContext.CatalogStore.ResultListForm.Left
+                    AppState.Count19 = App.Devices.MainContext.CatalogStore.ResultListForm.Height
+                    App.Devices.MainContext.CatalogStore.ResultListForm.Hide()
                     AppState.Text46 = "閉じた状態"
                     AppState.CurrentProjectName = AppState.CurrentProjectName
 
                 Case "閉じた状態"
-                    App.Devices.MainContext.CatalogStore.ResultsForm.Show()
+                    App.Devices.MainContext.CatalogStore.ResultListForm.Show()
                     ' Location is set after Show. X comes from Count17 (Left) and Y from Count18
                     ' (Top).
-                    App.Devices.MainContext.CatalogStore.ResultsForm.Location = New System.Drawing.Point(AppState.Count17, _
+                    App.Devices.MainContext.CatalogStore.ResultListForm.Location = New System.Drawing.Point(AppState.Count17, _
                                                             AppState.Count18)
-                    App.Devices.MainContext.CatalogStore.ResultsForm.Height = AppState.Count19
+                    App.Devices.MainContext.CatalogStore.ResultListForm.Height = AppState.Count19
 
-                    App.Devices.MainContext.CatalogStore.ResultsForm.LayoutControls()
+                    App.Devices.MainContext.CatalogStore.ResultListForm.LayoutControls()
                     AppState.Text46 = "開いた状態"
                     AppState.CurrentProjectName = AppState.CurrentProjectName
             End Select

@@ -913,11 +913,11 @@ NextRow:
         ' Set before Hide and Dispose so FormClosing does not call back into this method.
         closeState = "終了OK"
 
-        EditPanel.Show()
-        SectionListForm.Show()
-        Form20.Show()
+        MainForm.Show()
+        MaterialMasterForm.Show()
+        MaterialForm.Show()
 
-        EditPanel.Button8.Focus()
+        MainForm.Button8.Focus()
 
         Me.Hide()
         Me.Dispose()
@@ -1050,16 +1050,16 @@ NextRow:
         AppState.SaveNotRequired = "ｸﾘｯﾌﾟﾎﾞｰﾄﾞよりの読込みを実施"
 
         AppState.PageCount = AppState.Mode03
-        EditPanel.ReloadDetails()
-        EditPanel.TextBox24.Text = CStr(AppState.PageCount)
+        MainForm.RefreshRowGrid()
+        MainForm.Label10.Text = CStr(AppState.PageCount)
 
         closeState = "終了OK"
 
-        EditPanel.Show()
-        SectionListForm.Show()
-        Form20.Show()
+        MainForm.Show()
+        MaterialMasterForm.Show()
+        MaterialForm.Show()
 
-        EditPanel.Button8.Focus()
+        MainForm.Button8.Focus()
 
         Me.Hide()
         Me.Dispose()
@@ -1210,8 +1210,8 @@ NextRow:
 
         FileClose(fileNo)
 
-        EditPanel.TextBox19.Text = AppState.Designer
-        EditPanel.TextBox310.Text = AppState.Checker
+        MainForm.Label2.Text = AppState.Designer
+        MainForm.Label3.Text = AppState.Checker
 
         fileNo = FreeFile()
         FileOpen(fileNo, AppState.DrawingTitle, OpenMode.Output)

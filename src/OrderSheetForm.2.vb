@@ -154,7 +154,7 @@ Partial Public Class OrderSheetForm
             ' Written only after all defaults are set, so a failure above leaves the defaults to
             ' apply again next time.
             AppState.DetailText16 = Date.Now.ToString
-            Global.App.Devices.MainContext.CatalogStore.EditPanel.F22_制御情報作成()
+            Global.App.Devices.MainContext.CatalogStore.MainForm.SaveInitData()
         End If
 
         AppState.CurrentProjectName = AppState.CurrentProjectName
@@ -548,7 +548,7 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub OnAddressLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19会社住所確定.Click
+    Private Sub OnAddressLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TenthButton.Click
 
 
         Call ValidateAddress()
@@ -606,7 +606,7 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub OnCompanyNameLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19会社名確定.Click
+    Private Sub OnCompanyNameLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TwelfthButton.Click
 
         Call ValidateCompanyName()
 
@@ -661,7 +661,7 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub OnPhoneLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19会社連絡先確定.Click
+    Private Sub OnPhoneLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles EleventhButton.Click
 
         Call ValidatePhone()
 
@@ -714,7 +714,7 @@ Partial Public Class OrderSheetForm
         End Select
 
     End Sub
-    Private Sub OnEmailLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19メール連絡先確定.Click
+    Private Sub OnEmailLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThirteenthButton.Click
         'メール連絡先入力に問題がないか？
         Call ValidateEmail()
 
@@ -765,7 +765,7 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub AddVendorRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19追加ﾎﾞﾀﾝ.Click
+    Private Sub AddVendorRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles NinthButton.Click
         '新しい行を追加する
         Dim msg_button As String = "追加ﾎﾞﾀﾝ"
         Dim msg_result As String = "内容不十分"
@@ -835,7 +835,7 @@ Partial Public Class OrderSheetForm
         mes_res = "内容ＯＫ"
     End Sub
 
-    Private Sub DeleteVendorRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19削除ﾎﾞﾀﾝ.Click
+    Private Sub DeleteVendorRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles EighthButton.Click
         '１行削除する
         Dim msgtext As String = ""
         ' kariarray is the write position in the new array. For example, with Count13 = 4 and
@@ -895,7 +895,7 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub UpdateVendorRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19修正ﾎﾞﾀﾝ.Click
+    Private Sub UpdateVendorRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles SeventhButton.Click
         '修正が発生されたとき
         Dim msg_button As String = "修正ﾎﾞﾀﾝ"
         Dim msg_result As String = "内容不十分"
@@ -916,7 +916,7 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub ClearVendorInput(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19消去ﾎﾞﾀﾝ.Click
+    Private Sub ClearVendorInput(ByVal sender As Object, ByVal e As System.EventArgs) Handles FourthButton.Click
         '修正ﾎﾞﾀﾝを押された後の直後なら解除する
         FirstTextBox.Text = ""
         SecondTextBox.Text = ""
@@ -925,7 +925,7 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub MoveRowUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19上へ.Click
+    Private Sub MoveRowUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles SixthButton.Click
         '上へ移動する
         Dim msgtext As String = ""
         Dim 移動元 As Integer = 0
@@ -956,7 +956,7 @@ Partial Public Class OrderSheetForm
         Call SwapSupplierRows(移動元)
     End Sub
 
-    Private Sub MoveRowDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles F19下へ.Click
+    Private Sub MoveRowDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles FifthButton.Click
         '下へ移動する
         Dim msgtext As String = ""
         Dim 移動元 As Integer = 0

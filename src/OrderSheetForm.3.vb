@@ -36,7 +36,7 @@ Partial Public Class OrderSheetForm
     ''' Marks only the selected supplier as standard. Every other row among 1..Count13 is set back
     ''' to "選択", so at most one row carries "標準" afterwards.
     ''' </summary>
-    Private Sub SetStandardSupplier(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetStandardSupplierButton.Click
+    Private Sub SetStandardSupplier(ByVal sender As Object, ByVal e As System.EventArgs) Handles FourteenthButton.Click
         Dim i As Integer
         Dim tahensouyotekiname As String
 
@@ -66,7 +66,7 @@ Partial Public Class OrderSheetForm
     ''' <summary>
     ''' Clears the standard mark on the selected supplier only; other rows are left as they are.
     ''' </summary>
-    Private Sub UnsetStandardSupplier(ByVal sender As Object, ByVal e As System.EventArgs) Handles UnsetStandardSupplierButton.Click
+    Private Sub UnsetStandardSupplier(ByVal sender As Object, ByVal e As System.EventArgs) Handles FifteenthButton.Click
         Dim tahensouyotekiname As String
 
         If Quantity = 0 Then
@@ -414,7 +414,7 @@ Partial Public Class OrderSheetForm
     ''' <summary>
     ''' Appends the entry at Count14 + 1 when validation passes.
     ''' </summary>
-    Private Sub AddEntry(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddEntryButton.Click
+    Private Sub AddEntry(ByVal sender As Object, ByVal e As System.EventArgs) Handles TwentyFirstButton.Click
         Dim tx1 As String
         Dim tx2 As String
         tx1 = "追加ﾎﾞﾀﾝ"
@@ -445,7 +445,7 @@ Partial Public Class OrderSheetForm
     ''' <summary>
     ''' Removes record Position and closes the gap.
     ''' </summary>
-    Private Sub DeleteEntry(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteEntryButton.Click
+    Private Sub DeleteEntry(ByVal sender As Object, ByVal e As System.EventArgs) Handles TwentiethButton.Click
         Dim el, w10 As Integer
         Dim sakujyousuu As String
 
@@ -523,7 +523,7 @@ Partial Public Class OrderSheetForm
     ''' <summary>
     ''' Overwrites the four text fields of record Position. StandardFlag is left unchanged.
     ''' </summary>
-    Private Sub UpdateEntry(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdateEntryButton.Click
+    Private Sub UpdateEntry(ByVal sender As Object, ByVal e As System.EventArgs) Handles NineteenthButton.Click
         Dim tx1 As String
         Dim tx2 As String
         tx1 = "修正ﾎﾞﾀﾝ"
@@ -546,7 +546,7 @@ Partial Public Class OrderSheetForm
         End If
     End Sub
 
-    Private Sub ClearInputs(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearInputsButton.Click
+    Private Sub ClearInputs(ByVal sender As Object, ByVal e As System.EventArgs) Handles SixteenthButton.Click
         ThirdTextBox.Text = ""
         FourthTextBox.Text = ""
         FifthTextBox.Text = ""
@@ -559,7 +559,7 @@ Partial Public Class OrderSheetForm
     ''' Position is lowered before the swap, so SwapEntries exchanges the target row with w0 and
     ''' Position ends on the moved entry. It is restored if the row is already at the top.
     ''' </summary>
-    Private Sub MoveEntryUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoveEntryUpButton.Click
+    Private Sub MoveEntryUp(ByVal sender As Object, ByVal e As System.EventArgs) Handles EighteenthButton.Click
         Dim jikkansyuujisuu As String
         Dim w0 As Integer
         jikkansyuujisuu = ""
@@ -620,7 +620,7 @@ Partial Public Class OrderSheetForm
     ''' Same as MoveEntryUp but moves toward Count14. Position is restored if the row is already
     ''' last.
     ''' </summary>
-    Private Sub MoveEntryDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoveEntryDownButton.Click
+    Private Sub MoveEntryDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles SeventeenthButton.Click
         Dim jikkansyuujisuu As String
         Dim w0 As Integer
         jikkansyuujisuu = ""
@@ -649,7 +649,7 @@ Partial Public Class OrderSheetForm
     ''' Only the selected row becomes "標準" and every other row becomes "選択". The text boxes are not
     ''' cleared, so RefreshGrid leaves the new standard entry in them.
     ''' </summary>
-    Private Sub SetStandardDelivery(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetStandardDeliveryButton.Click
+    Private Sub SetStandardDelivery(ByVal sender As Object, ByVal e As System.EventArgs) Handles ExitButton.Click
         Dim i As Integer
         Dim tahensouyotekiname As String
 
@@ -677,7 +677,7 @@ Partial Public Class OrderSheetForm
     ''' <summary>
     ''' The text boxes are cleared after RefreshGrid, so they do not show the entry just unmarked.
     ''' </summary>
-    Private Sub UnsetStandardDelivery(ByVal sender As Object, ByVal e As System.EventArgs) Handles UnsetStandardDeliveryButton.Click
+    Private Sub UnsetStandardDelivery(ByVal sender As Object, ByVal e As System.EventArgs) Handles TwentySecondButton.Click
         Dim tahensouyotekiname As String
 
         If Position = 0 Then

@@ -855,7 +855,7 @@ Partial Public Class OrderSheetForm
   End Sub
 
 
-  Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+  Private Sub OnCopyClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirstButton.Click
 
     Dim msg As String = ""
 

@@ -90,14 +90,14 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub PreviewButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PreviewButton.Click
+    Private Sub PreviewButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintButton.Click
 
         AppState.PreviewLabel = "ﾌﾟﾚﾋﾞｭｰ"
         PrintSheet()
 
     End Sub
 
-    Private Sub PrintButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrintButton.Click
+    Private Sub PrintButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles SecondButton.Click
 
         AppState.PreviewLabel = "印刷"
         PrintSheet()
@@ -224,9 +224,9 @@ Partial Public Class OrderSheetForm
 
             'プレビューの時はプレビュー画面へ
             Case "ﾌﾟﾚﾋﾞｭｰ"
-                My.Forms.PrintPreviewForm.PreviewControl.Document = PosterPrinter
+                My.Forms.WantedPosterPrintForm.PrintPreviewControl.Document = PosterPrinter
                 AppState.Text44 = "Form19"
-                My.Forms.PrintPreviewForm.Show()
+                My.Forms.WantedPosterPrintForm.Show()
                 ' The form is hidden, not closed, so it stays available while the preview is
                 ' shown.
                 Me.Hide()
@@ -235,7 +235,7 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub ExportButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles ExportButton.Click
+    Private Sub ExportButtonClick(ByVal sender As Object, ByVal e As EventArgs) Handles ResetButton.Click
         '---------------------------------------------------------------------------------------
         '機能：手配書ファイル保存
         '引数：sender As Object, e As EventArgs handles

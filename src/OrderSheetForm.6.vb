@@ -6,6 +6,9 @@ Imports System.Globalization
 Partial Public Class OrderSheetForm
     Inherits System.Windows.Forms.Form
 
+    Private _measure11, _measure12, _measure13, _measure14, _measure15, _measure16, _measure17, _measure18, _measure19, _measure20, _measure21, _measure22, _measure23, _measure24 As Single
+    Private _stringValue2 As String
+
     ''' <summary>
     ''' g is typed Object under Option Strict Off, so calls such as drawline are bound at run
     ''' time. A misspelt member name fails only while printing.
@@ -667,6 +670,16 @@ Partial Public Class OrderSheetForm
         ' carries only the translation by minus Measure01 and minus Measure02.
         g.ResetTransform()
         g.TranslateTransform(Measure01 * -1, Measure02 * -1)
+    End Sub
+
+    ''' <summary>
+    ''' The KM様式 page. It carries the same header, item table, selection block and totals as
+    ''' the 基本様式 page; UpdateLayout has already given KM its own geometry (the frame starts
+    ''' StyleExtraHeight, three rows, lower and holds RowCount 32 rows), so the page is drawn with
+    ''' those figures.
+    ''' </summary>
+    Private Sub DrawEstimateSheet(ByVal g As Object)
+        DrawSheet(g)
     End Sub
 
 End Class

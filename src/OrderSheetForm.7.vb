@@ -193,7 +193,7 @@ Partial Public Class OrderSheetForm
     End Sub
 
     Private Sub ClearDateLabel(sender As Object, e As EventArgs) _
-   Handles ClearDateButton.Click
+   Handles ClearButton.Click
         ReferenceInput.Text = ""
     End Sub
 End Class

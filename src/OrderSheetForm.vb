@@ -91,7 +91,7 @@ Partial Public Class OrderSheetForm
 	Friend WithEvents StatusRadioClosed As System.Windows.Forms.RadioButton
 	Friend WithEvents ResetButton As System.Windows.Forms.Button
 #End Region
-	Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+	Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThirdButton.Click
         CloseForm()
     End Sub
     ''' <summary>
@@ -104,13 +104,13 @@ Partial Public Class OrderSheetForm
         RewriteTargetFile()
         SaveDeliveryFile()
         ' The other windows are shown before this one hides, so focus has somewhere to go.
-        My.Forms.MainForm.Show()
-        My.Forms.ItemsForm.Show()
+        My.Forms.CuttingPlanForm.Show()
+        My.Forms.MaterialPlanForm.Show()
         If Text46 = "開いた状態" Then
-            My.Forms.ResultsForm.Show()
+            My.Forms.ResultListForm.Show()
         End If
         Me.Hide()
-        My.Forms.MainForm.MainInput.Focus()
+        My.Forms.CuttingPlanForm.MainInput.Focus()
         ' Dispose comes last, so this instance cannot be shown again after exit.
         Me.Dispose()
 	End Sub

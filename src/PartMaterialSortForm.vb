@@ -96,7 +96,7 @@ Public Class PartMaterialSortForm
                 ' the file.
                 Call ResetCalcMethodOrder()
                 AppState.DetailText21 = DateTime.Now.ToString()
-                My.Forms.EditPanel.RefreshView()
+                My.Forms.MainForm.SaveInitData()
                 AppState.CurrentProjectName = AppState.CurrentProjectName
             End If
             AppState.CurrentProjectName = AppState.CurrentProjectName
@@ -257,17 +257,17 @@ Public Class PartMaterialSortForm
             Case "F10"
                 Select Case AppState.Text07
                     Case "部材・ｻｲｽﾞ・材質"
-                        My.Forms.MainForm.SortKeyH500Ss400Radio.Checked = True
+                        My.Forms.CuttingPlanForm.OptionThreeRadio.Checked = True
                     Case "材質・部材・ｻｲｽﾞ"
-                        My.Forms.MainForm.SortKeySs400HRadio.Checked = True
+                        My.Forms.CuttingPlanForm.OptionTwoRadio.Checked = True
                     Case "部材・材質・ｻｲｽﾞ"
-                        My.Forms.MainForm.SortKeyHSs400500Radio.Checked = True
+                        My.Forms.CuttingPlanForm.OptionOneRadio.Checked = True
                 End Select
                 Select Case AppState.Text09
                     Case "大きい順"
-                        My.Forms.MainForm.LargeFirstRadio.Checked = True
+                        My.Forms.CuttingPlanForm.FilterTwoRadio.Checked = True
                     Case "小さい順"
-                        My.Forms.MainForm.SmallFirstRadio.Checked = True
+                        My.Forms.CuttingPlanForm.FilterOneRadio.Checked = True
                 End Select
             Case "F21"
                 sortOrder = ""
@@ -310,10 +310,10 @@ Public Class PartMaterialSortForm
         Call SavePartOrder()
         Call SaveMaterialOrder()
 
-        My.Forms.EditPanel.Show()
-        My.Forms.SectionListForm.Show()
-        My.Forms.SummaryForm.Show()
-        My.Forms.EditPanel.EntryBox.Focus()
+        My.Forms.MainForm.Show()
+        My.Forms.MaterialMasterForm.Show()
+        My.Forms.MaterialForm.Show()
+        My.Forms.MainForm.EntryBox.Focus()
         Me.Hide()                   ' この画面を閉じる
         Me.Dispose()
     End Sub

@@ -10,8 +10,8 @@ Public Class PrintPreviewForm3
     Dim 印刷機能 As String
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
-        MainForm2.Show()
-        MainForm2.Createｲﾍﾞﾝﾄ()
+        ReportForm.Show()
+        ReportForm.PrintAll()
         印刷機能 = "印刷して終了"
         Form14閉じる動作()
     End Sub
@@ -30,8 +30,8 @@ Public Class PrintPreviewForm3
             Case "印刷して終了"
             Case "ﾌﾟﾚﾋﾞｭｰだけで終了"
 
-                MainForm2.Show()
-                MainForm2.TextBox4.Focus()
+                ReportForm.Show()
+                ReportForm.GradeTextBox.Focus()
 
         End Select
 
@@ -196,7 +196,7 @@ Public Class PrintPreviewForm3
             '実行処理時ﾌﾟﾚﾋﾞｭｰのｾｯﾄｽﾀｰﾄをｾｯﾄする
             DetailText13 = Now.ToString
 
-            Call EditPanel.v_終了フォーム_画面情報変更()
+            Call MainForm.SaveInitData()
         End If
         CurrentProjectName = CurrentProjectName
 

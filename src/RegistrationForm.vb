@@ -873,10 +873,10 @@ Partial Public Class RegistrationForm
         UserNo_終了No = "終了OK"
         Me.Dispose()
 
-        My.Forms.EditPanel.Show()
-        My.Forms.SectionListForm.Show()
-        My.Forms.SummaryForm.Show()
-        My.Forms.EditPanel.DataGridView1.Focus()
+        My.Forms.MainForm.Show()
+        My.Forms.MaterialMasterForm.Show()
+        My.Forms.MaterialForm.Show()
+        My.Forms.MainForm.DataGridView1.Focus()
     End Sub
 #End Region
 

@@ -108,13 +108,13 @@ Public Class ReorderForm
     Dim ix As Integer = AppState.Count11 - 1
     ' Selecting the middle entry first makes the next assignment a change, so SelectedIndexChanged
     ' fires for ix unless ix is that middle index.
-    App.Devices.MainContext.CatalogStore.Form23.ListBox1.SelectedIndex = Int(App.Devices.MainContext.CatalogStore.Form23.ListBox1.Items.Count / 2)
-    App.Devices.MainContext.CatalogStore.Form23.ListBox1.SelectedIndex = ix
+    App.Devices.MainContext.CatalogStore.GroupEditorForm.ItemsList.SelectedIndex = Int(App.Devices.MainContext.CatalogStore.GroupEditorForm.ItemsList.Items.Count / 2)
+    App.Devices.MainContext.CatalogStore.GroupEditorForm.ItemsList.SelectedIndex = ix
     AppState.CurrentProjectName = AppState.CurrentProjectName
     ReDim CuttingData.noksa(1)
 
-    App.Devices.MainContext.CatalogStore.Form23.Show()
-    App.Devices.MainContext.CatalogStore.Form23.RadioButton1.Focus()
+    App.Devices.MainContext.CatalogStore.GroupEditorForm.Show()
+    App.Devices.MainContext.CatalogStore.GroupEditorForm.TopPrintRadio.Focus()
     Me.Dispose()
   End Sub
 

@@ -3,6 +3,7 @@ Imports Microsoft.VisualBasic.PowerPacks
 
 Partial Public Class ReportForm
     Inherits System.Windows.Forms.Form
+    Private _secondWidth, _gapY, _lengthColumnWidth As Single
 
 
     '印刷に関する宣言

@@ -5,7 +5,7 @@ Partial Public Class ReportForm
     Private _choiceNames() As String
     Private _choiceCount As Int16
 
-    Private Sub OnStatusChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles hba.SelectedIndexChanged
+    Private Sub OnStatusChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ItemListBox.SelectedIndexChanged
         '選択した時の変更
         If AppState.Text15 = "完了" Then
             PrintSetup.SelectPrinter()
@@ -299,7 +299,7 @@ Partial Public Class ReportForm
         Loop
     End Sub
 
-    Private Sub ShowPageSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles hbe.Click
+    Private Sub ShowPageSetup(ByVal sender As Object, ByVal e As System.EventArgs) Handles RegisterButton.Click
         ' Paper, orientation and printer are fixed, so only margins can be changed here.
         PageLayoutDialog.AllowPaper = False
         PageLayoutDialog.AllowOrientation = False
@@ -308,7 +308,7 @@ Partial Public Class ReportForm
         PageLayoutDialog.ShowDialog()
     End Sub
 
-    Private Sub PrintWithDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles hbf.Click
+    Private Sub PrintWithDialog(ByVal sender As Object, ByVal e As System.EventArgs) Handles RemoveButton.Click
         'プリントボタン
         PrintSetupDialog.AllowSomePages = True
 
@@ -319,12 +319,12 @@ Partial Public Class ReportForm
         End Select
     End Sub
 
-    Private Sub SetMaterialPlanTitle(ByVal sender As Object, ByVal e As System.EventArgs) Handles gzw.Click
+    Private Sub SetMaterialPlanTitle(ByVal sender As Object, ByVal e As System.EventArgs) Handles AddButton.Click
         FirstNote = "材料計画書"
         ValueTextBox.Text = FirstNote
     End Sub
 
-    Private Sub ShowCompatibilityNotice(ByVal sender As Object, ByVal e As System.EventArgs) Handles gzm.Click
+    Private Sub ShowCompatibilityNotice(ByVal sender As Object, ByVal e As System.EventArgs) Handles MaterialGroupBox.Click
         Dim message As String
         message = ""
         ' This notice matches the export, which always plans without an intermediate stop.

@@ -250,7 +250,7 @@ fectos:
             PrintSetup.SavedPrinterName = "Canon98765"
             PrintSetup.InitPrinters()
             AppState.DetailText12 = Date.Now.ToString          ' 実行時刻
-            My.Forms.EditPanel.UpdateDisplay()
+            My.Forms.MainForm.SaveInitData()
         End If
     End Sub
     Private Sub LoadPrintSettings()
@@ -330,7 +330,7 @@ dosprint:
         LengthTextBox.Text = SecondNote
         SearchTextBox.Text = gx7
     End Sub
-    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReturnButton.Click
+    Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalculateButton.Click
         CloseAndReturn()
     End Sub
     Public Sub CloseAndReturn()
@@ -342,13 +342,13 @@ dosprint:
         '
         Select Case AppState.Text16
             Case "Form10"
-                My.Forms.MainForm.Show()
-                My.Forms.ItemsForm.Show()
-                If AppState.Text46 = "開いた状態" Then My.Forms.ResultsForm.Show()
-                My.Forms.MainForm.MainInputBox.Focus()
+                My.Forms.CuttingPlanForm.Show()
+                My.Forms.MaterialPlanForm.Show()
+                If AppState.Text46 = "開いた状態" Then My.Forms.ResultListForm.Show()
+                My.Forms.CuttingPlanForm.MainGrid.Focus()
             Case "Form12"
-                My.Forms.SheetListForm.Show()
-                My.Forms.SheetListForm.SheetInputBox.Focus()
+                My.Forms.CuttingForm.Show()
+                My.Forms.CuttingForm.InputTextBox.Focus()
         End Select
         Dispose()
     End Sub
@@ -417,7 +417,7 @@ dosprint:
     Private Sub OnShortToLongSelected(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QuantityRadioTwo.CheckedChanged
         SortOrder = "短→長"
     End Sub
-    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintButton.Click
+    Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearButton.Click
         PrintAll()
     End Sub
     Public Sub PrintAll()
@@ -463,7 +463,7 @@ dosprint:
                 CloseAndReturn()
         End Select
     End Sub
-    Private Sub OnPreviewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreviewButton.Click
+    Private Sub OnPreviewClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetButton.Click
         Me.Hide()
         AppState.InitialIndex = 0 : CurrentPage = 0 : BeginCount = 0
         AppState.PreviewLabel = "ﾌﾟﾚﾋﾞｭｰ"
@@ -471,23 +471,23 @@ dosprint:
         Select Case Tproc
             '例外発生（ﾍﾞｰｽ・ﾏｰｸ両方印刷の場合エラー終了する発生する、暫定処理）
             Case "ﾍﾞｰｽ計画"
-                My.Forms.PrintPreviewForm.PreviewControl.Document = ReportDocument
-                My.Forms.PrintPreviewForm.ShowDialog()
+                My.Forms.PrintPreviewForm3.PrintPreviewControl.Document = ReportDocument
+                My.Forms.PrintPreviewForm3.ShowDialog()
             Case "ﾏｰｸ付き"
-                My.Forms.PrintPreviewForm.PreviewControl.Document = ReportDocument
-                My.Forms.PrintPreviewForm.ShowDialog()
+                My.Forms.PrintPreviewForm3.PrintPreviewControl.Document = ReportDocument
+                My.Forms.PrintPreviewForm3.ShowDialog()
             Case "両方印刷"
                 ' Same two-pass switch as printing. Each ShowDialog blocks until its preview
                 ' closes, so the second pass starts only after the first is dismissed.
                 PrintMode = "ﾍﾞｰｽ計画"
-                My.Forms.PrintPreviewForm.PreviewControl.Document = ReportDocument
-                My.Forms.PrintPreviewForm.ShowDialog()
+                My.Forms.PrintPreviewForm3.PrintPreviewControl.Document = ReportDocument
+                My.Forms.PrintPreviewForm3.ShowDialog()
                 '
                 AppState.InitialIndex = 0 : CurrentPage = 0 : BeginCount = 0
                 AppState.PreviewLabel = "ﾌﾟﾚﾋﾞｭｰ"
                 PrintMode = "ﾏｰｸ付き"
-                My.Forms.PrintPreviewForm.PreviewControl.Document = ReportDocument
-                My.Forms.PrintPreviewForm.ShowDialog()
+                My.Forms.PrintPreviewForm3.PrintPreviewControl.Document = ReportDocument
+                My.Forms.PrintPreviewForm3.ShowDialog()
                 PrintMode = "両方印刷"
         End Select
     End Sub

@@ -32,7 +32,7 @@ Public Class ResultListForm
     ''' </summary>
     Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
         'F2_登録へ
-        ItemsForm.ResultPanel.Hide()
+        MaterialPlanForm.DetailList.Hide()
 
         ' Width is fixed by the size limits, so only position and height are kept.
         AppState.Count18 = Me.Top
@@ -40,7 +40,7 @@ Public Class ResultListForm
         AppState.Count19 = Me.Height
         AppState.Text46 = "閉じた状態"
         AppState.CurrentProjectName = AppState.CurrentProjectName
-        MainForm.EntryTextBox.Focus()
+        CuttingPlanForm.MainGrid.Focus()
         Me.Hide()
     End Sub
 

@@ -28,11 +28,11 @@ Partial Module RowPrinter
                 ' The portrait grid starts three row heights below Measure19.
                 SyokiY = AppState.Measure19 + AppState.DefaultScale * (Ty - 1)
 
-                AppState.Cysdjyosei = 1
+                AppState.Setting04 = 1
                 ' Each page holds Counter02-2 data rows, because one row is the heading and one
                 ' the total. So Setting05 is the next item to print. For example, starting at 1
                 ' with Counter02 = 10 prints items 1 to 8 and gives 9.
-                AppState.Setting05 = AppState.Cysdjyosei + AppState.Counter02 - S - i
+                AppState.Setting05 = AppState.Setting04 + AppState.Counter02 - S - i
                 AppState.Setting06 = AppState.Setting05
             Case Else
                 '枠の描画（新／横）
@@ -42,8 +42,8 @@ Partial Module RowPrinter
 
                 ' Landscape pages carry on from the item index that the previous page stored in
                 ' Setting06.
-                AppState.Cysdjyosei = AppState.Setting06
-                AppState.Setting05 = AppState.Cysdjyosei + AppState.Counter02 - S - i
+                AppState.Setting04 = AppState.Setting06
+                AppState.Setting05 = AppState.Setting04 + AppState.Counter02 - S - i
                 AppState.Setting06 = AppState.Setting05
         End Select
         AppState.Measure10 = AppState.Measure15
@@ -66,7 +66,7 @@ Partial Module RowPrinter
 
         GGX = AppState.Measure15
         GGY = AppState.Measure15 + AppState.Measure17
-        CTsheimozi = AppState.Cysdjyosei
+        CTsheimozi = AppState.Setting04
 
         For TateIti = 1 To copenm
             '縦軸印刷項目の枠Print（新）

@@ -136,7 +136,7 @@ Public Class WantedPosterPrintForm
             PrintPreviewControl.Zoom = 0.5
             AppState.CurrentProjectName = AppState.CurrentProjectName
             AppState.DetailText17 = Date.Now.ToString
-            Call EditPanel.ow()
+            Call MainForm.SaveInitData()
         End If
         AppState.CurrentProjectName = AppState.CurrentProjectName
     End Sub

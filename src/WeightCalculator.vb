@@ -11,11 +11,11 @@ Module WeightCalculator
     ''' The piece weight must be computed before the total, because ComputeTotal reads
     ''' CuttingData.PieceWeight. The result is CuttingData.LineWeight as left by ComputeTotal.
     ''' </summary>
-    Sub CalculateWeight(ByVal length As Object, ByVal unitWeight As Object, ByVal count As Object, ByRef result As Object)
+    Sub CalculateWeight(ByVal unitWeight As Object, ByVal length As Object, ByVal count As Object, ByRef result As Object)
         '第４章
         '1本当たりの重量の算出
-        CuttingData.UnitWeight = Int(unitWeight * 10 + 0.5) / 10   '単位重量
-        CuttingData.PieceLength = length '長さ
+        CuttingData.UnitWeight = unitWeight   '単位重量
+        CuttingData.PieceLength = Int(length * 10 + 0.5) / 10 '長さ
         Call ApplyRoundingMode()
         Dim pieceWeight As Single = CuttingData.PieceWeight
         ' The count must be stored before ComputeTotal runs, which reads PieceCount.
@@ -154,7 +154,7 @@ Module WeightCalculator
                     weight = TotalOverride
                 End If
                 ' The text box shows the value before rounding.
-                App.Devices.MainContext.CatalogStore.EditPanel.WeightTextBox.Text = weight
+                App.Devices.MainContext.CatalogStore.MainForm.TextBox8.Text = weight
                 Select Case weight
                     ' Any total under 1, including 0, becomes 1 kg. Otherwise it rounds
                     ' half-up: 12.5 gives 13.

@@ -1,0 +1,21 @@
+''' <summary>
+''' The shared print preview. The caller sets AppState.Text45 or AppState.Path01 to its form
+''' name ("Form10", "Form31" …), hands over the document and hides itself; when this window
+''' closes, the caller of that name is shown again.
+''' </summary>
+Public Class PrintPreviewForm
+
+    Private Sub CloseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseButton.Click
+        Close()
+    End Sub
+
+    Private Sub PrintPreviewForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Dim caller As String = AppState.Text45
+        If caller = "" Then caller = AppState.Path01
+        AppState.Text45 = ""
+        AppState.Path01 = ""
+        For Each f As Form In Application.OpenForms
+            If f.Name = caller Then f.Show() : Exit For
+        Next
+    End Sub
+End Class
