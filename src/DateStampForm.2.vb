@@ -53,7 +53,7 @@ Partial Public Class DateStampForm
         AppState.PageCount = 0
         '
         ' データ入力モード
-        My.Forms.MainForm.StatusLabel.Text = ""
+        My.Forms.MainForm.Label14.Text = ""
         CuttingData.CurrentTitle = Nothing
         '
         ''==================
@@ -70,7 +70,7 @@ Partial Public Class DateStampForm
         My.Forms.MainForm.Show()
         My.Forms.MaterialMasterForm.Show()
         My.Forms.MaterialForm.Show()
-        My.Forms.MainForm.MenuList.Focus()
+        My.Forms.MainForm.TextBox3.Focus()
         Me.Close()
         Me.Dispose()
 

@@ -110,7 +110,7 @@ Partial Public Class OrderSheetForm
             My.Forms.ResultListForm.Show()
         End If
         Me.Hide()
-        My.Forms.CuttingPlanForm.MainInput.Focus()
+        My.Forms.CuttingPlanForm.MainGrid.Focus()
         ' Dispose comes last, so this instance cannot be shown again after exit.
         Me.Dispose()
 	End Sub

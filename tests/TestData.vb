@@ -1,8 +1,16 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Starts each test on a fresh copy of the shipped data folder, as the program is started
 ''' from its data folder. The copy's program-folder line (6) points at the copy, as an install does.
+''' Modal message boxes and dialogs are answered by <see cref="Answer"/>.
 ''' </summary>
 Module TestData
+
+    ''' <summary>Caption and text of each message box or dialog that was answered, in order.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly _answers As New Queue(Of DialogResult)
+    Private WithEvents _timer As Timer
 
     Public Function StartInDataCopy() As String
         Dim source As String = Path.Combine(RepoRoot(), "data")
@@ -15,6 +23,8 @@ Module TestData
         Next
         File.WriteAllLines(driveFile, lines)
         Directory.SetCurrentDirectory(target)
+        Messages.Clear()
+        _answers.Clear()
         Return target
     End Function
 
@@ -25,6 +35,39 @@ Module TestData
         Loop
         Return d.FullName
     End Function
+
+    ''' <summary>Opens the main window from the program's start, as the program does.</summary>
+    Public Function StartProgram() As App.Printing.MainForm
+        StartInDataCopy()
+        Dim main As App.Printing.MainForm = App.Printing.My.MyProject.Forms.MainForm
+        main.Show()
+        Pump()
+        Return main
+    End Function
+
+    ''' <summary>Queues the answers for the next modal message boxes or dialogs, in order.</summary>
+    Public Sub Answer(ParamArray results() As DialogResult)
+        For Each r As DialogResult In results
+            _answers.Enqueue(r)
+        Next
+        If _timer Is Nothing Then
+            _timer = New Timer With {.Interval = 50}
+            _timer.Start()
+        End If
+    End Sub
+
+    Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs) Handles _timer.Tick
+        If _answers.Count = 0 Then Return
+        For Each f As Form In Application.OpenForms
+            If Not f.Modal Then Continue For
+            Dim text As String = f.Text
+            Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If field IsNot Nothing Then text &= ": " & CStr(field.GetValue(f))
+            Messages.Add(text)
+            f.DialogResult = _answers.Dequeue()
+            Return
+        Next
+    End Sub
 
     Public Sub Pump()
         For i As Integer = 1 To 20
