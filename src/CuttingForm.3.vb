@@ -173,9 +173,9 @@ Partial Public Class CuttingForm
 
         AppState.Count05 = AppState.Count09
         Dim i As Integer
-        ' Clears Quantity for slots 1 to Count05, which was just copied from Count09.
+        ' Clears the remaining count of products 1 to Count05, which was just copied from Count09.
         For i = 1 To AppState.Count05
-            CuttingData.Slots(i).Quantity = 0
+            CuttingData.Products(i).Remaining = 0
         Next
 
         _filterText = "非表示"
@@ -187,8 +187,8 @@ Partial Public Class CuttingForm
         PrimaryGrid.ClearSelection()
 
         Dim wP_取合数, wV_評価対象品数 As Integer
-        wP_取合数 = CuttingData.EntryCount
-        wV_評価対象品数 = CuttingData.Products(AppState.Mode01).Number
+        wP_取合数 = CuttingData.SummaryCount
+        wV_評価対象品数 = CuttingData.Results(AppState.Mode01).FileCount
 
         AppState.CurrentProjectName = AppState.CurrentProjectName
 
@@ -367,9 +367,9 @@ Partial Public Class CuttingForm
         Dim wFileName As String
         Dim wFilePass As String
 
-        w_取合いNo = CuttingData.Products(AppState.Mode01).Number
+        w_取合いNo = CuttingData.Results(AppState.Mode01).FileCount
         AppState.CurrentProjectName = AppState.CurrentProjectName
-        wFolder = AppState.ExportFolder & "\" & CuttingData.Products(AppState.Mode01).FolderName
+        wFolder = AppState.ExportFolder & "\" & CuttingData.Results(AppState.Mode01).FolderName
         ' Files are named from the item number padded to 4 digits plus a letter and Mode01 padded
         ' to 2, e.g. Number 7 and Mode01 3 give "0007.I03", "0007.J03" and "0007.M03".
         wFileSeriNo = w_取合いNo.ToString.PadLeft(4, "0"c)
@@ -392,15 +392,15 @@ Partial Public Class CuttingForm
         My.Computer.FileSystem.DeleteFile(wFilePass)
 
         ' 取合画面をもとにもどす
-        CuttingData.EntryCount = CuttingData.EntryCount - 1
+        CuttingData.SummaryCount = CuttingData.SummaryCount - 1
         Dim i, ii As Integer
-        For i = 1 To CuttingData.EntryCount
-            CuttingData.Entries(i).Mark = "  "
+        For i = 1 To CuttingData.SummaryCount
+            CuttingData.Summaries(i).StarMark = "  "
         Next
-        CuttingData.Entries(CuttingData.EntryCount).Mark = "☆"
+        CuttingData.Summaries(CuttingData.SummaryCount).StarMark = "☆"
         My.Forms.CuttingPlanForm.WriteSummaryFile(wFolder)
-        AppState.Count07 = CuttingData.EntryCount
-        AppState.Count08 = CuttingData.EntryCount
+        AppState.Count07 = CuttingData.SummaryCount
+        AppState.Count08 = CuttingData.SummaryCount
         Dim wOKs As String()
         ' Same save-and-restore of PlanGrid column 5 around ResetForm as in ExitForm.
         ReDim wOKs(CuttingData.RowCount)
@@ -408,8 +408,8 @@ Partial Public Class CuttingForm
             wOKs(ii) = My.Forms.CuttingPlanForm.MainGrid(5, ii - 1).Value
         Next
         ' Number and Total both follow the reduced entry count, held as Short.
-        CuttingData.Products(AppState.Mode01).Number = CShort(CuttingData.EntryCount)
-        CuttingData.Products(AppState.Mode01).Total = CShort(CuttingData.EntryCount)
+        CuttingData.Results(AppState.Mode01).FileCount = CShort(CuttingData.SummaryCount)
+        CuttingData.Results(AppState.Mode01).SummaryCount = CShort(CuttingData.SummaryCount)
         My.Forms.CuttingPlanForm.LoadRecordGrid()
         For ii = 1 To CuttingData.RowCount
             My.Forms.CuttingPlanForm.MainGrid(5, ii - 1).Value = wOKs(ii)

@@ -28,11 +28,11 @@ Partial Class CuttingForm
         ItemsGrid.ClearSelection()
         ItemsGrid.Enabled = True
         '-------------------------------------------------------------
-        CuttingData.PlanHistory(CuttingData.PlanCount).TotalRatio = AppState.Padding20
-        CuttingData.PlanHistory(CuttingData.PlanCount).ConvertedRatio = AppState.Padding21
+        CuttingData.Summaries(CuttingData.SummaryCount).TotalRate = AppState.Padding20
+        CuttingData.Summaries(CuttingData.SummaryCount).ConvertedRate = AppState.Padding21
         Call LoadProductRows()
         '-----------------------------------------------------
-        最終行 = CuttingData.Modes(AppState.Mode01).RowCount
+        最終行 = CuttingData.Results(AppState.Mode01).FileCount
         CategoryCombo.Items.Clear()  'ｺﾝﾎﾞによる行設定
         For i = 1 To 最終行
             CategoryCombo.Items.Add(i.ToString)
@@ -231,27 +231,27 @@ Partial Class CuttingForm
         HistoryGrid.Enabled = False : HistoryGrid.Visible = False
         '-------------------------------------
         HistoryGrid.ColumnHeadersHeight = 36
-        HistoryGrid.RowCount = CuttingData.PlanCount
-        For 行数 = 1 To CuttingData.PlanCount
+        HistoryGrid.RowCount = CuttingData.SummaryCount
+        For 行数 = 1 To CuttingData.SummaryCount
             i = 行数 - 1
             HistoryGrid.Item(0, i).Value = 行数
             '---------------------
-            役割 = CuttingData.PlanHistory(行数).Title
+            役割 = CuttingData.Summaries(行数).CheckMark
             HistoryGrid.Item(1, i).Value = 役割
             '---------------------
-            役職 = CuttingData.PlanHistory(行数).Kind
+            役職 = CuttingData.Summaries(行数).FileName
             HistoryGrid.Item(2, i).Value = 役職
             '---------------------
-            掛率 = CuttingData.PlanHistory(行数).TotalRatio
+            掛率 = CuttingData.Summaries(行数).TotalRate
             HistoryGrid.Item(3, i).Value = 掛率.ToString("##.0")
             '---------------------
-            自己 = CuttingData.PlanHistory(行数).ConvertedRatio
+            自己 = CuttingData.Summaries(行数).ConvertedRate
             HistoryGrid.Item(4, i).Value = 自己.ToString("##.0")
             '---------------------
-            facTo = CuttingData.PlanHistory(行数).UseCount
+            facTo = CuttingData.Summaries(行数).FileDate
             HistoryGrid.Item(5, i).Value = facTo
             '--------------------------------
-            r換算区分 = CuttingData.PlanHistory(行数).Mark
+            r換算区分 = CuttingData.Summaries(行数).StarMark
             HistoryGrid.Item(6, i).Value = r換算区分
             ' If several rows carry the star, the last one wins. If none does, Count08 keeps its
             ' earlier value.
@@ -340,7 +340,7 @@ Partial Class CuttingForm
                 行 = ip - 1
                 ItemsGrid.Item(0, 行).Value = ip
                 '-----------------------------
-                s額 = CuttingData.Lines(ip).TotalLength
+                s額 = CuttingData.Lines(ip).FirstLength
                 ItemsGrid.Item(1, 行).Value = s額.ToString("##,##0.0")
                 '-----------------------------
                 s数 = CuttingData.Lines(ip).MaterialLength
@@ -405,11 +405,11 @@ Partial Class CuttingForm
                 '-----------------------------                    '区分計以外
                 Select Case ip
                     Case 1
-                        CuttingData.SummaryCount = 1
-                        CuttingData.LengthSummary(CuttingData.SummaryCount).Length = s数 : CuttingData.LengthSummary(CuttingData.SummaryCount).Count = h数
+                        _lengthSummaryCount = 1
+                        CuttingData.LengthSummary(_lengthSummaryCount).Length = s数 : CuttingData.LengthSummary(_lengthSummaryCount).Count = h数
                     Case Else
                         h一致 = "不一致"
-                        For ix = 1 To CuttingData.SummaryCount
+                        For ix = 1 To _lengthSummaryCount
                             h額 = CuttingData.LengthSummary(ix).Length
                             If h額 = s数 Then
                                 h一致 = "一致" : ix1 = ix : Exit For
@@ -419,8 +419,8 @@ Partial Class CuttingForm
                             Case "一致"
                                 CuttingData.LengthSummary(ix1).Count += h数
                             Case "不一致"
-                                CuttingData.SummaryCount += 1
-                                CuttingData.LengthSummary(CuttingData.SummaryCount).Length = s数 : CuttingData.LengthSummary(CuttingData.SummaryCount).Count = h数
+                                _lengthSummaryCount += 1
+                                CuttingData.LengthSummary(_lengthSummaryCount).Length = s数 : CuttingData.LengthSummary(_lengthSummaryCount).Count = h数
                         End Select
                 End Select
                 '-----------------------------
@@ -464,11 +464,11 @@ Partial Class CuttingForm
             End Select
             ItemsGrid.Visible = True : ItemsGrid.Enabled = True
             ' This trims LengthSummary to the entries actually used.
-            ReDim Preserve CuttingData.LengthSummary(CuttingData.SummaryCount)
+            ReDim Preserve CuttingData.LengthSummary(_lengthSummaryCount)
             '---------------------------------
             cnt = 0 : cntG = 0
             ' cntG is the total weight of all bars used, summed per material length and quantity.
-            For i = 1 To CuttingData.SummaryCount
+            For i = 1 To _lengthSummaryCount
                 h額 = CuttingData.LengthSummary(i).Length
                 cnt += CuttingData.LengthSummary(i).Count
                 d = AppState.Padding10

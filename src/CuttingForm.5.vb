@@ -266,7 +266,7 @@ Partial Public Class CuttingForm
         TitleTextBox.Text = ""
 
         ' With no layouts there is nothing to read. The note fields are still cleared first.
-        If CuttingData.LayoutCount = 0 Then
+        If CuttingData.SummaryCount = 0 Then
             Exit Sub
         End If
 
@@ -285,7 +285,7 @@ Partial Public Class CuttingForm
 
         _selectedIndex = rowNumber
 
-        layoutFileName = CuttingData.Layouts(_selectedIndex).FileName
+        layoutFileName = CuttingData.Summaries(_selectedIndex).FileName
 
         nameParts = Split(layoutFileName, ".")
 
@@ -365,7 +365,7 @@ Partial Public Class CuttingForm
         ' The new base name is the next layout number padded to 4 digits. For example, 12
         ' layouts give "0013", and with Mode01 = 3 the copies are "0013.I03", "0013.M03" and
         ' "0013.J03".
-        AppState.Text02 = CuttingData.LayoutCount + 1
+        AppState.Text02 = CuttingData.SummaryCount + 1
         AppState.Text02 = AppState.Text02.ToString.PadLeft(4, "0"c)
 
         Dim jFileName As String
@@ -405,27 +405,27 @@ Partial Public Class CuttingForm
         sourcePath = AppState.Text01 + "\" + _jFileName
         sourceJFileName = _jFileName
         My.Computer.FileSystem.CopyFile(sourcePath, AppState.Option06)
-        CuttingData.LayoutCount = CuttingData.LayoutCount + 1
+        CuttingData.SummaryCount = CuttingData.SummaryCount + 1
 
-        ReDim Preserve CuttingData.Layouts(CuttingData.LayoutCount)
+        ReDim Preserve CuttingData.Summaries(CuttingData.SummaryCount)
         ' The new entry starts from the selected one. It then takes the new J name and status
         ' mark "X" and becomes the only entry marked "☆".
-        CuttingData.Layouts(CuttingData.LayoutCount) = CuttingData.Layouts(_selectedIndex)
+        CuttingData.Summaries(CuttingData.SummaryCount) = CuttingData.Summaries(_selectedIndex)
 
-        CuttingData.Layouts(CuttingData.LayoutCount).FileName = jFileName
-        CuttingData.Layouts(CuttingData.LayoutCount).StatusMark = "X"
-        For index = 1 To CuttingData.LayoutCount
-            CuttingData.Layouts(index).CurrentMark = "  "
+        CuttingData.Summaries(CuttingData.SummaryCount).FileName = jFileName
+        CuttingData.Summaries(CuttingData.SummaryCount).CheckMark = "X"
+        For index = 1 To CuttingData.SummaryCount
+            CuttingData.Summaries(index).StarMark = "  "
         Next
 
-        CuttingData.Layouts(CuttingData.LayoutCount).CurrentMark = "☆"
+        CuttingData.Summaries(CuttingData.SummaryCount).StarMark = "☆"
 
-        AppState.Count08 = CuttingData.LayoutCount
+        AppState.Count08 = CuttingData.SummaryCount
 
         LoadProductRows()
 
         ' Scrolls to the new entry, whose 0-based row is LayoutCount - 1.
-        HistoryGrid.FirstDisplayedScrollingRowIndex = CuttingData.LayoutCount - 1
+        HistoryGrid.FirstDisplayedScrollingRowIndex = CuttingData.SummaryCount - 1
 
         ' Column 5 of MainGrid is captured here and written back after LoadRecordGrid.
         ' Whatever that reload puts in column 5 is therefore replaced by the values held
@@ -436,9 +436,9 @@ Partial Public Class CuttingForm
         For rowIndex = 1 To CuttingData.GridRowCount
             savedValues(rowIndex) = CuttingPlanForm.MainGrid.Item(5, rowIndex - 1).Value
         Next
-        CuttingData.LayoutRows(AppState.Mode01).RevisionCount += 1
-        CuttingData.LayoutRows(AppState.Mode01).LayoutIndex = AppState.Count08
-        summaryPath = AppState.ExportFolder + "\" + CuttingData.LayoutRows(AppState.Mode01).FileName
+        CuttingData.Results(AppState.Mode01).FileCount += 1
+        CuttingData.Results(AppState.Mode01).SummaryCount = AppState.Count08
+        summaryPath = AppState.ExportFolder + "\" + CuttingData.Results(AppState.Mode01).FolderName
 
         CuttingPlanForm.WriteSummaryFile(summaryPath)
         CuttingPlanForm.LoadRecordGrid()
@@ -452,12 +452,12 @@ Partial Public Class CuttingForm
         AppState.CurrentProjectName = AppState.CurrentProjectName
 
         CategoryCombo.Items.Clear()
-        For itemNumber = 1 To CuttingData.LayoutCount
+        For itemNumber = 1 To CuttingData.SummaryCount
             CategoryCombo.Items.Add(itemNumber.ToString)
         Next
 
         ' Items run from 1 to LayoutCount, so this selects the newest layout.
-        CategoryCombo.SelectedIndex = CuttingData.LayoutCount - 1
+        CategoryCombo.SelectedIndex = CuttingData.SummaryCount - 1
 
         message = "編集対象の仮ﾌｧｲﾙ → " & sourceJFileName & " を" & vbCrLf & vbCrLf
         message = message & "新しい仮ﾌｧｲﾙ       → " & AppState.Text11 & " として" & vbCrLf & vbCrLf

@@ -676,7 +676,7 @@ Partial Public Class CuttingForm
                 Select Case _editState
                     Case "新規取合を編集中"
                     Case "複写ﾌｧｲﾙを利用し編集中"
-                        fileCount = CuttingData.Processes(AppState.Mode01).FileCount
+                        fileCount = CuttingData.Results(AppState.Mode01).FileCount
                         Call SavePlanFiles(fileCount)
                 End Select
                 Call FinishCollation() '取合い作業を完了するサブ
@@ -713,7 +713,7 @@ Partial Public Class CuttingForm
             ' The new file name uses the next file number padded to four digits, then ".J", then
             ' the process number padded to two digits. For example, FileCount 6 and Mode01 3 give
             ' "0007.J03".
-            nextFileNumber = CuttingData.Processes(AppState.Mode01).FileCount + 1
+            nextFileNumber = CuttingData.Results(AppState.Mode01).FileCount + 1
             AppState.Text02 = nextFileNumber.ToString.PadLeft(4, "0")
             AppState.Text11 = AppState.Text02 & ".J" & AppState.Mode01.ToString.PadLeft(2, "0")
             ' stepName is set before each call so the Catch can log which step failed. Keep it
@@ -730,36 +730,36 @@ Partial Public Class CuttingForm
             Call RefreshResultGrid()
             ItemsGrid.ClearSelection()
             '取合い完了が押された後の処理
-            CuttingData.ResultCount = CuttingData.ResultCount + 1
-            ReDim Preserve CuttingData.Results(CuttingData.ResultCount)
-            CuttingData.Results(CuttingData.ResultCount).FileName = AppState.Text11
+            CuttingData.SummaryCount = CuttingData.SummaryCount + 1
+            ReDim Preserve CuttingData.Summaries(CuttingData.SummaryCount)
+            CuttingData.Summaries(CuttingData.SummaryCount).FileName = AppState.Text11
             totalRatio = OverallPercent
             convertedRatio = ConvertedPercent
             AppState.CurrentProjectName = AppState.CurrentProjectName
             ' Every CurrentMark is cleared first, so only the newest result carries "☆".
-            For markRow = 1 To CuttingData.ResultCount
-                CuttingData.Results(markRow).CurrentMark = "  "
+            For markRow = 1 To CuttingData.SummaryCount
+                CuttingData.Summaries(markRow).StarMark = "  "
             Next
-            CuttingData.Results(CuttingData.ResultCount).DoneMark = "○"
-            CuttingData.Results(CuttingData.ResultCount).CurrentMark = "☆"
-            CuttingData.Results(CuttingData.ResultCount).OverallPercent = totalRatio
-            CuttingData.Results(CuttingData.ResultCount).ConvertedPercent = convertedRatio
+            CuttingData.Summaries(CuttingData.SummaryCount).CheckMark = "○"
+            CuttingData.Summaries(CuttingData.SummaryCount).StarMark = "☆"
+            CuttingData.Summaries(CuttingData.SummaryCount).TotalRate = totalRatio
+            CuttingData.Summaries(CuttingData.SummaryCount).ConvertedRate = convertedRatio
             ' This round trip through the default date string keeps no fraction of a second.
             nowText = DateTime.Now.ToString
-            CuttingData.Results(CuttingData.ResultCount).CreatedAt = CDate(nowText)
-            AppState.Count08 = CuttingData.ResultCount
+            CuttingData.Summaries(CuttingData.SummaryCount).FileDate = CDate(nowText)
+            AppState.Count08 = CuttingData.SummaryCount
             resultRow = AppState.Count08
             AppState.CurrentProjectName = AppState.CurrentProjectName
             stepName = "表4に取合い明細を書く"
             Call LoadProductRows()
-            HistoryGrid.FirstDisplayedScrollingRowIndex = CuttingData.ResultCount - 1
+            HistoryGrid.FirstDisplayedScrollingRowIndex = CuttingData.SummaryCount - 1
             '原材料入荷先一覧表の5列目を退避する
             ReDim supplierValues(CuttingData.SupplierCount)
             For supplierRow = 1 To CuttingData.SupplierCount
                 supplierValues(supplierRow) = CStr(CuttingPlanForm.MainGrid(5, supplierRow - 1).Value)
             Next
-            CuttingData.Processes(AppState.Mode01).ResultIndex = AppState.Count08
-            savePath = AppState.ExportFolder & "\" & CuttingData.Processes(AppState.Mode01).SummaryFileName
+            CuttingData.Results(AppState.Mode01).SummaryCount = AppState.Count08
+            savePath = AppState.ExportFolder & "\" & CuttingData.Results(AppState.Mode01).FolderName
             stepName = "Form10.取合い原本概要ﾌｧｲﾙを保存するサブ(ﾊﾟｽの名前)"
             CuttingPlanForm.WriteSummaryFile(savePath)
             stepName = "Form10.表1に材料区分を書く"
@@ -773,8 +773,8 @@ Partial Public Class CuttingForm
             ' FileCount is raised only after the summary file has been saved. If any earlier step
             ' throws, the count stays the same and the next completion reuses the same file
             ' number.
-            CuttingData.Processes(AppState.Mode01).FileCount = CuttingData.Processes(AppState.Mode01).FileCount + 1
-            fileCount = CuttingData.Processes(AppState.Mode01).FileCount
+            CuttingData.Results(AppState.Mode01).FileCount = CuttingData.Results(AppState.Mode01).FileCount + 1
+            fileCount = CuttingData.Results(AppState.Mode01).FileCount
             CategoryCombo.Items.Clear()
             For comboItem = 1 To fileCount
                 CategoryCombo.Items.Add(comboItem.ToString)

@@ -190,7 +190,7 @@ Partial Public Class CuttingForm
             If CuttingData.Lines(i).ActualLength <> CuttingData.SavedLines(i).ActualLength Then '[実寸法]
                 workstring4 = "不一致"
             End If
-            If CuttingData.Lines(i).PieceCount <> CuttingData.SavedLines(i).PieceCount Then 'F02  '[個数　最大999999]
+            If CuttingData.Lines(i).JointCount <> CuttingData.SavedLines(i).JointCount Then 'F02  '[個数　最大999999]
                 workstring4 = "不一致"
             End If
             If CuttingData.Lines(i).Code <> CuttingData.SavedLines(i).Code Then '[ｺｰﾄﾞ　最大99]
@@ -372,14 +372,14 @@ Partial Public Class CuttingForm
         FileOpen(out_fide, AppState.Option06, OpenMode.Output)
 
         '---------------------頭の情報
-        tvs13 = CuttingData.Headers(AppState.Mode01).Title
-        tvs11 = CuttingData.Headers(AppState.Mode01).MaterialName
-        tvis1 = CuttingData.Headers(AppState.Mode01).Quantity
-        dtl2 = CuttingData.Headers(AppState.Mode01).NetWeight
-        dtl1 = CuttingData.Headers(AppState.Mode01).UnitWeight
-        tvs2 = CuttingData.Headers(AppState.Mode01).Note1
-        tvs3 = CuttingData.Headers(AppState.Mode01).Note2
-        tvs9 = CuttingData.Headers(AppState.Mode01).Note3
+        tvs13 = CuttingData.SiteRecords(AppState.Mode01).Title
+        tvs11 = CuttingData.SiteRecords(AppState.Mode01).SiteName
+        tvis1 = CuttingData.SiteRecords(AppState.Mode01).StockLength
+        dtl2 = CuttingData.SiteRecords(AppState.Mode01).TotalLength
+        dtl1 = CuttingData.SiteRecords(AppState.Mode01).UsedLength
+        tvs2 = CuttingData.SiteRecords(AppState.Mode01).Material
+        tvs3 = CuttingData.SiteRecords(AppState.Mode01).Shape
+        tvs9 = CuttingData.SiteRecords(AppState.Mode01).Remarks
         PrintLine(out_fide, tvs13)
         PrintLine(out_fide, tvis1)
         PrintLine(out_fide, dtl2)
@@ -408,7 +408,7 @@ Partial Public Class CuttingForm
         Dim lc1 As Integer  'レコード
         For lc1 = 1 To CuttingData.LastLineIndex
             dtl8 = CuttingData.Lines(lc1).ActualLength
-            tvis3 = CuttingData.Lines(lc1).PieceCount
+            tvis3 = CuttingData.Lines(lc1).JointCount
 
             If lc1 = 1 Then
                 CuttingData.CutItemCount = CuttingData.CutItemCount + 1

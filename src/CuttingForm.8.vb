@@ -154,10 +154,10 @@ Partial Public Class CuttingForm
         ' save reassigns CurrentFileNo.
         Select Case _editState
             Case "新規取合を編集中"
-                Dim 単独ﾌｧｲﾙno As Integer = CuttingData.FileSlots(AppState.Mode01).CurrentFileNo
+                Dim 単独ﾌｧｲﾙno As Integer = CuttingData.Results(AppState.Mode01).FileCount
                 SavePlanFiles(単独ﾌｧｲﾙno)
             Case "複写ﾌｧｲﾙを利用し編集中"
-                Dim 複写ﾌｧｲﾙno As Integer = CuttingData.FileSlots(AppState.Mode01).CurrentFileNo
+                Dim 複写ﾌｧｲﾙno As Integer = CuttingData.Results(AppState.Mode01).FileCount
                 SavePlanFiles(複写ﾌｧｲﾙno)
                 複写ﾌｧｲﾙno = 複写ﾌｧｲﾙno - 1
                 SavePlanFiles(複写ﾌｧｲﾙno)
@@ -207,14 +207,14 @@ Partial Public Class CuttingForm
         My.Computer.FileSystem.DeleteFile(book)
 
         '存在するファイルの「選択フラグ」を書き込みなし（初期状態）に
-        CuttingData.ResultFileCount = CuttingData.ResultFileCount - 1
-        For ix As Integer = 1 To CuttingData.ResultFileCount
-            CuttingData.ResultFiles(ix).SelectMark = "  " '全て非選択状態にする
+        CuttingData.SummaryCount = CuttingData.SummaryCount - 1
+        For ix As Integer = 1 To CuttingData.SummaryCount
+            CuttingData.Summaries(ix).StarMark = "  " '全て非選択状態にする
         Next ix
-        CuttingData.ResultFiles(CuttingData.ResultFileCount).SelectMark = "☆" '今回新しくできた「取合い結果格納」ﾌｧｲﾙ
+        CuttingData.Summaries(CuttingData.SummaryCount).StarMark = "☆" '今回新しくできた「取合い結果格納」ﾌｧｲﾙ
         My.Forms.CuttingPlanForm.WriteSummaryFile(AppState.Text01)
-        AppState.Count07 = CuttingData.ResultFileCount
-        AppState.Count08 = CuttingData.ResultFileCount
+        AppState.Count07 = CuttingData.SummaryCount
+        AppState.Count08 = CuttingData.SummaryCount
 
         ' 複写ﾌｧｲﾙである『単独ﾌｧｲﾙ』に１計画分を書き込む
         Dim 画面上の一時行バックアップ As String()
@@ -225,8 +225,8 @@ Partial Public Class CuttingForm
         For ix As Integer = 1 To CuttingData.ScreenRowCount
             画面上の一時行バックアップ(ix) = CStr(My.Forms.CuttingPlanForm.MainGrid(5, ix - 1).Value)
         Next ix
-        CuttingData.FileSlots(AppState.Mode01).CurrentFileNo = CuttingData.ResultFileCount '全体のうち、単独編集ﾌｧｲﾙno.を設定
-        CuttingData.FileSlots(AppState.Mode01).InitialFileNo = CuttingData.ResultFileCount
+        CuttingData.Results(AppState.Mode01).FileCount = CuttingData.SummaryCount '全体のうち、単独編集ﾌｧｲﾙno.を設定
+        CuttingData.Results(AppState.Mode01).SummaryCount = CuttingData.SummaryCount
 
         My.Forms.CuttingPlanForm.LoadRecordGrid()
         For jx As Integer = 1 To CuttingData.ScreenRowCount

@@ -120,6 +120,8 @@ Partial Public Class CuttingForm
     ''' sized, and _pieceCount is kept separately from their lengths.
     ''' </summary>
     Private _pieces(), _listRows(), _pieceSwap() As CutRecord
+    ''' <summary>Number of distinct material lengths RefreshResultGrid tallies in LengthSummary.</summary>
+    Private _lengthSummaryCount As Integer
 
 #End Region
 

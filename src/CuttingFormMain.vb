@@ -192,7 +192,7 @@ Partial Public Class CuttingForm
         Dim smf_Seihin_Nagasa As Single
         Dim sml_No1 As Integer
 
-        smf_Tani_Juryo = CuttingData.MaterialSpecs(AppState.Mode01).UnitWeight
+        smf_Tani_Juryo = CuttingData.Results(AppState.Mode01).UnitWeight
 
         ''製品の使用重量
         For sml_No1 = 1 To AppState.Count05
@@ -610,14 +610,14 @@ Partial Public Class CuttingForm
         Dim sml_No1 As Integer
         Dim smm_Siyouken As String
 
-        For sml_No1 = 1 To CuttingData.ConditionCount
-            CuttingData.Conditions(sml_No1).Mark = "  "
+        For sml_No1 = 1 To CuttingData.SummaryCount
+            CuttingData.Summaries(sml_No1).StarMark = "  "
         Next
         ' The selected item is the condition number text added in ResetForNewPlan, and it is used
         ' here as the index. Only the chosen condition keeps the star.
-        CuttingData.Conditions(smm_Box_Siyou_No).Mark = "☆"
+        CuttingData.Summaries(smm_Box_Siyou_No).StarMark = "☆"
         AppState.Count08 = smm_Box_Siyou_No
-        CuttingData.ModeSettings(AppState.Mode01).ConditionNo = AppState.Count08
+        CuttingData.Results(AppState.Mode01).SummaryCount = AppState.Count08
         Call LoadProductRows()
 
         Dim smm_Wk_siyoukenNo(CuttingData.GridRowCount) As String
@@ -629,9 +629,9 @@ Partial Public Class CuttingForm
             smm_Wk_siyoukenNo(sml_No_I2) = Global.App.Devices.MainContext.CatalogStore.CuttingPlanForm.MainGrid(5, sml_No_I2 - 1).Value
         Next
 
-        CuttingData.ModeSettings(AppState.Mode01).ConditionNo = AppState.Count08
+        CuttingData.Results(AppState.Mode01).SummaryCount = AppState.Count08
 
-        smm_Siyouken = AppState.ExportFolder & "\" & CuttingData.ModeSettings(AppState.Mode01).FileName
+        smm_Siyouken = AppState.ExportFolder & "\" & CuttingData.Results(AppState.Mode01).FolderName
 
         Global.App.Devices.MainContext.CatalogStore.CuttingPlanForm.WriteSummaryFile(smm_Siyouken)
         Global.App.Devices.MainContext.CatalogStore.CuttingPlanForm.LoadRecordGrid()
@@ -669,17 +669,17 @@ Partial Public Class CuttingForm
 
             Case "複写ﾌｧｲﾙを利用し編集中"
                 Call DeleteRecordFiles()
-                AppState.Count08 = CuttingData.ConditionCount
+                AppState.Count08 = CuttingData.SummaryCount
                 Call LoadProductRows()
 
-                HistoryGrid.FirstDisplayedScrollingRowIndex = CuttingData.ConditionCount - 1
+                HistoryGrid.FirstDisplayedScrollingRowIndex = CuttingData.SummaryCount - 1
                 CategoryCombo.Items.Clear()
-                For sml_No1 = 1 To CuttingData.ConditionCount
+                For sml_No1 = 1 To CuttingData.SummaryCount
                     CategoryCombo.Items.Add(sml_No1.ToString)
                 Next
                 ' Setting SelectedIndex on the cleared combo changes it from -1, which raises
                 ' SelectedIndexChanged and runs ApplyJointCountSelection for the last condition.
-                CategoryCombo.SelectedIndex = CuttingData.ConditionCount - 1
+                CategoryCombo.SelectedIndex = CuttingData.SummaryCount - 1
 
         End Select
 

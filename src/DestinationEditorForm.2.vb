@@ -395,7 +395,7 @@ Partial Public Class DestinationEditorForm
                         ' cell empty.
                         Select Case CuttingData.WeightMethod
                             Case "(Kg/m)x長さ"
-                                .Item(3, rowIndex).Value = _items(index).UnitWeight
+                                .Item(3, rowIndex).Value = _items(index).fjx
 
                             Case "縦x横x(Kg/㎡)"
                                 .Item(3, rowIndex).Value = ""
@@ -415,10 +415,10 @@ Partial Public Class DestinationEditorForm
                         AppState.CurrentProjectName = AppState.CurrentProjectName
 
                         '長さ
-                        .Item(4, rowIndex).Value = _items(index).Length
+                        .Item(4, rowIndex).Value = _items(index).fjy
 
                         '本数
-                        .Item(5, rowIndex).Value = _items(index).Quantity
+                        .Item(5, rowIndex).Value = _items(index).fjz
 
                         '面積
                         .Item(6, rowIndex).Value = _items(index).Area
@@ -441,7 +441,7 @@ Partial Public Class DestinationEditorForm
                         End Select
 
                         '長さ小計
-                        lengthTotal = lengthTotal + _items(index).Length
+                        lengthTotal = lengthTotal + _items(index).fjy
 
                         '面積小計
                         areaTotal = areaTotal + _items(index).Area

@@ -121,7 +121,7 @@ Partial Public Class GroupEditorForm
         App.Devices.MainContext.CatalogStore.MainForm.Show()
         App.Devices.MainContext.CatalogStore.MaterialMasterForm.Show()
         App.Devices.MainContext.CatalogStore.MaterialForm.Show()
-        App.Devices.MainContext.CatalogStore.MainForm.EntryBox.Focus()
+        App.Devices.MainContext.CatalogStore.MainForm.TextBox3.Focus()
 
     End Sub
 

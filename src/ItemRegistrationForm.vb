@@ -39,6 +39,7 @@ Public Class ItemRegistrationForm
         icnt = 0
         Do While EOF(fnum) <> True
             icnt = icnt + 1
+            ReDim Preserve CuttingData.p_04(icnt)
             buffer = LineInput(fnum) ' 1 行を文字列変数に読み込む
             ' Each line needs at least two comma-separated fields: field 0 is the stamp and field
             ' 1 is the name.

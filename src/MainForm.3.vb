@@ -705,20 +705,20 @@ Partial Public Class MainForm
 
                 ' Records is 1-based with index 0 unused. A new load has room for 1000 records and
                 ' is trimmed to PageCount below.
-                ReDim CuttingData.Records(1000)
+                ReDim CuttingData.DetailRows(1000)
                 '------------------
                 of2% = FreeFile()
                 ' Records are read in fixed blocks of Len(CurrentRecord) bytes, and only whole
                 ' blocks count. For example, 1000 bytes with 64-byte records gives 15 records, and
                 ' the last 40 bytes are ignored.
-                FileOpen(of2%, AppState.Option06, OpenMode.Random, , , Len(CuttingData.CurrentRecord))
+                FileOpen(of2%, AppState.Option06, OpenMode.Random, , , Len(CuttingData.DetailRecord))
                 '-----------------------------------------
-                lastlinno% = LOF(of2%) \ Len(CuttingData.CurrentRecord)
+                lastlinno% = LOF(of2%) \ Len(CuttingData.DetailRecord)
                 '-----------------------------------------
                 For seq% = 1 To lastlinno%
                     '--------------------------------
-                    FileGet(of2%, CuttingData.CurrentRecord, seq%)
-                    CuttingData.Records(seq%) = CuttingData.CurrentRecord
+                    FileGet(of2%, CuttingData.DetailRecord, seq%)
+                    CuttingData.DetailRows(seq%) = CuttingData.DetailRecord
                     '---------------------
                 Next seq%
 
@@ -731,21 +731,21 @@ Partial Public Class MainForm
             Case "追加"
                 '------------------
                 of2% = FreeFile()
-                FileOpen(of2%, AppState.Option06, OpenMode.Random, , , Len(CuttingData.CurrentRecord))
+                FileOpen(of2%, AppState.Option06, OpenMode.Random, , , Len(CuttingData.DetailRecord))
                 '-----------------------------------------
-                lastlinno% = LOF(of2%) \ Len(CuttingData.CurrentRecord)
+                lastlinno% = LOF(of2%) \ Len(CuttingData.DetailRecord)
                 '-------------
                 nl% = AppState.PageCount + lastlinno%
                 ' Appended records go after the current PageCount, keeping the ones already
                 ' loaded.
-                ReDim Preserve CuttingData.Records(nl%)
+                ReDim Preserve CuttingData.DetailRows(nl%)
                 '-------------
                 by% = AppState.PageCount
                 For seq% = 1 To lastlinno%
                     '--------------------------------
-                    FileGet(of2%, CuttingData.CurrentRecord, seq%)
+                    FileGet(of2%, CuttingData.DetailRecord, seq%)
                     by% = by% + 1
-                    CuttingData.Records(by%) = CuttingData.CurrentRecord
+                    CuttingData.DetailRows(by%) = CuttingData.DetailRecord
                 Next seq%
 
                 '---------------
@@ -757,7 +757,7 @@ Partial Public Class MainForm
         End Select
         ' Trims Records to exactly PageCount. A DrawingNumber other than "新規" or "追加" loads
         ' nothing and only trims.
-        ReDim Preserve CuttingData.Records(AppState.PageCount)
+        ReDim Preserve CuttingData.DetailRows(AppState.PageCount)
 
         '-----------------------
         RowCountLabel.Text = CStr(Str(AppState.PageCount)) & " 件"

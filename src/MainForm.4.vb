@@ -148,7 +148,7 @@ Partial Public Class MainForm
 
                 Dim w数量 As Single
 
-                w数量 = DetailRows(w管理行).UnitWeight
+                w数量 = DetailRows(w管理行).Length
 
                 _currentSize = w数量
                 _currentLabel = Trim(DetailRows(w管理行).MaterialName)
@@ -180,7 +180,7 @@ Partial Public Class MainForm
 
                 txtItemCount.Text = DetailRows(w管理行).ItemCount
 
-                txtLength.Text = DetailRows(w管理行).Length
+                txtLength.Text = DetailRows(w管理行).PieceWeight
                 txtWidth.Text = DetailRows(w管理行).Width
                 txtRemarks.Text = Trim(DetailRows(w管理行).Remarks)
 

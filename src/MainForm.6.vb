@@ -524,6 +524,7 @@ jp:
         Dim i8, insertRow, i As Integer
         Dim newFormula, newName As String
 
+        CuttingData.fed = Trim(txtMarkName.Text)
         Select Case AppState.OutputFolderName
             ' For a new project or an append, the new row's index is CopyCount. PageCount is
             ' set to it, and fes is grown with ReDim Preserve so earlier rows are kept. Index

@@ -504,7 +504,7 @@ Partial Public Class MainForm
             MsgBox(kk, , "製品ｻｲｽﾞが一致しない")
         End If
 
-        t2s = Trim$(CuttingData.DetailRows(ln + 1).SizeText)
+        t2s = Trim$(CuttingData.DetailRows(ln + 1).Material)
         Dim t2ss As String
         Dim w1 As String
         Dim zvx0 As String

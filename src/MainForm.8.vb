@@ -26,6 +26,7 @@ Partial Public Class MainForm
       Select Case answer
         ' 6 is the Yes result of a Yes/No MsgBox; any other answer leaves every row unchanged.
         Case 6 'YES
+          UpdateWeightFormula()
           '選択された行のサイズを変更する
           For rowNo As Integer = 1 To AppState.ChangeCount
             ' PageBreakPositions holds the selected rows as zero-based grid indices, while Rows is
@@ -35,9 +36,9 @@ Partial Public Class MainForm
             Dim rowCalcMethod As String = Trim(CuttingData.Rows(rowIndex + 1).CalcMethod)
             ' Rows whose calculation method differs from the selected one keep their size and
             ' weights as they were.
-            If CuttingData.SelectedCalcMethod = rowCalcMethod Then
+            If CuttingData.feh = rowCalcMethod Then
               '選択されているサイズと選択されている行のサイズが同じの時、サイズの一括変更を実施
-              Select Case CuttingData.SelectedCalcMethod
+              Select Case CuttingData.feh
                 Case "(Kg/m)x長さ", "(㎡)x(Kg/㎡)"
                   CuttingData.Rows(rowIndex + 1).SizeText = CuttingData.SelectedSize
                   CuttingData.Rows(rowIndex + 1).SizeFactor = CuttingData.SelectedSizeFactor
@@ -46,7 +47,7 @@ Partial Public Class MainForm
                   ' this order must hold.
                   CuttingData.CalcLength = CuttingData.Rows(rowIndex + 1).Length
                   WeightCalculator.ApplyRoundingMode()
-                  CuttingData.Rows(rowIndex + 1).UnitWeight = CuttingData.CalcUnitWeight
+                  CuttingData.Rows(rowIndex + 1).PieceWeight = CuttingData.CalcUnitWeight
                   CuttingData.CalcQuantity = CuttingData.Rows(rowIndex + 1).Quantity
                   WeightCalculator.ComputeTotal()
                   CuttingData.Rows(rowIndex + 1).TotalWeight = CuttingData.CalcTotalWeight
@@ -68,7 +69,7 @@ Partial Public Class MainForm
                   My.Forms.PlateEntryForm.CalculateWeight()
                   CuttingData.Rows(rowIndex + 1).SizeText = newSizeText
                   CuttingData.Rows(rowIndex + 1).SizeFactor = CuttingData.SelectedSizeFactor
-                  CuttingData.Rows(rowIndex + 1).UnitWeight = CuttingData.CalcUnitWeight
+                  CuttingData.Rows(rowIndex + 1).PieceWeight = CuttingData.CalcUnitWeight
                   CuttingData.CalcQuantity = CuttingData.Rows(rowIndex + 1).Quantity
                   WeightCalculator.ComputeTotal()
                   CuttingData.Rows(rowIndex + 1).TotalWeight = CuttingData.CalcTotalWeight
@@ -77,7 +78,7 @@ Partial Public Class MainForm
                 Case "本数x(Kg/本)"
                   Dim sizeText As String = Trim(CuttingData.Rows(rowIndex + 1).SizeText)
                   Dim oldSizeFactor As Single = CuttingData.Rows(rowIndex + 1).SizeFactor
-                  Dim oldUnitWeight As Single = CuttingData.Rows(rowIndex + 1).UnitWeight
+                  Dim oldUnitWeight As Single = CuttingData.Rows(rowIndex + 1).PieceWeight
                   Dim oldTotalWeight As Single = CuttingData.Rows(rowIndex + 1).TotalWeight
                   CuttingData.CalcQuantity = CuttingData.Rows(rowIndex + 1).Quantity
                   Dim newSize As String = CuttingData.SelectedSize
@@ -88,7 +89,7 @@ Partial Public Class MainForm
                   WeightCalculator.ComputeTotal()
                   CuttingData.Rows(rowIndex + 1).SizeText = newSize
                   CuttingData.Rows(rowIndex + 1).SizeFactor = CuttingData.SelectedSizeFactor
-                  CuttingData.Rows(rowIndex + 1).UnitWeight = CuttingData.SelectedSizeFactor
+                  CuttingData.Rows(rowIndex + 1).PieceWeight = CuttingData.SelectedSizeFactor
                   CuttingData.Rows(rowIndex + 1).TotalWeight = CuttingData.CalcTotalWeight
                   AppState.CurrentProjectName = AppState.CurrentProjectName
 

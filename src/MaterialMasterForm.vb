@@ -109,6 +109,13 @@ Public Class MaterialMasterForm
         LoadGroupMaterials()             '新しいレコード一覧を画面表示する
     End Sub
 
+    Private Sub GroupListBox_MouseClick(sender As Object, e As MouseEventArgs) Handles GroupListBox.MouseClick
+        ' The user's pick of the BH group opens the BH・BT entry.
+        If Trim(GroupListBox.SelectedItem) = "BH" Then
+            My.Forms.InputForm.Show()
+        End If
+    End Sub
+
     Public Sub LoadGroupMaterials()
         MaterialListBox.Items.Clear()
         Dim 文字数_2 As Short
@@ -216,7 +223,7 @@ Public Class MaterialMasterForm
         End If
         CuttingData.選択された部材寸法 = CuttingData.部材文字テーブル(Key_2).型062
         My.Forms.MainForm.TextBox4.Text = CuttingData.部材画面状態表示文字列
-        My.Forms.MainForm.TextBox_部材名.Text = CStr(CuttingData.選択された部材寸法)
+        My.Forms.MainForm.Label8.Text = CStr(CuttingData.選択された部材寸法)
         CountLabel.Text = "(" & Trim(Str(Key_2)) & "/" &
                              Trim(Str(CuttingData.部材レコード件数)) & ")"        'ListBox2の現在位置表示
         ' The index is saved 1-based, as text, in the group table, so reopening the group brings
@@ -229,11 +236,11 @@ Public Class MaterialMasterForm
                 If AppState.CopyCount >= 1 Then           'レコード開始番号より大きいなら
                     AppState.CopyCount -= 1S                 '１を差っ引く
                 End If
-                If My.Forms.MainForm.PictureBox5_リストボックス.Visible Then    'ﾘｽﾄﾎﾞﾂｸｽが表に出ているなら
-                    My.Forms.MainForm.PictureBox5_リストボックス.Visible = False       'ﾘｽﾄﾎﾞﾂｸｽをしまう
+                If My.Forms.MainForm.TextBox12.Visible Then    'ﾘｽﾄﾎﾞﾂｸｽが表に出ているなら
+                    My.Forms.MainForm.TextBox12.Visible = False       'ﾘｽﾄﾎﾞﾂｸｽをしまう
                 End If
                 マーク画面状態表示()
-                My.Forms.MainForm.最下限行lelボタンに印()
+                My.Forms.MainForm.ShowInputForm()
             Case "ﾌｫｰﾑﾛｰﾄﾞ状態"      'ｱﾌﾟﾘ起動時ﾌｫｰﾑを読み込んだ時に起きる状態
             ' Any other input state reaches Stop.
             Case Else
@@ -278,6 +285,13 @@ Public Class MaterialMasterForm
                 End Select
                 My.Forms.PlateEntryForm.Focus()
         End Select
+        ' A part of the 縦・横 method (group PL) opens the plate entry while a row is entered.
+        If CuttingData.部材計算方法 = "縦・横寸法に、単位重量(Kg/㎡)を掛ける" And AppState.Caption01 <> "ﾌｫｰﾑ表示中" Then
+            Select Case AppState.OutputFolderName
+                Case "新規物件入力中", "後ろに追加中", "最後に追加中", "その行を修正"
+                    My.Forms.PlateEntryForm.Show()
+            End Select
+        End If
     End Sub
 
     Private Sub マｲｽﾍﾟｼｬﾙｸﾞﾙｰﾌﾟに以後追加()

@@ -313,7 +313,7 @@ Public Class PartMaterialSortForm
         My.Forms.MainForm.Show()
         My.Forms.MaterialMasterForm.Show()
         My.Forms.MaterialForm.Show()
-        My.Forms.MainForm.EntryBox.Focus()
+        My.Forms.MainForm.TextBox3.Focus()
         Me.Hide()                   ' この画面を閉じる
         Me.Dispose()
     End Sub

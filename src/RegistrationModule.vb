@@ -700,7 +700,7 @@ Partial Module RegistrationModule
             If i = 1 And i5 = 1 Then
                 as1 = as1 + 1
 
-                CuttingData.PartEntries(as1).PartName = Trim(CuttingData.PartRecords(1).PartName)
+                CuttingData.PartEntries(as1).PartName = Trim(CuttingData.PartRecords(1).Category)
                 CuttingData.PartEntries(as1).Category = bu1
                 CuttingData.PartEntries(as1).SubCategory = bu2
 
@@ -713,7 +713,7 @@ Partial Module RegistrationModule
 
                     ''重複している場合は、２回目以降は格納しない
                     bu4 = "不一致"
-                    bu10 = Trim(CuttingData.PartRecords(i5).PartName)
+                    bu10 = Trim(CuttingData.PartRecords(i5).Category)
                     For bu9 = 1 To as1
                         bu11 = Trim(CuttingData.PartEntries(bu9).PartName)
                         If bu10 = bu11 Then

@@ -192,10 +192,10 @@ Partial Public Class ReportForm
 
         For y As Integer = 1 To DetailCount Step 1
 
-            ' Pieces is read with indexes 1 to DetailCount.
-            d3sx1 = CuttingData.Pieces(y).Length
+            ' CutItems, the stock list LoadFormLayout read, is used with indexes 1 to DetailCount.
+            d3sx1 = CuttingData.CutItems(y).Width
 
-            intSum1 = CuttingData.Pieces(y).Quantity
+            intSum1 = CuttingData.CutItems(y).Count
             total_sum = total_sum + intSum1
             '-------- No
 
@@ -338,8 +338,8 @@ Partial Public Class ReportForm
             gripWeightSum = 0
 
             For y As Integer = 1 To DetailCount Step 1
-                d3sx1 = CuttingData.Pieces(y).Length
-                intSum1 = CuttingData.Pieces(y).Quantity
+                d3sx1 = CuttingData.CutItems(y).Width
+                intSum1 = CuttingData.CutItems(y).Count
                 ' The grip allowance is taken off each cut length before the weight is calculated
                 ' again.
                 cutLength = d3sx1 - FooterX
