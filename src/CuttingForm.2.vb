@@ -290,6 +290,7 @@ Partial Public Class CuttingForm
         '
         'PrimaryGrid
         '
+        Me.PrimaryGrid.AllowUserToAddRows = False
         Me.PrimaryGrid.AllowUserToResizeColumns = False
         Me.PrimaryGrid.AllowUserToResizeRows = False
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -362,6 +363,7 @@ Partial Public Class CuttingForm
         '
         'SecondaryGrid
         '
+        Me.SecondaryGrid.AllowUserToAddRows = False
         Me.SecondaryGrid.AllowUserToResizeColumns = False
         Me.SecondaryGrid.AllowUserToResizeRows = False
         DataGridViewCellStyle7 = New System.Windows.Forms.DataGridViewCellStyle
@@ -624,6 +626,7 @@ Partial Public Class CuttingForm
         '
         'ItemsGrid
         '
+        Me.ItemsGrid.AllowUserToAddRows = False
         Me.ItemsGrid.AllowUserToResizeColumns = False
         Me.ItemsGrid.AllowUserToResizeRows = False
         Me.ItemsGrid.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom), System.Windows.Forms.AnchorStyles)
@@ -820,6 +823,7 @@ Partial Public Class CuttingForm
         '
         'HistoryGrid
         '
+        Me.HistoryGrid.AllowUserToAddRows = False
         Me.HistoryGrid.AllowUserToResizeColumns = False
         Me.HistoryGrid.AllowUserToResizeRows = False
         DataGridViewCellStyle24 = New System.Windows.Forms.DataGridViewCellStyle

@@ -312,12 +312,12 @@ Partial Public Class CuttingForm
         Dim wOK各動作別 As String()
         ' Column 5 of each PlanGrid row is copied out before ResetForm and written back after it,
         ' so those cells keep their values; array slot i holds grid row i - 1.
-        ReDim wOK各動作別(CuttingData.RowCount)
-        For i As Integer = 1 To CuttingData.RowCount
+        ReDim wOK各動作別(CuttingData.GridRowCount)
+        For i As Integer = 1 To CuttingData.GridRowCount
             wOK各動作別(i) = My.Forms.CuttingPlanForm.MainGrid(5, i - 1).Value
         Next
         My.Forms.CuttingPlanForm.LoadRecordGrid()
-        For i As Integer = 1 To CuttingData.RowCount
+        For i As Integer = 1 To CuttingData.GridRowCount
             My.Forms.CuttingPlanForm.MainGrid(5, i - 1).Value = wOK各動作別(i)
         Next
         wOK各動作別 = Nothing
@@ -403,15 +403,15 @@ Partial Public Class CuttingForm
         AppState.Count08 = CuttingData.SummaryCount
         Dim wOKs As String()
         ' Same save-and-restore of PlanGrid column 5 around ResetForm as in ExitForm.
-        ReDim wOKs(CuttingData.RowCount)
-        For ii = 1 To CuttingData.RowCount
+        ReDim wOKs(CuttingData.GridRowCount)
+        For ii = 1 To CuttingData.GridRowCount
             wOKs(ii) = My.Forms.CuttingPlanForm.MainGrid(5, ii - 1).Value
         Next
         ' Number and Total both follow the reduced entry count, held as Short.
         CuttingData.Results(AppState.Mode01).FileCount = CShort(CuttingData.SummaryCount)
         CuttingData.Results(AppState.Mode01).SummaryCount = CShort(CuttingData.SummaryCount)
         My.Forms.CuttingPlanForm.LoadRecordGrid()
-        For ii = 1 To CuttingData.RowCount
+        For ii = 1 To CuttingData.GridRowCount
             My.Forms.CuttingPlanForm.MainGrid(5, ii - 1).Value = wOKs(ii)
         Next
         wOKs = Nothing

@@ -78,13 +78,13 @@ Partial Class CuttingForm
             i = 行数 - 1
             SecondaryGrid.Item(0, i).Value = 行数
             '--------------------------------
-            額 = CuttingData.Materials(行数).Length
+            額 = CuttingData.Candidates(行数).Length
             SecondaryGrid.Item(1, i).Value = 額.ToString("#,##0.0")
             '--------------------------------
-            数 = CuttingData.Materials(行数).Count
+            数 = CuttingData.Candidates(行数).Count
             SecondaryGrid.Item(2, i).Value = 数.ToString
             '--------------------------------
-            数 = CuttingData.Materials(行数).RemainingCount
+            数 = CuttingData.Candidates(行数).RemainingCount
             SecondaryGrid.Item(3, i).Value = 数.ToString
         Next
         '--------------------------------
@@ -517,7 +517,7 @@ Partial Class CuttingForm
             ' This is reset here and then recomputed in UpdateSelectionLabels from the new
             ' material length.
             _remainingLength = 0
-            _materialLength = CuttingData.Materials(_pageIndex).Length
+            _materialLength = CuttingData.Candidates(_pageIndex).Length
             Call UpdateSelectionLabels()
         End If
     End Sub

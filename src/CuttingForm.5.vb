@@ -391,7 +391,7 @@ Partial Public Class CuttingForm
         sourcePath = AppState.Text01 + "\" + _iFileName
         ' My.Computer.FileSystem.CopyFile does not overwrite by default, so an existing target
         ' throws here. The copies run I, M, J; if a later one fails, the earlier copies stay
-        ' on disk and LayoutCount is not raised.
+        ' on disk and SummaryCount is not raised.
         My.Computer.FileSystem.CopyFile(sourcePath, AppState.Option06)
 
         workText = AppState.Text02 + ".M" + AppState.Mode01.ToString.PadLeft(2, "0"c)
@@ -424,7 +424,7 @@ Partial Public Class CuttingForm
 
         LoadProductRows()
 
-        ' Scrolls to the new entry, whose 0-based row is LayoutCount - 1.
+        ' Scrolls to the new entry, whose 0-based row is SummaryCount - 1.
         HistoryGrid.FirstDisplayedScrollingRowIndex = CuttingData.SummaryCount - 1
 
         ' Column 5 of MainGrid is captured here and written back after LoadRecordGrid.
@@ -456,7 +456,7 @@ Partial Public Class CuttingForm
             CategoryCombo.Items.Add(itemNumber.ToString)
         Next
 
-        ' Items run from 1 to LayoutCount, so this selects the newest layout.
+        ' Items run from 1 to SummaryCount, so this selects the newest layout.
         CategoryCombo.SelectedIndex = CuttingData.SummaryCount - 1
 
         message = "編集対象の仮ﾌｧｲﾙ → " & sourceJFileName & " を" & vbCrLf & vbCrLf

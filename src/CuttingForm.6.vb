@@ -97,11 +97,11 @@ Partial Public Class CuttingForm
         Next
         ReDim CuttingData.CandidateRows(CuttingData.CandidateCount)
         '原材Bn表を退避する
-        ReDim CuttingData.MaterialBackup(CuttingData.MaterialCount)
-        For materialCopyRow = 1 To CuttingData.MaterialCount
-            CuttingData.MaterialBackup(materialCopyRow) = CuttingData.MaterialRows(materialCopyRow)
+        ReDim CuttingData.RowsWork(CuttingData.LastRowIndex)
+        For materialCopyRow = 1 To CuttingData.LastRowIndex
+            CuttingData.RowsWork(materialCopyRow) = CuttingData.MaterialRows(materialCopyRow)
         Next
-        ReDim CuttingData.MaterialRows(CuttingData.MaterialCount)
+        ReDim CuttingData.MaterialRows(CuttingData.LastRowIndex)
         newCandidateCount = 0
         newMaterialCount = 0
         ' The list is rebuilt without the selected candidate. Its material rows are dropped and
@@ -120,7 +120,7 @@ Partial Public Class CuttingForm
                 lastSourceRow = CuttingData.CandidateBackup(candidateIndex).LastRow
                 For materialIndex = firstSourceRow To lastSourceRow
                     newMaterialCount = newMaterialCount + 1
-                    CuttingData.MaterialRows(newMaterialCount) = CuttingData.MaterialBackup(materialIndex)
+                    CuttingData.MaterialRows(newMaterialCount) = CuttingData.RowsWork(materialIndex)
                     ' Select Case takes only the first matching Case. When a candidate spans one
                     ' row, the Case for lastSourceRow is never reached, so the check below copies
                     ' firstRow into lastRow.
@@ -140,10 +140,10 @@ Partial Public Class CuttingForm
             End If
         Next
         CuttingData.CandidateCount = newCandidateCount
-        CuttingData.MaterialCount = newMaterialCount
+        CuttingData.LastRowIndex = newMaterialCount
         '配列要素数の最適化を行う
         ReDim Preserve CuttingData.CandidateRows(CuttingData.CandidateCount)
-        ReDim Preserve CuttingData.MaterialRows(CuttingData.MaterialCount)
+        ReDim Preserve CuttingData.MaterialRows(CuttingData.LastRowIndex)
         'Form7の表示をもとにもどす
         ReasonLabel.Text = ""
         DetailLabel.Text = ""
@@ -379,7 +379,7 @@ Partial Public Class CuttingForm
         _pieceCount = 0 '設定なし
         ChoicesList.Items.Clear()
         '原材Bn表
-        CuttingData.MaterialCount = 0
+        CuttingData.LastRowIndex = 0
         CuttingData.MaterialRows = Nothing
         '取合候補表
         CuttingData.CandidateCount = 0

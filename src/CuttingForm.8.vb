@@ -118,11 +118,11 @@ Partial Public Class CuttingForm
         ItemsGrid.Enabled = False
         Dim displayflag As Boolean = False
         SetControlsEnabled(displayflag)
-        ' The candidate rows are a fresh copy of display rows 1 to Count05 for the plan to work
+        ' The remaining items are a fresh copy of product rows 1 to Count05 for the plan to work
         ' on. They are released right after the plan returns.
-        ReDim CuttingData.CandidateRows(AppState.Count05)
+        ReDim CuttingData.RemainItems(AppState.Count05)
         For ix As Integer = 1 To AppState.Count05
-            CuttingData.CandidateRows(ix) = CuttingData.DisplayRows(ix) '候補行配列
+            CuttingData.RemainItems(ix) = CuttingData.DisplayRows(ix) '候補行配列
         Next ix
 
         AppState.CurrentProjectName = AppState.CurrentProjectName
@@ -139,7 +139,7 @@ Partial Public Class CuttingForm
                 My.Forms.CuttingPlanForm.RunArrangement()
         End Select
 
-        CuttingData.CandidateRows = Nothing '『複合取合画面』を利用する時点で代入，当処理で解放
+        CuttingData.RemainItems = Nothing '『複合取合画面』を利用する時点で代入，当処理で解放
 
         ItemsGrid.Enabled = True
 
@@ -440,7 +440,7 @@ Partial Public Class CuttingForm
     End Sub
     Private Sub OnPrintClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApplyButton2.Click
         ' Keeps the slot's original name in Text19 so it can be restored later.
-        AppState.Text19 = CuttingData.FileSlots(AppState.Mode01).OriginalName '一旦退避しておく、最初に戻すための値（複数回早取り固有変数）#174v-
+        AppState.Text19 = CuttingData.Results(AppState.Mode01).GroupKey '一旦退避しておく、最初に戻すための値（複数回早取り固有変数）#174v-
 
         Dim lineno As Integer = AppState.Stage
 
@@ -448,8 +448,8 @@ Partial Public Class CuttingForm
 
         ' Stage and Padding11 are replaced with the slot's compound number and branch number
         ' before the checks below run.
-        AppState.Stage = CuttingData.FileSlots(AppState.Mode01).CompoundNo '複合分解番号（00001）  #249
-        AppState.Padding11 = CuttingData.FileSlots(AppState.Mode01).BranchNo '枝番（01～99）      #249
+        AppState.Stage = CuttingData.Results(AppState.Mode01).Quantity '複合分解番号（00001）  #249
+        AppState.Padding11 = CuttingData.Results(AppState.Mode01).TotalLength '枝番（01～99）      #249
 
         Dim areano As Integer
         Dim thisjno As Integer

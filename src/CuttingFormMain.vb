@@ -159,7 +159,7 @@ Partial Public Class CuttingForm
         ChoicesList.Items.Clear()
         Call RefreshResultGrid()
         Call ResetResultLabels()
-        _materialLength = CuttingData.Materials(_pageIndex).Length
+        _materialLength = CuttingData.Candidates(_pageIndex).Length
         PathBox.Text = _materialLength
         ' This resets the working length for the next combination on the current material.
         _remainingLength = _materialLength + AppState.Count01 - AppState.Count02

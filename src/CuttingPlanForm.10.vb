@@ -20,18 +20,18 @@ Partial Public Class CuttingPlanForm
         comstr1 = MainGrid(5, _copyCount - 1).Value   '座標ｺｰﾄﾞを取得
         ' A delivery count of zero means this row has never been cut. Only a count of 1 or more
         ' loads the saved files; otherwise a warning is shown.
-        ns = CuttingData.Plans(_copyCount).DeliveryCount    '納品回数
+        ns = CuttingData.PlanEntries(_copyCount).DeliveryCount    '納品回数
         '----------------------------
         Dim corena, zaisitu As String
-        corena = Trim(CuttingData.Plans(_copyCount).PartName)
-        zaisitu = Trim(CuttingData.Plans(_copyCount).Material)
+        corena = Trim(CuttingData.PlanEntries(_copyCount).PartName)
+        zaisitu = Trim(CuttingData.PlanEntries(_copyCount).Material)
         '----------------------------
         If ns >= 1 Then
 
             AppState.CurrentProjectName = AppState.CurrentProjectName
             LoadCuttingFiles(ns)    '取合データを表示
 
-            AppState.Text01 = AppState.ExportFolder & "\" & CuttingData.Plans(AppState.Mode01).FolderName   '開くフォルダ名U
+            AppState.Text01 = AppState.ExportFolder & "\" & CuttingData.PlanEntries(AppState.Mode01).FolderName   '開くフォルダ名U
             ' The summary file is read only when Count07 is 1 or more. Both branches build the
             ' folder as ExportFolder\FolderName.
             If AppState.Count07 >= 1 Then
@@ -49,7 +49,7 @@ Partial Public Class CuttingPlanForm
             compos = compos & "     取合を行った後、印刷は可能です。   " & vbCrLf & vbCrLf
             MsgBox(compos, vbOKOnly, "7788_取合が行われていない。")
 
-            AppState.Text01 = AppState.ExportFolder & "\" & CuttingData.Plans(AppState.Mode01).FolderName   '開くフォルダ名U
+            AppState.Text01 = AppState.ExportFolder & "\" & CuttingData.PlanEntries(AppState.Mode01).FolderName   '開くフォルダ名U
             RefreshTally()    ' <<<<<<<<<<<<あり   フォルダに取合データがあればデータグリッド取り込み>>>>>>>>>>>>
             ' With no saved records, the items form grid is reset so an earlier row's results are
             ' not left on screen.
@@ -92,11 +92,11 @@ Partial Public Class CuttingPlanForm
 
         AppState.CurrentProjectName = AppState.CurrentProjectName
         '-------------------------------------------- 
-        AppState.Text19 = CuttingData.Plans(AppState.Mode01).DeliveryDate   '納品回数の日付
+        AppState.Text19 = CuttingData.PlanEntries(AppState.Mode01).DeliveryDate   '納品回数の日付
         '-------------------------------------------- 
         AppState.CurrentProjectName = AppState.CurrentProjectName
 
-        AppState.Text01 = AppState.ExportFolder & "\" & CuttingData.Plans(AppState.Mode01).FolderName   '開くフォルダ名
+        AppState.Text01 = AppState.ExportFolder & "\" & CuttingData.PlanEntries(AppState.Mode01).FolderName   '開くフォルダ名
 
         AppState.CurrentProjectName = AppState.CurrentProjectName
 
@@ -118,7 +118,7 @@ Partial Public Class CuttingPlanForm
         rr = ns.ToString.PadLeft(4, "0"c)
         keta = _copyCount.ToString.PadLeft(2, "0"c)
 
-        zoko = AppState.ExportFolder & "\" & CuttingData.Plans(_copyCount).FolderName 'パスU
+        zoko = AppState.ExportFolder & "\" & CuttingData.PlanEntries(_copyCount).FolderName 'パスU
 
         fn = rr & ".J" & keta    'ファイル名K
         ' The .J path is only stored here for later use; this method does not open it.
@@ -178,8 +178,8 @@ Partial Public Class CuttingPlanForm
         CuttingData.LastLineIndex = CuttingData.LastLineIndex
         AppState.CurrentProjectName = AppState.CurrentProjectName
 
-        _currentCode = CuttingData.Plans(AppState.Mode01).PartName
-        _codeText = CuttingData.Plans(AppState.Mode01).Material
+        _currentCode = CuttingData.PlanEntries(AppState.Mode01).PartName
+        _codeText = CuttingData.PlanEntries(AppState.Mode01).Material
 
         ' Runs only after both the line and row arrays are filled.
         FillDetailGrid()   ' 20130924+設計間違い正誤表2
@@ -364,10 +364,10 @@ Partial Public Class CuttingPlanForm
                 AppState.Flag03 = 0                 '2013/08/24+ 袋数クリア
                 For lp = 1 To AppState.Count06
                     '--------------------------------------------
-                    If CuttingData.Pieces(lp).Quantity >= 1 Then
+                    If CuttingData.Pieces(lp).UsedCount >= 1 Then
                         '--------------------------------------------
                         atai = CuttingData.Pieces(lp).Length      '長さ
-                        IT = CuttingData.Pieces(lp).Quantity      '本数
+                        IT = CuttingData.Pieces(lp).UsedCount      '本数
                         CuttingData.PieceLength = Int(atai * 10 + 0.5) / 10
 
                         ' MaterialId is overwritten for every piece, which is why s3 keeps the

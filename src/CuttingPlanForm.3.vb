@@ -770,12 +770,12 @@ Partial Public Class CuttingPlanForm
         ' Only stock items 1 to _endIndex are considered.
         For stockNo = 1 To _endIndex
 
-            itemCode = Trim(StockItems(stockNo).Code)           ' 表２対象品の商品コード
+            itemCode = Trim(StockItems(stockNo).SizeText)           ' 表２対象品の商品コード
             length = Trim(StockItems(stockNo).Length)
-            pieceCount = StockItems(stockNo).Count
+            pieceCount = StockItems(stockNo).Quantity
             weight = StockItems(stockNo).Weight
             unitWeight = StockItems(stockNo).UnitWeight
-            itemName = Trim(StockItems(stockNo).ItemName)           ' 品名
+            itemName = Trim(StockItems(stockNo).Material)           ' 品名
 
             itemKey = ""
             codeText = ""

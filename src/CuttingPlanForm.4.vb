@@ -56,7 +56,7 @@ Partial Public Class CuttingPlanForm
             Dim length As Single
             length = CuttingData.StockRows(i1).Length
             DetailGrid(1, rowIndex).Value = length.ToString("#,##0.0") '列01:素材長さ
-            weight = CuttingData.StockRows(i1).Weight
+            weight = CuttingData.StockRows(i1).Count
             ' The "#,###" format shows a weight of 0 as an empty cell. Lengths use "#,##0.0", so
             ' 12000 shows as "12,000.0".
             DetailGrid(2, rowIndex).Value = weight.ToString("#,###") '列02:素材重量

@@ -480,17 +480,17 @@ Partial Public Class CuttingPlanForm
                 K_X = MSETX : K_Y = KH + AppState.DefaultScale * Zno
                 G.DrawString(K_str, AppState.SmallBodyFont, Brushes.Black, K_X, K_Y)
 
-                M1 = Trim(CuttingData.Parts(k).SizeText)
+                M1 = Trim(CuttingData.gr_tasho_col(k).SizeText)
                 MSETX = Mdt1 + MOJI_W_KANKAKU
                 K_X = MSETX : K_Y = KH + AppState.DefaultScale * Zno
                 G.DrawString(M1, AppState.SmallBodyFont, Brushes.Black, K_X, K_Y)
 
-                M1 = Trim(CuttingData.Parts(k).Material)
+                M1 = Trim(CuttingData.gr_tasho_col(k).Material)
                 MSETX = Mdt2 + MOJI_W_KANKAKU
                 K_X = MSETX : K_Y = KH + AppState.DefaultScale * Zno
                 G.DrawString(M1, AppState.SmallBodyFont, Brushes.Black, K_X, K_Y)
 
-                M1 = Trim(CuttingData.Parts(k).SortKey)
+                M1 = Trim(CuttingData.gr_tasho_col(k).SortKey)
                 MSETX = Mdt3 + MOJI_W_KANKAKU
                 K_X = MSETX : K_Y = KH + AppState.DefaultScale * Zno
                 G.DrawString(M1, AppState.SmallBodyFont, Brushes.Black, K_X, K_Y)
@@ -498,14 +498,14 @@ Partial Public Class CuttingPlanForm
                 If i = Hss_max - 1 Then
                     ' Set after the 41st row so the print engine calls this method again when
                     ' parts remain.
-                    sender.HasMorePages = (_pageLimit < CuttingData.PartCount)
+                    sender.HasMorePages = (_pageLimit < CuttingData.ResultCount)
                     Exit Sub
                 End If
 
             End If
 
             ' Checked after every row so a partly filled page ends the job.
-            If _pageLimit = CuttingData.PartCount Then
+            If _pageLimit = CuttingData.ResultCount Then
                 sender.HasMorePages = False
                 Exit Sub
             End If
@@ -580,7 +580,7 @@ Partial Public Class CuttingPlanForm
             Select Case CStr(MainGrid(5, R).Value)
                 Case "○"
                     AppState.Mode01 = R + 1
-                    AppState.Text01 = AppState.ExportFolder & "\" & CuttingData.PartEntries(AppState.Mode01).SizeName
+                    AppState.Text01 = AppState.ExportFolder & "\" & CuttingData.PlanEntries(AppState.Mode01).FileName
 
                     Mword = "指示有り"
                     Exit Do
@@ -592,7 +592,7 @@ Partial Public Class CuttingPlanForm
                 Exit Do
             End If
             k += 1
-            If k > CuttingData.PartCount Then
+            If k > CuttingData.ResultCount Then
                 Kini += 1
                 k = 1
             End If

@@ -124,21 +124,21 @@ Partial Public Class CuttingPlanForm
         candNumX = CuttingData.CurrentCandidateCount
         ' ReDim Preserve keeps the earlier candidates, and the saved report always takes the last
         ' slot, index CandidateCount.
-        ReDim Preserve CuttingData.Candidates(candNumX)
+        ReDim Preserve CuttingData.Summaries(candNumX)
 
         ' Every star is cleared first so only the report just saved carries ☆.
         For i = 1 To candNumX
             '初期化
-            CuttingData.Candidates(i).Star = "  "
+            CuttingData.Summaries(i).Star = "  "
         Next i
 
-        CuttingData.Candidates(candNumX).EntryName = filename
-        CuttingData.Candidates(candNumX).Mark = "○"
-        CuttingData.Candidates(candNumX).Star = "☆"
-        CuttingData.Candidates(candNumX).YieldRate = AppState.Padding20
-        CuttingData.Candidates(candNumX).YieldBase = AppState.Padding21
+        CuttingData.Summaries(candNumX).EntryName = filename
+        CuttingData.Summaries(candNumX).Mark = "○"
+        CuttingData.Summaries(candNumX).Star = "☆"
+        CuttingData.Summaries(candNumX).YieldRate = AppState.Padding20
+        CuttingData.Summaries(candNumX).YieldBase = AppState.Padding21
         ' FileInfo is read after FileClose, so the time is that of the finished report.
-        CuttingData.Candidates(candNumX).SavedAt = fd.LastWriteTime.ToString
+        CuttingData.Summaries(candNumX).SavedAt = fd.LastWriteTime.ToString
 
         Dim Worig() As String
         ' Column 5 of the grid is kept before LoadRecordGrid reloads the rows and written back

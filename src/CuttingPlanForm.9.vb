@@ -118,9 +118,9 @@ Partial Public Class CuttingPlanForm
                 ' NestResults is read by the same index as MaterialSpecs, one entry per stock
                 ' length of this trial.
                 For n As Integer = 1 To AppState.Count06 Step 1
-                    If CuttingData.NestResults(n).Quantity >= 1 Then
+                    If CuttingData.NestResults(n).UsedCount >= 1 Then
                         stx = CuttingData.NestResults(n).Length
-                        sty = CuttingData.NestResults(n).Quantity
+                        sty = CuttingData.NestResults(n).UsedCount
 
                         ' The length is rounded half up to 0.1, so 7999.96 becomes 8000.0.
                         CuttingData.InputLength = Int(stx * 10 + 0.5) / 10

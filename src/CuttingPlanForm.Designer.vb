@@ -171,6 +171,7 @@ Partial Class CuttingPlanForm
         '
         'MainGrid
         '
+        Me.MainGrid.AllowUserToAddRows = False
         Me.MainGrid.AllowUserToResizeColumns = False
         Me.MainGrid.AllowUserToResizeRows = False
         DataGridViewCellStyle20.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -269,6 +270,7 @@ Partial Class CuttingPlanForm
         '
         'SecondaryGrid
         '
+        Me.SecondaryGrid.AllowUserToAddRows = False
         Me.SecondaryGrid.AllowUserToResizeColumns = False
         Me.SecondaryGrid.AllowUserToResizeRows = False
         DataGridViewCellStyle6 = New System.Windows.Forms.DataGridViewCellStyle
@@ -359,6 +361,7 @@ Partial Class CuttingPlanForm
         '
         'DetailGrid
         '
+        Me.DetailGrid.AllowUserToAddRows = False
         Me.DetailGrid.AllowUserToResizeColumns = False
         Me.DetailGrid.AllowUserToResizeRows = False
         DataGridViewCellStyle11 = New System.Windows.Forms.DataGridViewCellStyle

@@ -238,7 +238,7 @@ Partial Public Class CuttingPlanForm
         RowPrinter.LoadPartSequence()
         RowPrinter.LoadMaterialSequence()
         ' At most 300 groups fit, in slots 1 to 300. A 301st distinct key overflows.
-        ReDim CuttingData.Groups(300)
+        ReDim CuttingData.gr_tasho_col(300)
         ReDim AppState.Lines(300)
         Me._groupCount = 0
         AppState.Flag02 = 0
@@ -255,12 +255,12 @@ Partial Public Class CuttingPlanForm
         For rowIndex = 1 To _endIndex
             sizeText = Trim(CuttingData.LengthParts(rowIndex).SizeText)
             quantity = CuttingData.LengthParts(rowIndex).Quantity
-            totalLength = CuttingData.LengthParts(rowIndex).Length
+            totalLength = CuttingData.LengthParts(rowIndex).Weight
             unitWeight = CuttingData.LengthParts(rowIndex).UnitWeight
             material = Trim(CuttingData.LengthParts(rowIndex).Material)
             calcMethod = Trim(CuttingData.LengthParts(rowIndex).CalcMethod)
 
-            markNo = Trim(CuttingData.LengthParts(rowIndex).MarkNo)
+            markNo = Trim(CuttingData.LengthParts(rowIndex).Mark)
             dashPos = markNo.IndexOf("-")
             ' A mark without "-" keeps the prefix of the previous row, since markPrefix is not
             ' cleared per row. Before any dash has been seen it is "".
@@ -297,21 +297,21 @@ Partial Public Class CuttingPlanForm
             ' below takes neither branch for it.
             If rowIndex = 1 Then
                 _groupCount = _groupCount + 1
-                CuttingData.Groups(_groupCount).SizeText = sizeText
-                CuttingData.Groups(_groupCount).DisplaySize = displaySize
-                CuttingData.Groups(_groupCount).Quantity = quantity
-                CuttingData.Groups(_groupCount).TotalLength = totalLength
-                CuttingData.Groups(_groupCount).UnitWeight = unitWeight
-                CuttingData.Groups(_groupCount).Material = material
-                CuttingData.Groups(_groupCount).CalcMethod = calcMethod
-                CuttingData.Groups(_groupCount).GroupKey = groupKey
+                CuttingData.gr_tasho_col(_groupCount).SizeText = sizeText
+                CuttingData.gr_tasho_col(_groupCount).DisplaySize = displaySize
+                CuttingData.gr_tasho_col(_groupCount).Quantity = quantity
+                CuttingData.gr_tasho_col(_groupCount).TotalLength = totalLength
+                CuttingData.gr_tasho_col(_groupCount).UnitWeight = unitWeight
+                CuttingData.gr_tasho_col(_groupCount).Material = material
+                CuttingData.gr_tasho_col(_groupCount).CalcMethod = calcMethod
+                CuttingData.gr_tasho_col(_groupCount).GroupKey = groupKey
                 AppState.Lines(_groupCount) = markPrefix & ","
             Else
                 ' Keys are compared against the stored key after Trim. If Text07 matches none
                 ' of the three orders, every key is "" and all rows fall into one group.
                 matchResult = "不一致"
                 For groupNo = 1 To _groupCount
-                    groupText = Trim(CuttingData.Groups(groupNo).GroupKey)
+                    groupText = Trim(CuttingData.gr_tasho_col(groupNo).GroupKey)
                     If groupKey = groupText Then
                         matchIndex = groupNo
                         matchResult = "一致"
@@ -325,8 +325,8 @@ Partial Public Class CuttingPlanForm
             If selectText = "一致" Then
                 ' Matched rows add only to quantity and length. Size, weight, material and
                 ' method stay those of the first row of the group.
-                CuttingData.Groups(matchIndex).Quantity = CuttingData.Groups(matchIndex).Quantity + quantity
-                CuttingData.Groups(matchIndex).TotalLength = CuttingData.Groups(matchIndex).TotalLength + totalLength
+                CuttingData.gr_tasho_col(matchIndex).Quantity = CuttingData.gr_tasho_col(matchIndex).Quantity + quantity
+                CuttingData.gr_tasho_col(matchIndex).TotalLength = CuttingData.gr_tasho_col(matchIndex).TotalLength + totalLength
                 ' Lines(n) is a comma-terminated list of the distinct mark prefixes in group
                 ' n, e.g. "B1," becomes "B1,C2," when a C2-... row joins. The trailing comma
                 ' yields an empty last element, so an empty prefix is never appended twice.
@@ -343,14 +343,14 @@ Partial Public Class CuttingPlanForm
                 End If
             ElseIf selectText = "不一致" Then
                 _groupCount = _groupCount + 1
-                CuttingData.Groups(_groupCount).SizeText = sizeText
-                CuttingData.Groups(_groupCount).DisplaySize = displaySize
-                CuttingData.Groups(_groupCount).Quantity = quantity
-                CuttingData.Groups(_groupCount).TotalLength = totalLength
-                CuttingData.Groups(_groupCount).UnitWeight = unitWeight
-                CuttingData.Groups(_groupCount).Material = material
-                CuttingData.Groups(_groupCount).CalcMethod = calcMethod
-                CuttingData.Groups(_groupCount).GroupKey = groupKey
+                CuttingData.gr_tasho_col(_groupCount).SizeText = sizeText
+                CuttingData.gr_tasho_col(_groupCount).DisplaySize = displaySize
+                CuttingData.gr_tasho_col(_groupCount).Quantity = quantity
+                CuttingData.gr_tasho_col(_groupCount).TotalLength = totalLength
+                CuttingData.gr_tasho_col(_groupCount).UnitWeight = unitWeight
+                CuttingData.gr_tasho_col(_groupCount).Material = material
+                CuttingData.gr_tasho_col(_groupCount).CalcMethod = calcMethod
+                CuttingData.gr_tasho_col(_groupCount).GroupKey = groupKey
                 AppState.Lines(_groupCount) = markPrefix & ","
                 AppState.CurrentProjectName = AppState.CurrentProjectName
             End If
@@ -365,7 +365,7 @@ Partial Public Class CuttingPlanForm
         ' equals it.
         AppState.Flag01 = _groupCount
 
-        ReDim Preserve CuttingData.Groups(AppState.Flag01)
+        ReDim Preserve CuttingData.gr_tasho_col(AppState.Flag01)
         ReDim Preserve AppState.Lines(AppState.Flag01)
 
         selectText = AppState.Text09
@@ -392,15 +392,15 @@ Partial Public Class CuttingPlanForm
         ReDim CuttingData.Results(CuttingData.ResultCount)
 
         For rowNo = 1 To CuttingData.ResultCount
-            CuttingData.Results(rowNo).SizeText = CuttingData.Groups(rowNo).SizeText
-            CuttingData.Results(rowNo).Quantity = CuttingData.Groups(rowNo).Quantity
-            CuttingData.Results(rowNo).TotalLength = CuttingData.Groups(rowNo).TotalLength
-            CuttingData.Results(rowNo).UnitWeight = CuttingData.Groups(rowNo).UnitWeight
+            CuttingData.Results(rowNo).SizeText = CuttingData.gr_tasho_col(rowNo).SizeText
+            CuttingData.Results(rowNo).Quantity = CuttingData.gr_tasho_col(rowNo).Quantity
+            CuttingData.Results(rowNo).TotalLength = CuttingData.gr_tasho_col(rowNo).TotalLength
+            CuttingData.Results(rowNo).UnitWeight = CuttingData.gr_tasho_col(rowNo).UnitWeight
             CuttingData.Results(rowNo).FileCount = 0
             CuttingData.Results(rowNo).SummaryCount = 0
-            CuttingData.Results(rowNo).Material = CuttingData.Groups(rowNo).Material
-            CuttingData.Results(rowNo).CalcMethod = CuttingData.Groups(rowNo).CalcMethod
-            CuttingData.Results(rowNo).GroupKey = CuttingData.Groups(rowNo).GroupKey
+            CuttingData.Results(rowNo).Material = CuttingData.gr_tasho_col(rowNo).Material
+            CuttingData.Results(rowNo).CalcMethod = CuttingData.gr_tasho_col(rowNo).CalcMethod
+            CuttingData.Results(rowNo).GroupKey = CuttingData.gr_tasho_col(rowNo).GroupKey
             CuttingData.Results(rowNo).FolderName = ""
         Next
 

@@ -233,14 +233,14 @@ Module DataConverter
         ' The file is opened here only to get its size through LOF. No record is read.
         FileOpen(fileNo, AppState.Option06, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(CuttingData.GeneralRecord))
         Dim recordCount As Integer = CInt(LOF(fileNo) \ Len(CuttingData.GeneralRecord))
-        Dim currentCount As Integer = CInt(LOF(fileNo) \ Len(CuttingData.CurrentRecord))
+        Dim currentCount As Integer = CInt(LOF(fileNo) \ Len(CuttingData.DetailRecord))
         Dim generalRecLen, remainder, currentRemainder, currentRecLen As Integer
         Dim fileSize As Integer = CInt(LOF(fileNo))
         generalRecLen = Len(CuttingData.GeneralRecord)
         Dim maruCRecLen As Integer
-        Dim currentLen As Integer = Len(CuttingData.CurrentRecord)
+        Dim currentLen As Integer = Len(CuttingData.DetailRecord)
         remainder = CInt(LOF(fileNo) Mod Len(CuttingData.GeneralRecord))
-        currentRemainder = CInt(LOF(fileNo) Mod Len(CuttingData.CurrentRecord))
+        currentRemainder = CInt(LOF(fileNo) Mod Len(CuttingData.DetailRecord))
         Dim fileExists As Boolean
         Dim message As String
         FileClose(fileNo)
@@ -260,12 +260,12 @@ Module DataConverter
         fileNo = FreeFile()
         FileOpen(fileNo, AppState.Option06, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(CuttingData.MaruCRecord))
         recordCount = CInt(LOF(fileNo) \ Len(CuttingData.MaruCRecord))
-        currentCount = CInt(LOF(fileNo) \ Len(CuttingData.CurrentRecord))
+        currentCount = CInt(LOF(fileNo) \ Len(CuttingData.DetailRecord))
         fileSize = CInt(LOF(fileNo))
         maruCRecLen = Len(CuttingData.MaruCRecord)
-        currentLen = Len(CuttingData.CurrentRecord)
+        currentLen = Len(CuttingData.DetailRecord)
         remainder = CInt(LOF(fileNo) Mod Len(CuttingData.MaruCRecord))
-        currentRemainder = CInt(LOF(fileNo) Mod Len(CuttingData.CurrentRecord))
+        currentRemainder = CInt(LOF(fileNo) Mod Len(CuttingData.DetailRecord))
         FileClose(fileNo)
 
         Select Case remainder
@@ -278,11 +278,11 @@ Module DataConverter
         '＜現行ファイルのレコード長で判定＞
         AppState.NoteText01 = "新ﾊﾞｰｼﾞｮﾝ"
         fileNo = FreeFile()
-        FileOpen(fileNo, AppState.Option06, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(CuttingData.CurrentRecord))
-        recordCount = CInt(LOF(fileNo) \ Len(CuttingData.CurrentRecord))
+        FileOpen(fileNo, AppState.Option06, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(CuttingData.DetailRecord))
+        recordCount = CInt(LOF(fileNo) \ Len(CuttingData.DetailRecord))
         fileSize = CInt(LOF(fileNo))
-        currentRecLen = Len(CuttingData.CurrentRecord)
-        remainder = CInt(LOF(fileNo) Mod Len(CuttingData.CurrentRecord))
+        currentRecLen = Len(CuttingData.DetailRecord)
+        remainder = CInt(LOF(fileNo) Mod Len(CuttingData.DetailRecord))
         FileClose(fileNo)
 
         Select Case remainder

@@ -308,6 +308,7 @@ Public Class DataFolderForm
         Me.FileCountLabel.Text = "ﾌｧｲﾙ総数 " + pa_jun.ToString + "個"
 
         If pa_jun = 0 Then
+            CuttingData.EntryCount = 0
             Call F9_M400_SET_LIST()
             AppState.CurrentProjectName = AppState.CurrentProjectName
             Exit Sub
@@ -397,7 +398,7 @@ Public Class DataFolderForm
 
         For ddd = 1 To CuttingData.EntryCount
             fla_mei_file_name = CuttingData.Entries(ddd).FileName
-            Dim all_file_name As String = AppState.ReportFolder + "\" + fla_mei_file_name + ".mei"
+            Dim all_file_name As String = AppState.ReportFolder + "\" + fla_mei_file_name + ".MEI"
 
             'ファイルの更新日時の取得
             Dim myFileInfo1 As New System.IO.FileInfo(all_file_name)
@@ -416,7 +417,7 @@ Public Class DataFolderForm
 
             CuttingData.Entries(ddd).CreatedDate = hiduke
 
-            Dim puro_ind_file_name As String = AppState.ReportFolder + "\" + fla_mei_file_name + ".ind"
+            Dim puro_ind_file_name As String = AppState.ReportFolder + "\" + fla_mei_file_name + ".IND"
             Dim myFileInfo As Boolean = My.Computer.FileSystem.FileExists(puro_ind_file_name)
 
             'ファイルの存在チェック
@@ -1006,7 +1007,7 @@ Public Class DataFolderForm
             AppState.Option07 = mei_file_mei
             ' Option06 is the full path of the chosen ".mei" file, and Option07 is its name
             ' without extension.
-            AppState.Option06 = AppState.ReportFolder & "\" & AppState.Option07 & ".mei"
+            AppState.Option06 = AppState.ReportFolder & "\" & AppState.Option07 & ".MEI"
             MainForm.Label5.Text = AppState.Option07
             AppState.DrawingNumber = "新規"
 

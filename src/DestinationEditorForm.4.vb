@@ -193,7 +193,7 @@ Partial Public Class DestinationEditorForm
                 ' A new row is added only when no existing company name matches the trimmed input.
                 ' A match quietly adds nothing.
                 ida = 0
-                For i = 1 To AppState.Count13
+                For i = 1 To AppState.Count14
                     If tokusaki = Trim(CuttingData.DeliveryList(i).CompanyName) Then
                         ida = i
                         Exit For

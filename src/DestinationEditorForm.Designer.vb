@@ -233,6 +233,7 @@ Partial Class DestinationEditorForm
         '
         'MainGrid
         '
+        Me.MainGrid.AllowUserToAddRows = False
         Me.MainGrid.AllowUserToResizeRows = False
         Me.MainGrid.ClipboardCopyMode = System.Windows.Forms.DataGridViewClipboardCopyMode.Disable
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -919,6 +920,7 @@ Partial Class DestinationEditorForm
         '
         'HistoryGrid
         '
+        Me.HistoryGrid.AllowUserToAddRows = False
         Me.HistoryGrid.AllowUserToResizeColumns = False
         Me.HistoryGrid.AllowUserToResizeRows = False
         DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -1071,6 +1073,7 @@ Partial Class DestinationEditorForm
         '
         'LogGrid
         '
+        Me.LogGrid.AllowUserToAddRows = False
         Me.LogGrid.AllowUserToResizeColumns = False
         Me.LogGrid.AllowUserToResizeRows = False
         DataGridViewCellStyle13.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter

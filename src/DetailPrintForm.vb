@@ -563,7 +563,7 @@ Public Class DetailPrintForm
                 ' Detail rows are copied into indexes 1 to Limit. Index 0 is left unused.
                 ReDim CuttingData.PrintDetails(AppState.Limit)
                 For i = 1 To AppState.Limit
-                    CuttingData.PrintDetails(i) = CuttingData.Details(i)
+                    CuttingData.PrintDetails(i) = CuttingData.DetailRows(i)
                 Next
                 AppState.Title01 = "98745632AA"
                 AppState.Title02 = "7412AA54"

@@ -802,7 +802,7 @@ LOOP_NEXT:
         Dim NGL, NBUHIN As Integer
         ' The BH row is selected for BT entries too. With no BH row, FOUNDGL stays 0 and the
         ' selection is cleared with -1.
-        For NGL = 1 To CuttingData.RowCount
+        For NGL = 1 To CuttingData.MasterCount
             MojiretuF = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NGL - 1))
             If MojiretuF = "BH" Then
                 FOUNDGL = NGL
@@ -812,7 +812,7 @@ LOOP_NEXT:
         My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = FOUNDGL - 1
         Application.DoEvents()
         AppState.LineThickness5 = AppState.LineThickness5 + 1
-        For NBUHIN = 1 To CuttingData.ColumnCount
+        For NBUHIN = 1 To CuttingData.部材レコード件数
             MojiretuF = Trim(My.Forms.MaterialMasterForm.MaterialListBox.Items(NBUHIN - 1))
             ' Contains is a substring test, so the first item whose text includes both strings
             ' is taken, even with more text around them.
@@ -956,16 +956,16 @@ LOOP_NEXT:
         Dim Mojiretu_W As String
         Select Case NA
             Case 6 'Yesだった場合
-                For NLOOP As Integer = 1 To CuttingData.RowCount
-                    Mojiretu_W = Trim(CuttingData.Parts(NLOOP).Code)
+                For NLOOP As Integer = 1 To CuttingData.MasterCount
+                    Mojiretu_W = Trim(CuttingData.MaterialList(NLOOP).GroupName)
                     If Mojiretu_W = "BH" Then
-                        CuttingData.Parts(NLOOP).Status = "0" '前に表示された登録状況を初期化
+                        CuttingData.MaterialList(NLOOP).SiteStock = "0" '前に表示された登録状況を初期化
                         Exit For
                     End If
                 Next NLOOP
                 Call 登録状況のクリア()
 
-                For NLOOP As Integer = 1 To CuttingData.RowCount
+                For NLOOP As Integer = 1 To CuttingData.MasterCount
                     Mojiretu_W = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NLOOP - 1))
                     If Mojiretu_W = "BH" Then
                     Else
@@ -1018,7 +1018,7 @@ LOOP_NEXT:
                 FileClose(IFILENO)
                 My.Forms.MaterialMasterForm.GroupListBox.Items.Clear()
                 Call My.Forms.MainForm.LoadMaterialMaster()
-                For NGL As Integer = 1 To CuttingData.RowCount
+                For NGL As Integer = 1 To CuttingData.MasterCount
                     Mojiretu_W = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NGL - 1))
                     If Mojiretu_W = "BH" Then
                         GYO = NGL
@@ -1057,16 +1057,16 @@ LOOP_NEXT:
         Select Case NA
             Case 6 'Yesだった場合
                 '登録状況
-                For NLOOP As Integer = 1 To CuttingData.RowCount
-                    Mojiretu_W = Trim(CuttingData.Parts(NLOOP).Code)
+                For NLOOP As Integer = 1 To CuttingData.MasterCount
+                    Mojiretu_W = Trim(CuttingData.MaterialList(NLOOP).GroupName)
                     If Mojiretu_W = "BH" Then
-                        CuttingData.Parts(NLOOP).Status = "0" '前に表示された登録状況を初期化
+                        CuttingData.MaterialList(NLOOP).SiteStock = "0" '前に表示された登録状況を初期化
                         Exit For
                     End If
                 Next NLOOP
                 Call 登録状況のクリア()
 
-                For NLOOP As Integer = 1 To CuttingData.RowCount
+                For NLOOP As Integer = 1 To CuttingData.MasterCount
                     Mojiretu_W = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NLOOP - 1))
                     If Mojiretu_W = "BH" Then
                     Else
@@ -1119,7 +1119,7 @@ LOOP_NEXT:
                 FileClose(IFILENO)
                 My.Forms.MaterialMasterForm.GroupListBox.Items.Clear()
                 Call My.Forms.MainForm.LoadMaterialMaster()
-                For NGL As Integer = 1 To CuttingData.RowCount
+                For NGL As Integer = 1 To CuttingData.MasterCount
                     Mojiretu_W = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items(NGL - 1))
                     If Mojiretu_W = "BH" Then
                         GYO = NGL

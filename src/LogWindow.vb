@@ -1,5 +1,6 @@
 ''' <summary>
 ''' The screen-ID and access log: each screen sets its ID ("F10", "F31" …) at Load and logs the access.
+''' Setting the ID loads the screen's sort conditions (PartMaterialSortForm.LoadSettingsFile).
 ''' The window is not shown; it keeps the lines it was given.
 ''' </summary>
 Public Class LogWindow
@@ -15,6 +16,7 @@ Public Class LogWindow
 
     Public Sub SetScreenId(ByVal id As String)
         _screenId = id
+        My.Forms.PartMaterialSortForm.LoadSettingsFile(id)
     End Sub
 
     Public Sub WriteAccessLog()

@@ -479,13 +479,13 @@ Partial Public Class MainForm
         End Select
         Dim eg1y As String
         eg1y = "見つからない"
-        For i = 1 To CuttingData.PartCount
+        For i = 1 To CuttingData.部材レコード件数
             ' A part is matched as "PartName(PartSpec)", or as PartName alone when PartSpec is
             ' blank.
-            gj = Trim$(Trim$(CuttingData.Parts(i).PartName))
-            If Trim$(CuttingData.Parts(i).PartSpec) = "" Then
+            gj = Trim$(Trim$(CuttingData.部材文字テーブル(i).PartName))
+            If Trim$(CuttingData.部材文字テーブル(i).PartSpec) = "" Then
             Else
-                gj = gj & "(" & Trim$(CuttingData.Parts(i).PartSpec) & ")"
+                gj = gj & "(" & Trim$(CuttingData.部材文字テーブル(i).PartSpec) & ")"
             End If
             If t11 = gj Then
                 m1 = i

@@ -148,6 +148,7 @@ Partial Class MaterialPlanForm
         '
         'MaterialGrid
         '
+        Me.MaterialGrid.AllowUserToAddRows = False
         Me.MaterialGrid.AllowUserToResizeColumns = False
         Me.MaterialGrid.AllowUserToResizeRows = False
         Me.MaterialGrid.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom), System.Windows.Forms.AnchorStyles)

@@ -1256,10 +1256,10 @@ NextRow:
         bytes = CInt(LOF(fileNo))
 
         recLen = Len(CuttingData.SourceRecord)
-        ReDim CuttingData.SourceRecords(endPos)
+        ReDim CuttingData.MaruCRecords(endPos)
         For recPos = 1 To endPos
             FileGet(fileNo, CuttingData.SourceRecord, recPos)
-            CuttingData.SourceRecords(recPos) = CuttingData.SourceRecord
+            CuttingData.MaruCRecords(recPos) = CuttingData.SourceRecord
         Next
         FileClose(fileNo)
 
@@ -1289,20 +1289,20 @@ NextRow:
         For i = 1 To AppState.Mode03
 
             ' The mark is built as prefix-number; for example, "C" and "12" give "C-12".
-            markCode = Trim(CuttingData.SourceRecords(i).MarkPrefix) & "-" & Trim(CuttingData.SourceRecords(i).MarkNumber)
+            markCode = Trim(CuttingData.MaruCRecords(i).MarkPrefix) & "-" & Trim(CuttingData.MaruCRecords(i).MarkNumber)
 
             CuttingData.DetailRows(i).Mark = markCode
 
-            CuttingData.DetailRows(i).MemberSize = CuttingData.SourceRecords(i).MemberSize
-            CuttingData.DetailRows(i).Length = CuttingData.SourceRecords(i).Length
-            CuttingData.DetailRows(i).Quantity = CuttingData.SourceRecords(i).Quantity
-            CuttingData.DetailRows(i).SubItem1 = CuttingData.SourceRecords(i).SubItem1
-            CuttingData.DetailRows(i).SubItem2 = CuttingData.SourceRecords(i).SubItem2
-            CuttingData.DetailRows(i).Material = CuttingData.SourceRecords(i).Material
-            CuttingData.DetailRows(i).Note = CuttingData.SourceRecords(i).Note
-            CuttingData.DetailRows(i).UnitWeight = CuttingData.SourceRecords(i).UnitWeight
+            CuttingData.DetailRows(i).MemberSize = CuttingData.MaruCRecords(i).MemberSize
+            CuttingData.DetailRows(i).Length = CuttingData.MaruCRecords(i).Length
+            CuttingData.DetailRows(i).Quantity = CuttingData.MaruCRecords(i).Quantity
+            CuttingData.DetailRows(i).SubItem1 = CuttingData.MaruCRecords(i).SubItem1
+            CuttingData.DetailRows(i).SubItem2 = CuttingData.MaruCRecords(i).SubItem2
+            CuttingData.DetailRows(i).Material = CuttingData.MaruCRecords(i).Material
+            CuttingData.DetailRows(i).Note = CuttingData.MaruCRecords(i).Note
+            CuttingData.DetailRows(i).UnitWeight = CuttingData.MaruCRecords(i).UnitWeight
 
-            flag = Trim(CuttingData.SourceRecords(i).WorkMark)
+            flag = Trim(CuttingData.MaruCRecords(i).WorkMark)
 
             ' Only ○, ● and "No" are expected. Any other mark stops execution.
             Select Case flag
@@ -1369,14 +1369,14 @@ NextRow:
 
 NextRow:
             CuttingData.DetailRows(i).CalcMethod = CuttingData.CalcMethod
-            CuttingData.DetailRows(i).Extra1 = CuttingData.SourceRecords(i).Extra1
-            CuttingData.DetailRows(i).Extra2 = CuttingData.SourceRecords(i).Extra2
-            CuttingData.DetailRows(i).UnitCode = CuttingData.SourceRecords(i).UnitCode
-            CuttingData.DetailRows(i).Status = CuttingData.SourceRecords(i).Status
+            CuttingData.DetailRows(i).Extra1 = CuttingData.MaruCRecords(i).Extra1
+            CuttingData.DetailRows(i).Extra2 = CuttingData.MaruCRecords(i).Extra2
+            CuttingData.DetailRows(i).UnitCode = CuttingData.MaruCRecords(i).UnitCode
+            CuttingData.DetailRows(i).Status = CuttingData.MaruCRecords(i).Status
         Next
 
         ' The raw records are no longer needed once copied into DetailRows.
-        ReDim CuttingData.SourceRecords(1)
+        ReDim CuttingData.MaruCRecords(1)
         ReDim Preserve CuttingData.UnknownCodes(unknownCount)
         For i = 1 To unknownCount
             CuttingData.UnknownCodes(i).MethodText = "単位重量(Kg/m)に、長さを掛ける"

@@ -16,15 +16,15 @@ Partial Public Class OrderSheetForm
     Private Sub SwapSupplierRows(ByVal otherRow As Object)
         Dim i As Integer
         ReDim CuttingData.SupplierSwap(1)
-        CuttingData.SupplierSwap(1).Name = CuttingData.Suppliers(Quantity).Name
-        CuttingData.SupplierSwap(1).Contact = CuttingData.Suppliers(Quantity).Contact
-        CuttingData.SupplierSwap(1).StandardFlag = CuttingData.Suppliers(Quantity).StandardFlag
-        CuttingData.Suppliers(Quantity).Name = CuttingData.Suppliers(otherRow).Name
-        CuttingData.Suppliers(Quantity).Contact = CuttingData.Suppliers(otherRow).Contact
-        CuttingData.Suppliers(Quantity).StandardFlag = CuttingData.Suppliers(otherRow).StandardFlag
-        CuttingData.Suppliers(otherRow).Name = CuttingData.SupplierSwap(1).Name
-        CuttingData.Suppliers(otherRow).Contact = CuttingData.SupplierSwap(1).Contact
-        CuttingData.Suppliers(otherRow).StandardFlag = CuttingData.SupplierSwap(1).StandardFlag
+        CuttingData.SupplierSwap(1).Name = CuttingData.F22_手配先(Quantity).手配先
+        CuttingData.SupplierSwap(1).Contact = CuttingData.F22_手配先(Quantity).担当名
+        CuttingData.SupplierSwap(1).StandardFlag = CuttingData.F22_手配先(Quantity).標準区分
+        CuttingData.F22_手配先(Quantity).手配先 = CuttingData.F22_手配先(otherRow).手配先
+        CuttingData.F22_手配先(Quantity).担当名 = CuttingData.F22_手配先(otherRow).担当名
+        CuttingData.F22_手配先(Quantity).標準区分 = CuttingData.F22_手配先(otherRow).標準区分
+        CuttingData.F22_手配先(otherRow).手配先 = CuttingData.SupplierSwap(1).Name
+        CuttingData.F22_手配先(otherRow).担当名 = CuttingData.SupplierSwap(1).Contact
+        CuttingData.F22_手配先(otherRow).標準区分 = CuttingData.SupplierSwap(1).StandardFlag
         RefreshVendorGrid()
         i = Quantity - 1
         SecondGrid.CurrentCell = SecondGrid.Item(0, i)
@@ -53,7 +53,7 @@ Partial Public Class OrderSheetForm
             Else
                 tahensouyotekiname = "選択"
             End If
-            CuttingData.Suppliers(i).StandardFlag = tahensouyotekiname
+            CuttingData.F22_手配先(i).標準区分 = tahensouyotekiname
         Next i
 
         RefreshVendorGrid()
@@ -75,7 +75,7 @@ Partial Public Class OrderSheetForm
             MsgBox(tahensouyotekiname, MsgBoxStyle.OkOnly, "標準手配先の解除行不明")
             Exit Sub
         End If
-        CuttingData.Suppliers(Quantity).StandardFlag = "選択"
+        CuttingData.F22_手配先(Quantity).標準区分 = "選択"
         RefreshVendorGrid()
         SecondGrid.ClearSelection()
         Quantity = 0
@@ -722,12 +722,12 @@ Partial Public Class OrderSheetForm
         _104juryoufile = ""
         tokuidesuu = 0
 
-        For w45 = 1 To CuttingData.EntryCount
+        For w45 = 1 To CuttingData.ResultCount
             w60 = CShort(w45)
-            filePath = AppState.ExportFolder & "\" & CuttingData.Entries(w45).FileName
+            filePath = AppState.ExportFolder & "\" & CuttingData.Results(w45).FolderName
             ' The amount is taken from entry Mode01 on every pass, not from entry w45. Either
             ' every entry is checked or none is.
-            amount = CuttingData.Entries(AppState.Mode01).Amount
+            amount = CuttingData.Results(AppState.Mode01).FileCount
             If amount > 0 Then
 
                 AppState.Count15 = AppState.Count15 + 1

@@ -182,10 +182,10 @@ Partial Public Class OrderSheetForm
 
     ' Fills the record at Count15, so the caller must point Count15 at the record for this file
     ' first. It starts as 選択, which PopulateCheckList shows as checked.
-    CuttingData.Records(AppState.Count15).RecordSize = inputData1
-    CuttingData.Records(AppState.Count15).RecordMaterial = inputData5
-    CuttingData.Records(AppState.Count15).Selection = "選択"
-    CuttingData.Records(AppState.Count15).RecordWeight = CSng(inputData4)
+    CuttingData.Statuses(AppState.Count15).RecordSize = inputData1
+    CuttingData.Statuses(AppState.Count15).RecordMaterial = inputData5
+    CuttingData.Statuses(AppState.Count15).Selection = "選択"
+    CuttingData.Statuses(AppState.Count15).RecordWeight = CSng(inputData4)
 
     ' A count line followed by that many lines this screen does not use, then one more unused line
     ' before the item count.
@@ -455,12 +455,12 @@ Partial Public Class OrderSheetForm
 
     For i As Integer = 1 To AppState.Count15
       gyo = i - 1
-      selIdx = CuttingData.Records(i).RecordNo         ' 記録No
+      selIdx = CuttingData.Statuses(i).EntryIndex         ' 記録No
 
-      syurui = CuttingData.Records(i).RecordSize     ' 名称
-      tekaCode = CuttingData.Records(i).RecordMaterial       ' 材質
-      sentaku = CuttingData.Records(i).Selection       ' 選択
-      seisei = Trim(CuttingData.Records(i).Note)
+      syurui = CuttingData.Statuses(i).RecordSize     ' 名称
+      tekaCode = CuttingData.Statuses(i).RecordMaterial       ' 材質
+      sentaku = CuttingData.Statuses(i).Selection       ' 選択
+      seisei = Trim(CuttingData.Statuses(i).Status)
 
       zaishitsu = Trim(syurui)
 
@@ -480,7 +480,7 @@ Partial Public Class OrderSheetForm
       '番号に合わせて表示する
       siyou = zaishitsu & "," & tekaCode
 
-      CuttingData.Records(i).DisplayText = siyou
+      CuttingData.Statuses(i).DisplayText = siyou
       ' List index i - 1 is record i; UpdateSelection relies on this.
       TargetList.Items.Add(siyou)                          ' 有効
 
@@ -585,9 +585,9 @@ Partial Public Class OrderSheetForm
       Dim tf As Boolean = TargetList.GetItemChecked(i - 1)
       ' SetRowStatus matches OrderItems by SourceRecord, which LoadDataFile sets to the record
       ' index, so this needs RecordNo to equal that index.
-      selIdx = CuttingData.Records(i).RecordNo
-      syurui = CuttingData.Records(i).RecordSize
-      seisei = CuttingData.Records(i).RecordMaterial
+      selIdx = CuttingData.Statuses(i).EntryIndex
+      syurui = CuttingData.Statuses(i).RecordSize
+      seisei = CuttingData.Statuses(i).RecordMaterial
 
       Select Case tf
         Case False
@@ -601,7 +601,7 @@ Partial Public Class OrderSheetForm
         Case Else
       End Select
 
-      CuttingData.Records(i).Selection = sentaku            ' 選択
+      CuttingData.Statuses(i).Selection = sentaku            ' 選択
 
     Next
 

@@ -15,8 +15,8 @@ Partial Public Class OrderSheetForm
 
             ' Totals are cleared first so that repeated previews or prints do not add the same
             ' items again.
-            CuttingData.Suppliers(tsy).QuantityTotal = 0
-            CuttingData.Suppliers(tsy).PiecesTotal = 0
+            CuttingData.Statuses(tsy).QuantityTotal = 0
+            CuttingData.Statuses(tsy).PiecesTotal = 0
 
         Next tsy
 
@@ -37,24 +37,24 @@ Partial Public Class OrderSheetForm
 
         '手配先
         For k = 1 To AppState.Count16
-            tni = CuttingData.Items(k).ItemName
-            kin = CuttingData.Items(k).Spec
-            han = CuttingData.Items(k).Length
-            nag = CuttingData.Items(k).Width
-            nhi = CuttingData.Items(k).Depth
-            suu = CuttingData.Items(k).Quantity
-            tan = CuttingData.Items(k).UnitPrice
-            den = CuttingData.Items(k).Pieces
-            den6 = CuttingData.Items(k).Amount
-            syo = CuttingData.Items(k).TaxRate
-            tyu = CuttingData.Items(k).SupplierNo
-            su1 = CuttingData.Items(k).OrderMark
+            tni = CuttingData.OrderItems(k).MemberSize
+            kin = CuttingData.OrderItems(k).Material
+            han = CuttingData.OrderItems(k).Length
+            nag = CuttingData.OrderItems(k).Count
+            nhi = CuttingData.OrderItems(k).Adjustment
+            suu = CuttingData.OrderItems(k).TotalCount
+            tan = CuttingData.OrderItems(k).PieceWeight
+            den = CuttingData.OrderItems(k).OrderWeight
+            den6 = CuttingData.OrderItems(k).CutWeight
+            syo = CuttingData.OrderItems(k).WeightPerMeter
+            tyu = CuttingData.OrderItems(k).SourceRecord
+            su1 = CuttingData.OrderItems(k).Status
 
-            ' Only items whose OrderMark is exactly 手配 add to their supplier's totals. SupplierNo
-            ' picks the Suppliers entry directly.
+            ' Only items whose Status is exactly 手配 add to their member record's totals. SourceRecord
+            ' picks the Statuses entry directly.
             If su1 = "手配" Then
-                CuttingData.Suppliers(tyu).QuantityTotal = CuttingData.Suppliers(tyu).QuantityTotal + suu
-                CuttingData.Suppliers(tyu).PiecesTotal = CuttingData.Suppliers(tyu).PiecesTotal + den
+                CuttingData.Statuses(tyu).QuantityTotal = CuttingData.Statuses(tyu).QuantityTotal + suu
+                CuttingData.Statuses(tyu).PiecesTotal = CuttingData.Statuses(tyu).PiecesTotal + den
             End If
 
         Next k
@@ -210,6 +210,8 @@ Partial Public Class OrderSheetForm
 
             '印刷の時はプリンターに設定する
             Case "印刷"
+                ' A preview shown before (here under mono) leaves its own controller on the document.
+                PosterPrinter.PrintController = New System.Drawing.Printing.PrintDocument().PrintController
                 PosterPrinter.Print()
 
                 Dim mes As String = AppState.Text36
@@ -321,7 +323,7 @@ Partial Public Class OrderSheetForm
         For Each kaisou In My.Computer.FileSystem.GetFiles(AppState.BackupFolder,
            FileIO.SearchOption.SearchTopLevelOnly,
            kaku_ch)
-            hen_fil = kaisou.Replace(AppState.BackupFolder + "\", "")
+            hen_fil = System.IO.Path.GetFileName(kaisou)
             modori = hen_fil.Replace(AppState.Option07 + "." + kai_sou, "")
 
             ' Under Option Strict Off the suffix left after stripping is converted to Integer
@@ -377,7 +379,7 @@ Partial Public Class OrderSheetForm
 
         For bai_rei As Integer = 1 To AppState.Count16
 
-            hendou = Trim(CuttingData.Items(bai_rei).ItemName)
+            hendou = Trim(CuttingData.OrderItems(bai_rei).MemberSize)
 
             ' With ---- the item name is replaced by the output of FormatFirstSpacedWord; 空白 keeps
             ' the name as is. The same rule is applied again when the rows are written, so widths
@@ -390,7 +392,7 @@ Partial Public Class OrderSheetForm
                     hendou = w_sit
             End Select
 
-            w_kin = Trim(CuttingData.Items(bai_rei).Spec)
+            w_kin = Trim(CuttingData.OrderItems(bai_rei).Material)
 
             ' Column widths are measured in Shift_JIS bytes, where a full-width character counts
             ' as 2 bytes. For example, "合板" counts as 4. Widths are taken over every item, not
@@ -408,17 +410,17 @@ Partial Public Class OrderSheetForm
             End If
 
             '================================================================== 個数
-            f_su1 = CuttingData.Items(bai_rei).Quantity
+            f_su1 = CuttingData.OrderItems(bai_rei).TotalCount
 
             '================================================================== 単価
-            sir_tan = CuttingData.Items(bai_rei).UnitPrice
+            sir_tan = CuttingData.OrderItems(bai_rei).PieceWeight
 
-            w_kos = CuttingData.Items(bai_rei).Pieces
+            w_kos = CuttingData.OrderItems(bai_rei).OrderWeight
 
             '================================================================== 消費税率
-            siy_tan = CuttingData.Items(bai_rei).TaxRate
+            siy_tan = CuttingData.OrderItems(bai_rei).WeightPerMeter
 
-            ze_noH = CuttingData.Items(bai_rei).OrderMark
+            ze_noH = CuttingData.OrderItems(bai_rei).Status
 
             '================================================================== 個数
             ze_noR = f_su1.ToString
@@ -548,7 +550,7 @@ Partial Public Class OrderSheetForm
 
         For bai_po As Integer = 1 To AppState.Count16
 
-            hendou = CuttingData.Items(bai_po).ItemName
+            hendou = CuttingData.OrderItems(bai_po).MemberSize
             Select Case AppState.PathPart06
                 Case "空白"
                 Case "----"
@@ -557,19 +559,19 @@ Partial Public Class OrderSheetForm
                     hendou = ze_noB
             End Select
 
-            w_kin = CuttingData.Items(bai_po).Spec
-            ze_noI = CuttingData.Items(bai_po).Length
-            ze_noL = CuttingData.Items(bai_po).Width
-            ze_noV = CuttingData.Items(bai_po).Depth
-            f_su1 = CuttingData.Items(bai_po).Quantity
-            sir_tan = CuttingData.Items(bai_po).UnitPrice
-            w_kos = CuttingData.Items(bai_po).Pieces
-            ze_noK = CuttingData.Items(bai_po).Amount
-            siy_tan = CuttingData.Items(bai_po).TaxRate
-            tyu = CuttingData.Items(bai_po).SupplierNo
+            w_kin = CuttingData.OrderItems(bai_po).Material
+            ze_noI = CuttingData.OrderItems(bai_po).Length
+            ze_noL = CuttingData.OrderItems(bai_po).Count
+            ze_noV = CuttingData.OrderItems(bai_po).Adjustment
+            f_su1 = CuttingData.OrderItems(bai_po).TotalCount
+            sir_tan = CuttingData.OrderItems(bai_po).PieceWeight
+            w_kos = CuttingData.OrderItems(bai_po).OrderWeight
+            ze_noK = CuttingData.OrderItems(bai_po).CutWeight
+            siy_tan = CuttingData.OrderItems(bai_po).WeightPerMeter
+            tyu = CuttingData.OrderItems(bai_po).SourceRecord
 
             '============== 手配文字
-            ze_noH = CuttingData.Items(bai_po).OrderMark
+            ze_noH = CuttingData.OrderItems(bai_po).Status
 
             '------------------------------------------------------------
             '　列項目を格納するゾーンを確定する。

@@ -15,13 +15,13 @@ Partial Public Class OrderSheetForm
     Private SelectedDate As DateTime
 
     ''' <summary>
-    ''' Shell-style sort over Items(1..count), where index 0 is never read. Each gap repeats passes
-    ''' until none swaps, and a larger SortKey moves toward index 1. A count of 0 or 1 gives gap 0
+    ''' Shell-style sort over LoadedItems(1..count), where index 0 is never read. Each gap repeats passes
+    ''' until none swaps, and a larger Length moves toward index 1. A count of 0 or 1 gives gap 0
     ''' and leaves the array untouched.
     ''' </summary>
     Private Sub SortAscending(ByVal as_kreh As Object)
         ' One slot at index 1 holds a record while two are swapped.
-        ReDim CuttingData.SwapItems(1)
+        ReDim CuttingData.OrderItemSwap(1)
         Dim in_kres As Single
         Dim is_kres As Single
         Dim ir_kres As Single
@@ -36,10 +36,10 @@ Partial Public Class OrderSheetForm
             Do
                 ip_kres = 0
                 For i_kres = 1 To j_kres
-                    If CuttingData.Items(i_kres).SortKey < CuttingData.Items(i_kres + is_kres).SortKey Then
-                        CuttingData.SwapItems(1) = CuttingData.Items(i_kres)
-                        CuttingData.Items(i_kres) = CuttingData.Items(i_kres + is_kres)
-                        CuttingData.Items(i_kres + is_kres) = CuttingData.SwapItems(1)
+                    If CuttingData.LoadedItems(i_kres).Length < CuttingData.LoadedItems(i_kres + is_kres).Length Then
+                        CuttingData.OrderItemSwap(1) = CuttingData.LoadedItems(i_kres)
+                        CuttingData.LoadedItems(i_kres) = CuttingData.LoadedItems(i_kres + is_kres)
+                        CuttingData.LoadedItems(i_kres + is_kres) = CuttingData.OrderItemSwap(1)
                         ip_kres = i_kres
                     End If
                 Next
@@ -52,11 +52,11 @@ Partial Public Class OrderSheetForm
     End Sub
 
     ''' <summary>
-    ''' Same walk as SortAscending with the comparison reversed, so a smaller SortKey moves toward
+    ''' Same walk as SortAscending with the comparison reversed, so a smaller Length moves toward
     ''' index 1.
     ''' </summary>
     Private Sub SortDescending(ByVal as_kreh As Object)
-        ReDim CuttingData.SwapItems(1)
+        ReDim CuttingData.OrderItemSwap(1)
         Dim in_kres As Single
         Dim is_kres As Single
         Dim ir_kres As Single
@@ -71,10 +71,10 @@ Partial Public Class OrderSheetForm
             Do
                 ip_kres = 0
                 For i_kres = 1 To j_kres
-                    If CuttingData.Items(i_kres).SortKey > CuttingData.Items(i_kres + is_kres).SortKey Then
-                        CuttingData.SwapItems(1) = CuttingData.Items(i_kres)
-                        CuttingData.Items(i_kres) = CuttingData.Items(i_kres + is_kres)
-                        CuttingData.Items(i_kres + is_kres) = CuttingData.SwapItems(1)
+                    If CuttingData.LoadedItems(i_kres).Length > CuttingData.LoadedItems(i_kres + is_kres).Length Then
+                        CuttingData.OrderItemSwap(1) = CuttingData.LoadedItems(i_kres)
+                        CuttingData.LoadedItems(i_kres) = CuttingData.LoadedItems(i_kres + is_kres)
+                        CuttingData.LoadedItems(i_kres + is_kres) = CuttingData.OrderItemSwap(1)
                         ip_kres = i_kres
                     End If
                 Next

@@ -320,6 +320,7 @@ Partial Class OrderSheetForm
         '
         Me.SecondGrid.AllowUserToResizeColumns = False
         Me.SecondGrid.AllowUserToResizeRows = False
+        Me.SecondGrid.AllowUserToAddRows = False
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle1.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
@@ -472,6 +473,7 @@ Partial Class OrderSheetForm
         '
         Me.ThirdGrid.AllowUserToResizeColumns = False
         Me.ThirdGrid.AllowUserToResizeRows = False
+        Me.ThirdGrid.AllowUserToAddRows = False
         DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle4.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle4.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
@@ -613,6 +615,7 @@ Partial Class OrderSheetForm
         '
         Me.FirstGrid.AllowUserToResizeColumns = False
         Me.FirstGrid.AllowUserToResizeRows = False
+        Me.FirstGrid.AllowUserToAddRows = False
         DataGridViewCellStyle7.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle7.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle7.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))

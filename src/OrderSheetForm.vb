@@ -117,7 +117,7 @@ Partial Public Class OrderSheetForm
 	''' <summary>
 	''' Rewrites the supplier list file in place. Lines starting with ";" before the first data line
 	''' are the header. Those after it are the footer. Every old data line is dropped and replaced
-	''' from CuttingData.Items.
+	''' from CuttingData.F22_手配先.
 	''' </summary>
 	Private Sub RewriteTargetFile()
 		Dim recordCount As Object
@@ -181,7 +181,7 @@ Partial Public Class OrderSheetForm
 			' Items run from 1 to Count13. If Count13 is 0, only the header and footer lines are
 			' written back.
 			record = ""
-			itemName = CuttingData.Items(itemIndex).Name : itemCode = CuttingData.Items(itemIndex).Code : itemDetail = CuttingData.Items(itemIndex).Detail
+			itemName = CuttingData.F22_手配先(itemIndex).手配先 : itemCode = CuttingData.F22_手配先(itemIndex).担当名 : itemDetail = CuttingData.F22_手配先(itemIndex).標準区分
 			' プラスティック弁当容器 , A-51238 , パック+射出+3000+仕入先名
 			padSource = itemName : width = 42 : PadToByteWidth(padSource, width, padded)
 			CurrentProjectName = CurrentProjectName : record = record + padded + ","

@@ -10,6 +10,9 @@ Public Class PrintPreviewForm
     End Sub
 
     Private Sub PrintPreviewForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Mono's preview leaves its own print controller on the document: give the document back
+        ' a plain one, so a print after the preview reaches the printer.
+        If PreviewControl.Document IsNot Nothing Then PreviewControl.Document.PrintController = New System.Drawing.Printing.StandardPrintController()
         Dim caller As String = AppState.Text45
         If caller = "" Then caller = AppState.Path01
         AppState.Text45 = ""

@@ -35,7 +35,9 @@ Public Class PrintPreviewForm3
 
         End Select
 
-        ' ControlBox is off, so these two buttons are the only way to leave the form.
+        ' ControlBox is off, so these two buttons are the only way to leave the form. Close ends the
+        ' ShowDialog loop first: Mono leaves ReportForm disabled when a modal form is only disposed.
+        Me.Close()
         Me.Dispose()
     End Sub
     Private Sub プレビュー時座標書込()

@@ -232,18 +232,22 @@ Module PrintSetup
         Dim l_status As String = "不一致"
         Dim l_PageSizeName As String
         Dim l_rc As String
+        ' Mono lists A4 with Kind Custom (its PaperName is A4) and leaves PrintableArea empty; there the
+        ' paper less the hard margins stands for the printable area.
+        Dim l_Area As RectangleF = PrintDoc.DefaultPageSettings.PrintableArea
+        If l_Area.IsEmpty Then l_Area = New RectangleF(0, 0, PrintDoc.DefaultPageSettings.PaperSize.Width - 2 * PrintDoc.DefaultPageSettings.HardMarginX, PrintDoc.DefaultPageSettings.PaperSize.Height - 2 * PrintDoc.DefaultPageSettings.HardMarginY)
         For Each l_PageSize In l_PaperSettings.PaperSizes
             l_PageSizeName = l_PageSize.Kind.ToString
 
             ' The sizes are taken from the document's default page settings and are set again on
             ' every A4 match. If no A4 is listed, the message is shown and the previous values are
             ' left as they were.
-            If l_PageSizeName = l_SearchName Then
+            If l_PageSizeName = l_SearchName Or l_PageSize.PaperName = l_SearchName Then
                 '{A4用紙縦使い寸法}
                 PaperWidth = Int(PrintDoc.DefaultPageSettings.PaperSize.Width * 0.254 + 0.5)          '印刷可能領域の幅/(25.4/72)
                 PaperHeight = Int(PrintDoc.DefaultPageSettings.PaperSize.Height * 0.254 + 0.5)          '印刷可能領域の長さ/(25.4/72)
-                PrintableWidth = Int(PrintDoc.DefaultPageSettings.PrintableArea.Width * 0.254 + 0.5)      '印刷可能領域の幅/(25.4/72)
-                PrintableHeight = Int(PrintDoc.DefaultPageSettings.PrintableArea.Height * 0.254 + 0.5)      '印刷可能領域の長さ/(25.4/72)
+                PrintableWidth = Int(l_Area.Width * 0.254 + 0.5)      '印刷可能領域の幅/(25.4/72)
+                PrintableHeight = Int(l_Area.Height * 0.254 + 0.5)      '印刷可能領域の長さ/(25.4/72)
 
                 l_status = "一致"
 

@@ -315,6 +315,7 @@ Partial Public Class ReportForm
         ' Prints only when the dialog returns OK. Cancelling does nothing.
         Select Case PrintSetupDialog.ShowDialog
             Case DialogResult.OK
+                ReportDocument.PrintController = New PrintControllerWithStatusDialog(New System.Drawing.Printing.StandardPrintController())
                 ReportDocument.Print()
         End Select
     End Sub

@@ -424,6 +424,9 @@ dosprint:
         '      故障の原因 ページカウント関連の不具合 (ダブルカウントⅡ)
         AppState.InitialIndex = 0 : CurrentPage = 0 : BeginCount = 0
         PrintSetupDialog.Document = ReportDocument                                   '　プリンタークラス選択
+        ' A preview leaves its own controller on the document under Mono; printing goes back to the
+        ' printer through the usual one (the printer with a status dialog).
+        ReportDocument.PrintController = New PrintControllerWithStatusDialog(New System.Drawing.Printing.StandardPrintController())
         PrintSetupDialog.AllowPrintToFile = False
         ' The label tells page drawing whether this is a real print or a preview. The preview sets
         ' "ﾌﾟﾚﾋﾞｭｰ".

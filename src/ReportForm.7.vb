@@ -243,13 +243,13 @@ Partial Public Class ReportForm
             '１本重量
             '--------------------------
             CuttingData.PieceLength = (Int(d3sx1 * 10 + 0.5)) / 10
-            CuttingData.UnitFactor = FormScale
+            CuttingData.UnitWeight = FormScale
 
-            ' PieceLength and UnitFactor must be set before this call, because UnitWeight is read
+            ' PieceLength and UnitWeight (kg/m) must be set before this call, because PieceWeight is read
             ' right after it.
             WeightCalculator.ApplyRoundingMode()
 
-            msg = Format(CuttingData.UnitWeight, "###.0 kg/本")
+            msg = Format(CuttingData.PieceWeight, "###.0 kg/本")
             '-------------------------------------------------------
 
             _measuredWidth = g.MeasureString(msg, AppState.SmallBodyFont).Width
@@ -344,7 +344,7 @@ Partial Public Class ReportForm
                 ' again.
                 cutLength = d3sx1 - FooterX
                 CuttingData.PieceLength = (Int(cutLength * 10 + 0.5)) / 10
-                CuttingData.UnitFactor = FormScale
+                CuttingData.UnitWeight = FormScale
                 WeightCalculator.ApplyRoundingMode()
                 CuttingData.PieceCount = intSum1
                 WeightCalculator.ComputeTotal()

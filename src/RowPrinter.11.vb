@@ -28,7 +28,7 @@ Partial Module RowPrinter
             Tan = CuttingData.Details(ix).Quantity
             season = CuttingData.Details(ix).Sheets
             sit_name = Trim(CuttingData.Details(ix).SiteName)
-            bikou = Trim(CuttingData.Details(ix).Remarks)
+            bikou = Trim(CuttingData.Details(ix).tanbi)
 
             key2 = ""
             sKey = ""
@@ -190,10 +190,10 @@ Partial Module RowPrinter
             Do
                 y = 0
                 For xi = 1 To ke
-                    If CuttingData.Summaries(xi).Code < CuttingData.Summaries(xi + k).Code Then
-                        CuttingData.SwapSummaries(1) = CuttingData.Summaries(xi)
-                        CuttingData.Summaries(xi) = CuttingData.Summaries(xi + k)
-                        CuttingData.Summaries(xi + k) = CuttingData.SwapSummaries(1)
+                    If CuttingData.gr_tasho_col(xi).feld_11 < CuttingData.gr_tasho_col(xi + k).feld_11 Then
+                        CuttingData.SwapSummaries(1) = CuttingData.gr_tasho_col(xi)
+                        CuttingData.gr_tasho_col(xi) = CuttingData.gr_tasho_col(xi + k)
+                        CuttingData.gr_tasho_col(xi + k) = CuttingData.SwapSummaries(1)
                         y = xi
                     End If
                 Next xi
@@ -225,10 +225,10 @@ Partial Module RowPrinter
                 For xi = 1 To ke
                     ' A swap happens when the left code is greater, so this sort yields ascending
                     ' codes.
-                    If CuttingData.Summaries(xi).Code > CuttingData.Summaries(xi + k).Code Then
-                        CuttingData.SwapSummaries(1) = CuttingData.Summaries(xi)
-                        CuttingData.Summaries(xi) = CuttingData.Summaries(xi + k)
-                        CuttingData.Summaries(xi + k) = CuttingData.SwapSummaries(1)
+                    If CuttingData.gr_tasho_col(xi).feld_11 > CuttingData.gr_tasho_col(xi + k).feld_11 Then
+                        CuttingData.SwapSummaries(1) = CuttingData.gr_tasho_col(xi)
+                        CuttingData.gr_tasho_col(xi) = CuttingData.gr_tasho_col(xi + k)
+                        CuttingData.gr_tasho_col(xi + k) = CuttingData.SwapSummaries(1)
                         y = xi
                     End If
                 Next xi

@@ -27,7 +27,7 @@ Partial Module RowPrinter
 
         Dim ls As Single, lt As Single = 0
 
-        For lh As Integer = 1 To ColumnCount
+        For lh As Integer = 1 To ExtraColumnCount
 
             du = Columns(lh).Caption
             lt = Columns(lh).Width
@@ -51,7 +51,7 @@ Partial Module RowPrinter
                     gm.drawline(HairlinePen, rc, lq, rb, lp)
             End Select
 
-            If lh <= ColumnCount - 1 Then
+            If lh <= ExtraColumnCount - 1 Then
                 ' Centres the caption in its column, e.g. ls=20, lt=30, ll=10 gives Measure15+30.
                 lr = Measure15 + ls + (lt / 2!) - (ll / 2!)
             Else
@@ -94,7 +94,7 @@ Partial Module RowPrinter
 
         Dim ls As Single, lt As Single = 0
 
-        For lh As Integer = 1 To ColumnCount
+        For lh As Integer = 1 To ExtraColumnCount
 
             du = Columns(lh).Caption
             lt = Columns(lh).Width
@@ -105,7 +105,7 @@ Partial Module RowPrinter
             rb = rc
             gm.drawline(HairlinePen, rc, lq, rb, lp)
 
-            If lh <= ColumnCount - 1 Then
+            If lh <= ExtraColumnCount - 1 Then
                 lr = Measure15 + ls + (lt / 2!) - (ll / 2!)
             Else
                 lr = Measure15 + ls + ((Measure17 - ls) / 2!) - (ll / 2!)

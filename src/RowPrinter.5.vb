@@ -26,8 +26,8 @@ Partial Module RowPrinter
             Case "中間の行"
                 rowKey = rowIndex.ToString()
 
-                rowNo = Trim(CuttingData.Rows(rowKey).RowNumber)        '行番号
-                itemName = Trim(CuttingData.Rows(rowKey).ItemName)      '品名
+                rowNo = Trim(CuttingData.gr_tasho_col(rowKey).RowNumber)        '行番号
+                itemName = Trim(CuttingData.gr_tasho_col(rowKey).ItemName)      '品名
 
                 '--------------------------------------------------------------
                 '　品名の印字方法
@@ -47,10 +47,10 @@ Partial Module RowPrinter
 
                 AppState.CurrentProjectName = AppState.CurrentProjectName      '　改行スイッチ   20201019
 
-                quantity = CuttingData.Rows(rowKey).Quantity                    '数量
-                weight = CuttingData.Rows(rowKey).Weight                        '重量
-                groupName = Trim(CuttingData.Rows(rowKey).GroupName)            '区分名称
-                unitType = Trim(CuttingData.Rows(rowKey).UnitType)              '計量単位
+                quantity = CuttingData.gr_tasho_col(rowKey).Quantity                    '数量
+                weight = CuttingData.gr_tasho_col(rowKey).Weight                        '重量
+                groupName = Trim(CuttingData.gr_tasho_col(rowKey).GroupName)            '区分名称
+                unitType = Trim(CuttingData.gr_tasho_col(rowKey).UnitType)              '計量単位
 
                 ' The "(Kg/m)x長さ" case leaves this empty, so that row's unit column stays blank.
                 unitName = ""            'nullに為る対応 20201202

@@ -19,8 +19,8 @@ Module RowPrinter
                 Dim suffix As String
 
                 key = rowKey.ToString
-                code = Trim(CuttingData.Rows(key).Code)
-                itemName = Trim(CuttingData.Rows(key).Name)
+                code = Trim(CuttingData.gr_tasho_col(key).Code)
+                itemName = Trim(CuttingData.gr_tasho_col(key).Name)
 
                 Select Case AppState.PathPart06
                     Case "空白"
@@ -30,10 +30,10 @@ Module RowPrinter
                         RegistrationModule.FormatFirstSpacedWord(source, result)
                         itemName = result
                 End Select
-                count = CuttingData.Rows(key).Quantity
-                weight = CuttingData.Rows(key).Weight
-                unit = Trim(CuttingData.Rows(key).Unit)
-                method = Trim(CuttingData.Rows(key).CalcMethod)
+                count = CuttingData.gr_tasho_col(key).Quantity
+                weight = CuttingData.gr_tasho_col(key).Weight
+                unit = Trim(CuttingData.gr_tasho_col(key).Unit)
+                method = Trim(CuttingData.gr_tasho_col(key).CalcMethod)
                 suffix = ""
                 Select Case method
                     Case "(Kg/m)x長さ"
@@ -58,22 +58,22 @@ Module RowPrinter
                 w2 = AppState.Measure15 + CuttingData.Columns(1).SplitX + pad
                 canvas.DrawString(text, AppState.SmallBodyFont, Brushes.Black, w2, top)
 
-                text = CuttingData.Rows(key).Value1.ToString("#,###")
+                text = CuttingData.gr_tasho_col(key).Value1.ToString("#,###")
                 w = canvas.MeasureString(text, AppState.SmallBodyFont).Width
                 w2 = AppState.Measure15 + CuttingData.Columns(3).RightX - pad - w
                 canvas.DrawString(text, AppState.SmallBodyFont, Brushes.Black, w2, top)
 
-                text = CuttingData.Rows(key).Value2.ToString("#,###")
+                text = CuttingData.gr_tasho_col(key).Value2.ToString("#,###")
                 w = canvas.MeasureString(text, AppState.SmallBodyFont).Width
                 w2 = AppState.Measure15 + CuttingData.Columns(4).RightX - pad - w
                 canvas.DrawString(text, AppState.SmallBodyFont, Brushes.Black, w2, top)
 
-                text = CuttingData.Rows(key).Value3.ToString("#,###")
+                text = CuttingData.gr_tasho_col(key).Value3.ToString("#,###")
                 w = canvas.MeasureString(text, AppState.SmallBodyFont).Width
                 w2 = AppState.Measure15 + CuttingData.Columns(5).RightX - pad - w
                 canvas.DrawString(text, AppState.SmallBodyFont, Brushes.Black, w2, top)
 
-                text = CuttingData.Rows(key).Value4.ToString("#,###")
+                text = CuttingData.gr_tasho_col(key).Value4.ToString("#,###")
                 w = canvas.MeasureString(text, AppState.SmallBodyFont).Width
                 w2 = AppState.Measure15 + CuttingData.Columns(6).RightX - pad - w
                 canvas.DrawString(text, AppState.SmallBodyFont, Brushes.Black, w2, top)
@@ -109,12 +109,12 @@ Module RowPrinter
                 AppState.Title03 = unit
                 AppState.Flag04 += count
                 AppState.Flag05 += weight
-                AppState.Flag06 += CuttingData.Rows(key).Value1
-                AppState.Flag07 += CuttingData.Rows(key).Value2
-                AppState.Flag08 += CuttingData.Rows(key).Value3
-                AppState.Flag09 += CuttingData.Rows(key).Value4
-                AppState.Flag10 += CuttingData.Rows(key).Value5
-                AppState.Flag11 += CuttingData.Rows(key).Value6
+                AppState.Flag06 += CuttingData.gr_tasho_col(key).Value1
+                AppState.Flag07 += CuttingData.gr_tasho_col(key).Value2
+                AppState.Flag08 += CuttingData.gr_tasho_col(key).Value3
+                AppState.Flag09 += CuttingData.gr_tasho_col(key).Value4
+                AppState.Flag10 += CuttingData.gr_tasho_col(key).Value5
+                AppState.Flag11 += CuttingData.gr_tasho_col(key).Value6
 
 
             Case "最後の行"

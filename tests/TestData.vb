@@ -2,7 +2,7 @@
 
 ''' <summary>
 ''' Starts each test on a fresh copy of the shipped data folder, as the program is started
-''' from its data folder. The copy's program-folder line (6) points at the copy, as an install does.
+''' from its data folder. The copy's program-folder line (6) and report-folder line (7) point into the copy, as an install does.
 ''' Modal message boxes and dialogs are answered by <see cref="Answer"/>.
 ''' </summary>
 Module TestData
@@ -12,7 +12,16 @@ Module TestData
     Private ReadOnly _answers As New Queue(Of DialogResult)
     Private WithEvents _timer As Timer
 
+    Private _handlerError As Exception
+
+    Sub New()
+        ' An exception in an event handler fails the test (at the next Pump) instead of waiting in
+        ' the error dialog.
+        AddHandler Application.ThreadException, Sub(sender, e) If _handlerError Is Nothing Then _handlerError = e.Exception
+    End Sub
+
     Public Function StartInDataCopy() As String
+        CloseAllForms()
         Dim source As String = Path.Combine(RepoRoot(), "data")
         Dim target As String = Path.Combine(Path.GetTempPath(), "app-printing-" & Guid.NewGuid().ToString("N"))
         My.Computer.FileSystem.CopyDirectory(source, target)
@@ -20,6 +29,7 @@ Module TestData
         Dim lines() As String = File.ReadAllLines(driveFile)
         For i As Integer = 0 To lines.Length - 1
             If lines(i).StartsWith("""(6),") Then lines(i) = """(6),ﾌﾟﾛｸﾞﾗﾑﾌｫﾙﾀﾞ=" & target & """"
+            If lines(i).StartsWith("""(7),") Then lines(i) = """(7),ﾚﾎﾟｰﾄﾌｫﾙﾀﾞ=" & Path.Combine(target, "ﾃﾞｰﾀ") & """"
         Next
         File.WriteAllLines(driveFile, lines)
         Directory.SetCurrentDirectory(target)
@@ -27,6 +37,20 @@ Module TestData
         _answers.Clear()
         Return target
     End Function
+
+    ''' <summary>
+    ''' Disposes every default form instance a test left, so the next start loads afresh. Dispose
+    ''' raises no FormClosing, so the main window's exit (which ends the process) does not run.
+    ''' </summary>
+    Public Sub CloseAllForms()
+        Dim forms As Object = App.Printing.My.MyProject.Forms
+        For Each p As Reflection.PropertyInfo In forms.GetType().GetProperties()
+            If p.CanWrite AndAlso GetType(Form).IsAssignableFrom(p.PropertyType) Then p.SetValue(forms, Nothing, Nothing)
+        Next
+        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+            f.Dispose()
+        Next
+    End Sub
 
     Public Function RepoRoot() As String
         Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
@@ -70,8 +94,16 @@ Module TestData
     End Sub
 
     Public Sub Pump()
-        For i As Integer = 1 To 20
-            Application.DoEvents()
-        Next
+        Try
+            For i As Integer = 1 To 20
+                Application.DoEvents()
+            Next
+            If _handlerError IsNot Nothing Then Throw New Exception("An event handler failed: " & _handlerError.Message, _handlerError)
+        Catch
+            ' The failed windows' timers would go on failing: close them, then fail the test.
+            _handlerError = Nothing
+            CloseAllForms()
+            Throw
+        End Try
     End Sub
 End Module
