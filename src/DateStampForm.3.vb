@@ -968,14 +968,14 @@ Partial Public Class DateStampForm
 
             For i As Integer = 1 To AppState.Flag01
 
-                kikaku = CuttingData.Parts(i).Name
-                shiyou = CuttingData.Parts(i).Spec
-                kazu = CuttingData.Parts(i).Count
-                metre = CuttingData.Parts(i).Amount
-                nagasa = CuttingData.Parts(i).Length
-                sd = CuttingData.Parts(i).Material
-                zs = CuttingData.Parts(i).Grade
-                bangou = CuttingData.Parts(i).Number
+                kikaku = CuttingData.gr_tasho_col(i).ItemName
+                shiyou = CuttingData.gr_tasho_col(i).size_name
+                kazu = CuttingData.gr_tasho_col(i).Quantity
+                metre = CuttingData.gr_tasho_col(i).Weight
+                nagasa = CuttingData.gr_tasho_col(i).UnitWeight
+                sd = CuttingData.gr_tasho_col(i).Material
+                zs = CuttingData.gr_tasho_col(i).CalcMethod
+                bangou = CuttingData.gr_tasho_col(i).SortKey
 
                 ' 明細ファイル名を整定する。
                 file_path = AppState.ReportFolder & "\" & file_data & ".J" & i.ToString().PadLeft(2, "0"c)

@@ -335,7 +335,7 @@ Partial Public Class DateStampForm
         '　件数クリア
         For i = 1 To buhinmax
             '　以下にチェックにある部品を抜き出して必要項目を書き写す
-            wkinc = Trim(CuttingData.AllParts(i).Formula)
+            wkinc = Trim(CuttingData.AllParts(i).CalcMethod)
             ' Each calculation formula is kept only when its checkbox is ticked. The Checked
             ' properties are read directly here, not the *TargetState fields.
             Select Case wkinc
@@ -378,7 +378,7 @@ Partial Public Class DateStampForm
         Call RowPrinter.LoadMaterialSequence()
 
         ' There is room for 300 distinct member keys at indices 1 to 300. Index 0 is never used.
-        ReDim CuttingData.Summaries(300)
+        ReDim CuttingData.gr_tasho_col(300)
         ReDim AppState.Lines(300)
 
         n = 0
@@ -386,7 +386,7 @@ Partial Public Class DateStampForm
         AppState.Flag03 = 0
         '　計上を開始
 
-        Call Array.Clear(CuttingData.Summaries, 0, CuttingData.Summaries.Length)
+        Call Array.Clear(CuttingData.gr_tasho_col, 0, CuttingData.gr_tasho_col.Length)
 
         ' flag must start empty. For part 1 the first Select adds the row and leaves flag as "",
         ' so the second Select skips it and the part is not added twice.
@@ -397,14 +397,14 @@ Partial Public Class DateStampForm
         wkstr = ""
 
         For i = 1 To buhinmax
-            wkcbox = Trim(CuttingData.SelectedParts(i).ProjectCode)
+            wkcbox = Trim(CuttingData.SelectedParts(i).SizeText)
             '　物件番号を取得
             len = CuttingData.SelectedParts(i).Quantity
             '　数量
-            n4 = CInt(CuttingData.SelectedParts(i).BaseCount)
+            n4 = CInt(CuttingData.SelectedParts(i).Weight)
             '　基数
-            n6 = Trim(CuttingData.SelectedParts(i).Spec)
-            wkinc = Trim(CuttingData.SelectedParts(i).Formula)
+            n6 = Trim(CuttingData.SelectedParts(i).Material)
+            wkinc = Trim(CuttingData.SelectedParts(i).CalcMethod)
             '　計算式を取得
             wkstr = ""
             wkbuhin = ""
@@ -432,17 +432,18 @@ Partial Public Class DateStampForm
             Select Case i
                 Case 1
                     rows = rows + 1
-                    CuttingData.Summaries(rows).ProjectCode = wkcbox
-                    CuttingData.Summaries(rows).MemberName = wkbuhin
-                    CuttingData.Summaries(rows).Quantity = CShort(len)
-                    CuttingData.Summaries(rows).BaseCount = n4
-                    CuttingData.Summaries(rows).Spec = n6
-                    CuttingData.Summaries(rows).Formula = wkinc
-                    CuttingData.Summaries(rows).MemberKey = wkstr
+                    CuttingData.gr_tasho_col(rows).ItemName = wkcbox
+                    CuttingData.gr_tasho_col(rows).size_name = wkbuhin
+                    CuttingData.gr_tasho_col(rows).Quantity = CShort(len)
+                    CuttingData.gr_tasho_col(rows).Weight = n4
+                    CuttingData.gr_tasho_col(rows).Material = n6
+                    CuttingData.gr_tasho_col(rows).CalcMethod = wkinc
+                    CuttingData.gr_tasho_col(rows).SortKey = wkstr
+                    CuttingData.gr_tasho_col(rows).UnitWeight = CuttingData.SelectedParts(i).UnitWeight
                 Case Else
                     flag = "不一致"
                     For j = 1 To rows
-                        If wkstr = Trim(CuttingData.Summaries(j).MemberKey) Then
+                        If wkstr = Trim(CuttingData.gr_tasho_col(j).SortKey) Then
                             ' cnt is reused here as the matched row index. That only works because
                             ' its count was copied into buhinmax before this loop.
                             cnt = j
@@ -456,17 +457,18 @@ Partial Public Class DateStampForm
                 Case "一致"
                     ' The summed quantity must fit a Short (up to 32767), or CShort throws an
                     ' OverflowException.
-                    CuttingData.Summaries(cnt).Quantity = CShort(CuttingData.Summaries(cnt).Quantity + len)
-                    CuttingData.Summaries(cnt).BaseCount = CuttingData.Summaries(cnt).BaseCount + n4
+                    CuttingData.gr_tasho_col(cnt).Quantity = CShort(CuttingData.gr_tasho_col(cnt).Quantity + len)
+                    CuttingData.gr_tasho_col(cnt).Weight = CuttingData.gr_tasho_col(cnt).Weight + n4
                 Case "不一致"
                     rows = rows + 1
-                    CuttingData.Summaries(rows).ProjectCode = wkcbox
-                    CuttingData.Summaries(rows).MemberName = wkbuhin
-                    CuttingData.Summaries(rows).Quantity = CShort(len)
-                    CuttingData.Summaries(rows).BaseCount = n4
-                    CuttingData.Summaries(rows).Spec = n6
-                    CuttingData.Summaries(rows).Formula = wkinc
-                    CuttingData.Summaries(rows).MemberKey = wkstr
+                    CuttingData.gr_tasho_col(rows).ItemName = wkcbox
+                    CuttingData.gr_tasho_col(rows).size_name = wkbuhin
+                    CuttingData.gr_tasho_col(rows).Quantity = CShort(len)
+                    CuttingData.gr_tasho_col(rows).Weight = n4
+                    CuttingData.gr_tasho_col(rows).Material = n6
+                    CuttingData.gr_tasho_col(rows).CalcMethod = wkinc
+                    CuttingData.gr_tasho_col(rows).SortKey = wkstr
+                    CuttingData.gr_tasho_col(rows).UnitWeight = CuttingData.SelectedParts(i).UnitWeight
             End Select
             ' These are grand totals of quantity and base count over every selected part, whether
             ' merged or not.
@@ -476,7 +478,7 @@ Partial Public Class DateStampForm
         Next
         AppState.Flag01 = rows
         '　表の最終行の値
-        ReDim Preserve CuttingData.Summaries(AppState.Flag01)
+        ReDim Preserve CuttingData.gr_tasho_col(AppState.Flag01)
         ' Any other value keeps the rows in order of first appearance.
         Select Case AppState.Text09
             Case "大きい順"

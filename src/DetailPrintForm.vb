@@ -78,6 +78,7 @@ Public Class DetailPrintForm
         My.Forms.LogWindow.SetScreenId("F07")
         My.Forms.LogWindow.WriteAccessLog()
 
+        My.Forms.PartMaterialSortForm.LoadCalcMethodRecords()
         LoadCalcOrderList()
 
         ' Sets the file name and the controls PrintSetup works on, so it must come before
@@ -191,11 +192,11 @@ Public Class DetailPrintForm
                         CuttingData.ColumnSet1(lineNo).ColumnWidth = width1
                         CuttingData.ColumnSet1(lineNo).ColumnEnd = total1
                     Case 10 To 18
-                        CuttingData.ColumnSet2(lineNo - 10).ColumnName = items(0)
+                        CuttingData.ColumnSet2(lineNo - 9).ColumnName = items(0)
                         width2 = CSng(Val(items(1)))
                         total2 += width2
-                        CuttingData.ColumnSet2(lineNo - 10).ColumnWidth = width2
-                        CuttingData.ColumnSet2(lineNo - 10).ColumnEnd = total2
+                        CuttingData.ColumnSet2(lineNo - 9).ColumnWidth = width2
+                        CuttingData.ColumnSet2(lineNo - 9).ColumnEnd = total2
                         If lineNo = 18 Then
                             ' Resets the sum after the last line of the second set, so ColumnSet3
                             ' ends start again from zero.

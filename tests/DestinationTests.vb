@@ -54,9 +54,9 @@ Public Class DestinationTests
     End Sub
 
     ''' <summary>
-    ''' A new member file (F31.MEI, 見本物件 / 1階) with three rows entered in the main window:
+    ''' A new member file (F31.MEI, 見本物件 / 1階) with four rows entered in the main window:
     ''' G1 H 200x100x5.5x8 6000 x2, P1 PL 12x150x683 x4 (a plate, 縦x横x(Kg/㎡)), B1 H 150x150x7x10
-    ''' 3000 x3; then the menu 手配書02 opens the order sheet 02.
+    ''' 3000 x3, G2 H 200x100x5.5x8 6000 x1; then the menu 手配書02 opens the order sheet 02.
     ''' </summary>
     Private Shared Function OpenOnMembers() As DestinationEditorForm
         Dim main = Start()
@@ -93,7 +93,9 @@ Public Class DestinationTests
         Key(main.TextBox10, "/"c)
         PickPart("H", 1)
         EnterRow(main, "B1", "3000", "3")
-        Assert.Equal(3, AppState.PageCount)
+        PickPart("H", 2)
+        EnterRow(main, "G2", "6000", "1")
+        Assert.Equal(4, AppState.PageCount)
 
         main.ToolMenuItemFourteen.PerformClick()
         TestData.Pump()
@@ -156,11 +158,12 @@ Public Class DestinationTests
     Public Sub OpensOnTheMembersWhoseFiltersMarksAndDisplayOrderChangeTheList()
         Dim f = OpenOnMembers()
         Assert.True(f.Visible)
-        Assert.Equal({"G1|H 200x100x5.5x8|6000|2|128|256|", "P1|PL 12x150x683||4|9.66|39|", "B1|H 150x150x7x10|3000|3|94.5|284|"}, Members(f))
-        Assert.Equal({"3", "9", "579"}, {f.CustomScaleBox.Text, f.SearchTextBox.Text, f.NameTextBox.Text})
+        Assert.Equal({"G1|H 200x100x5.5x8|6000|2|128|256|", "P1|PL 12x150x683||4|9.66|39|",
+                      "B1|H 150x150x7x10|3000|3|94.5|284|", "G2|H 200x100x5.5x8|6000|1|128|128|"}, Members(f))
+        Assert.Equal({"4", "10", "707"}, {f.CustomScaleBox.Text, f.SearchTextBox.Text, f.NameTextBox.Text})
 
-        ' 形鋼 off hides the two H rows; with プレート off too nothing would be left: refused, the
-        ' boxes checked again; 全てのﾃﾞｰﾀを表示 lists all.
+        ' 形鋼 off hides the H rows; with プレート off too nothing would be left: refused, the boxes
+        ' checked again; 全てのﾃﾞｰﾀを表示 lists all.
         f.FilterCheckBox.Checked = False
         Assert.Equal({"P1|PL 12x150x683||4|9.66|39|"}, Members(f))
         TestData.Answer(DialogResult.OK)
@@ -168,7 +171,7 @@ Public Class DestinationTests
         Assert.Contains("5689_表示対象が無い", TestData.Messages.Last())
         Assert.True(f.FilterCheckBox.Checked AndAlso f.FilterCheckBoxTwo.Checked)
         f.DeleteButton.PerformClick()
-        Assert.Equal(3, f.MainGrid.RowCount)
+        Assert.Equal(4, f.MainGrid.RowCount)
 
         ' Marking needs a selection; then the selected rows become 手配 or not, and all visible
         ' rows (the plate only, 形鋼 off) at once.
@@ -183,7 +186,15 @@ Public Class DestinationTests
         f.AddButton.PerformClick()
         Assert.Equal({"P1|PL 12x150x683||4|9.66|39|✔"}, Members(f))
         f.DeleteButton.PerformClick()
-        Assert.Equal({"", "✔", "✔"}, Members(f).Select(Function(m) m.Split("|"c)(6)))
+        Assert.Equal({"", "✔", "✔", ""}, Members(f).Select(Function(m) m.Split("|"c)(6)))
+
+        ' 部材順: by part and size, largest first; 部材順集計: equal rows summed, marks left out; 入力順 again.
+        f.DuplexLongEdgeRadio.Checked = True
+        Assert.Equal({"G1", "G2", "B1", "P1"}, Members(f).Select(Function(m) m.Split("|"c)(0)))
+        f.DuplexNoneRadio.Checked = True
+        Assert.Equal({"|H 200x100x5.5x8|6000|3|128|384|", "|H 150x150x7x10|3000|3|94.5|284|", "|PL 12x150x683||4|9.66|39|"}, Members(f))
+        f.DuplexShortEdgeRadio.Checked = True
+        Assert.Equal({"G1", "P1", "B1", "G2"}, Members(f).Select(Function(m) m.Split("|"c)(0)))
     End Sub
 
     <Fact>

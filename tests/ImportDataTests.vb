@@ -12,7 +12,7 @@ Public Class ImportDataTests
 
     <Fact>
     Public Sub ClipboardRowsLandInTheMainGridWithWeightsAfterTheUnknownCodeGetsItsMethodAndExportIsRefused()
-        Dim main = TestData.StartProgram()
+        Dim main = Start()
         Clipboard.SetText("A1" & vbTab & "H-200x100" & vbTab & "6000" & vbTab & "2" & vbTab & "SS400" & vbTab & "20.9" & vbTab & "○" & vbCrLf &
                           "A2" & vbTab & "ZZ 50x50" & vbTab & "3000" & vbTab & "1" & vbTab & "SS400" & vbTab & "3.5" & vbTab & "●" & vbCrLf)
         main.ToolStripButton11.PerformClick()
@@ -56,7 +56,7 @@ Public Class ImportDataTests
 
     <Fact>
     Public Sub DataFolderListsSortsDeletesAPairChangesFolderAndOpensAFileIntoTheEditor()
-        Dim main = StartWithAbsoluteReportFolder()
+        Dim main = Start()
         Dim folder As String = Path.GetFullPath("ﾃﾞｰﾀ")
         For Each ext In {".MEI", ".IND"}
             File.Copy(Path.Combine(folder, "A01" & ext), Path.Combine(folder, "B02" & ext))
@@ -99,11 +99,53 @@ Public Class ImportDataTests
         Assert.Equal("A01", main.Label5.Text)
     End Sub
 
+    ' ---- job 3: detail printout ----
+
+    <Fact>
+    Public Sub DetailPrintoutPreviewsAndPrintsInBothFormatsWithSubtotals()
+        Dim main = Start()
+        main.ToolbarButtonFive.PerformClick()
+        TestData.Pump()
+        SelectFileRow(Forms.DataFolderForm, 0)
+        Forms.DataFolderForm.OpenRowButton.PerformClick()
+        TestData.Pump()
+        Assert.Equal("5", main.Label10.Text)
+
+        main.ToolbarButtonTwo.PerformClick()
+        TestData.Pump()
+        Dim f = Forms.DetailPrintForm
+        Assert.True(f.Visible)
+        Assert.False(main.Visible)
+        Assert.Equal("PDF", f.PrinterNameTextBox.Text)
+        TestData.Answer(DialogResult.Cancel)
+        f.PreviewButton.PerformClick()
+        TestData.Pump()
+        Assert.True(f.Visible)
+
+        Dim general As String = PrintToPdf(Sub() f.PrintButton.PerformClick())
+        Assert.True(main.Visible)
+        main.ToolbarButtonTwo.PerformClick()
+        TestData.Pump()
+        Forms.DetailPrintForm.QfFormatRadio.Checked = True
+        Dim qf As String = PrintToPdf(Sub() Forms.DetailPrintForm.PrintButton.PerformClick())
+
+        For Each page In {general, qf}
+            Assert.Contains("加工明細書", page)
+            Assert.Contains("試験物件", page)
+            Assert.Contains("H 300x150x6.5x9", page)
+            Assert.Contains("SM490A", page)
+            Assert.Contains("区分毎合計", page)
+        Next
+        Assert.Contains("一般様式", general)
+        Assert.Contains("ＱＦ様式", qf)
+        Assert.Contains("組品重量", qf)
+    End Sub
+
     ' ---- job 4: BH / BT entry ----
 
     <Fact>
     Public Sub BhSizeWithinLimitsIsRegisteredWithItsKgPerMetreAndShowsInTheList()
-        TestData.StartProgram()
+        Start()
         Dim f = OpenBhBtEntry()
 
         EnterSize(f, "H"c, "500", "250", "9", "16")
@@ -121,7 +163,7 @@ Public Class ImportDataTests
 
     <Fact>
     Public Sub BhSizeAtTheMinimumWebHeightIsRefusedAndNothingIsWritten()
-        TestData.StartProgram()
+        Start()
         Dim before = ReadBhDat()
         Dim f = OpenBhBtEntry()
 
@@ -138,7 +180,7 @@ Public Class ImportDataTests
 
     <Fact>
     Public Sub BhBulkDeleteKeepsTheSmallestBhAndEveryBt()
-        TestData.StartProgram()
+        Start()
         Dim f = OpenBhBtEntry()
 
         TestData.Answer(DialogResult.Yes)
@@ -153,7 +195,7 @@ Public Class ImportDataTests
 
     <Fact>
     Public Sub NewFileAndRenameWriteTheNamesToTheIndexAndTheRecentListKeepsTwenty()
-        Dim main = TestData.StartProgram()
+        Dim main = Start()
         Dim recent As String = AppState.MemoFolder & "\F04_物件名称.DAT"
         File.WriteAllLines(recent, Enumerable.Range(1, 20).Select(Function(i) $"""2024/11/{i:00} 09:00:00"",""物件{i:00}""").Reverse())
 
@@ -190,7 +232,7 @@ Public Class ImportDataTests
 
     <Fact>
     Public Sub OpeningAFileWithoutIndexAsksTheNamesAndWritesTheIndexOnly()
-        Dim main = StartWithAbsoluteReportFolder()
+        Dim main = Start()
         Dim index As String = Path.GetFullPath(Path.Combine("ﾃﾞｰﾀ", "A01.IND"))
         File.Delete(index)
         main.ToolbarButtonFive.PerformClick()
@@ -213,7 +255,7 @@ Public Class ImportDataTests
 
     <Fact>
     Public Sub PastDataCopyIsRefusedUnregisteredAndCopiesNothing()
-        Dim main = TestData.StartProgram()
+        Dim main = Start()
         Dim oldInstall As String = Directory.CreateDirectory(Path.Combine("..", "旧" & Path.GetFileName(Directory.GetCurrentDirectory()))).FullName
         Directory.CreateDirectory(Path.Combine(oldInstall, "MSTDR"))
         File.WriteAllText(Path.Combine(oldInstall, "MSTDR", "H.DAT"), "old")
@@ -239,18 +281,12 @@ Public Class ImportDataTests
 
     ' ---- plumbing ----
 
-    ''' <summary>
-    ''' Starts as after an earlier session: the program writes the report folder (line 7 of
-    ''' F01_ﾄﾞﾗｲﾌﾞ.DAT) back as a full path at exit, and the data folder lists full paths.
-    ''' </summary>
-    Private Shared Function StartWithAbsoluteReportFolder() As App.Printing.MainForm
-        Dim target As String = TestData.StartInDataCopy()
-        Dim driveFile As String = Path.Combine(target, "諸設定", "F01_ﾄﾞﾗｲﾌﾞ.DAT")
-        File.WriteAllLines(driveFile, File.ReadAllLines(driveFile).Select(
-            Function(l) If(l.StartsWith("""(7),"), """(7),ﾚﾎﾟｰﾄﾌｫﾙﾀﾞ=" & Path.Combine(target, "ﾃﾞｰﾀ") & """", l)))
-        Forms.MainForm.Show()
-        TestData.Pump()
-        Return Forms.MainForm
+    ''' <summary>The program started afresh (globals as a new process has them) on a new copy of the data folder.</summary>
+    Private Shared Function Start() As App.Printing.MainForm
+        AppState.PageCount = 0 : AppState.CopyCount = 0 : AppState.ChangeCount = 0
+        AppState.SaveNotRequired = "保存は不必要"
+        CuttingData.DetailRows = Nothing
+        Return TestData.StartProgram()
     End Function
 
     ''' <summary>Picks the BH group in the list window with the mouse, as the user opens the BH/BT entry.</summary>
@@ -339,6 +375,28 @@ Public Class ImportDataTests
             End Sub
         t.Start()
     End Sub
+
+    ''' <summary>Runs a print to the PDF printer (CUPS queue "PDF", files in ~/PDF) and returns the new file's text.</summary>
+    Private Shared Function PrintToPdf(print As Action) As String
+        Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Directory.CreateDirectory(folder)
+        Dim before As New HashSet(Of String)(Directory.GetFiles(folder))
+        print()
+        TestData.Pump()
+        Dim found As String = Nothing
+        For i As Integer = 1 To 300
+            found = Directory.GetFiles(folder, "*.pdf").FirstOrDefault(Function(p) Not before.Contains(p))
+            If found IsNot Nothing AndAlso New FileInfo(found).Length > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.NotNull(found)
+        Threading.Thread.Sleep(500)
+        Dim text As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", $"""{found}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
+        text.Start()
+        Dim result As String = text.StandardOutput.ReadToEnd()
+        text.WaitForExit()
+        Return result
+    End Function
 
     Private Shared Function GridRow(main As App.Printing.MainForm, row As Integer) As String()
         Return Enumerable.Range(1, 7).Select(Function(c) CStr(main.DataGridView1(c, row).Value)).ToArray()

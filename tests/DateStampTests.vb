@@ -1,0 +1,290 @@
+Imports System.Linq
+Imports System.Reflection
+Imports App.Printing
+
+''' <summary>
+''' 総合管理 (DateStampForm) over two member files made through the program, and the two text
+''' screens of the main window's help menu (ChangeLogForm, HistoryTextForm).
+''' </summary>
+Public Class DateStampTests
+
+#Region "plumbing"
+
+    Private Shared ReadOnly Forms As App.Printing.My.MyProject.MyForms = App.Printing.My.MyProject.Forms
+
+    ''' <summary>
+    ''' The two member files, made as the user makes them: A01 (shipped, 4 size groups) opened and its
+    ''' first two groups planned with 材料計画 / 次の部材, which keeps A01.J01 and A01.J02; then saved as
+    ''' A02 with placeholder names (no plans). A01 is dated 2020-01-01 so the two files sort apart.
+    ''' The program is then started again (nothing loaded) and 総合 pressed.
+    ''' </summary>
+    Private Shared Function OpenWithTwoFiles() As DateStampForm
+        Dim main = TestData.StartProgram()
+        Answer(FileName(main.OpenFileDialog1, Path.Combine(AppState.ReportFolder, "A01.MEI")))
+        main.ToolStripButton2.PerformClick()                 ' 開く
+        main.ToolbarButtonThree.PerformClick()               ' 材料
+        TestData.Pump()
+        Dim plan = Forms.CuttingPlanForm
+        plan.RemoveButton.PerformClick()                     ' mﾋﾟｯﾁ candidates
+        plan.ScanButton.PerformClick()                       ' 材料計画: group 1
+        plan.ImportButton.PerformClick()                     ' 次の部材: group 2
+        plan.RefreshButton.PerformClick()                    ' 終了: the plans kept beside A01
+        TestData.Pump()
+        Answer(FileName(main.SaveFileDialog1, Path.Combine(AppState.ReportFolder, "A02.MEI")), Box(DialogResult.No), Box(DialogResult.OK))
+        main.ToolStripButton3.PerformClick()                 ' 保存 as A02, placeholder names
+        File.SetLastWriteTime(Path.Combine(AppState.ReportFolder, "A01.MEI"), New Date(2020, 1, 1))
+
+        ' A new run of the program in the same data folder.
+        Dim folder = Directory.GetCurrentDirectory()
+        TestData.CloseAllForms()
+        AppState.PageCount = 0 : AppState.CopyCount = 0 : AppState.ChangeCount = 0 : AppState.RefreshCount = 0
+        AppState.SaveNotRequired = "保存は不必要"
+        CuttingData.DetailRows = Nothing
+        Directory.SetCurrentDirectory(folder)
+        TestData.Messages.Clear()
+        main = Forms.MainForm
+        main.Show()
+        TestData.Pump()
+        main.ToolStripButton9.PerformClick()                 ' 総合
+        TestData.Pump()
+        Return Forms.DateStampForm
+    End Function
+
+    ''' <summary>Grid rows picked as with the mouse (0-based), then the mouse released.</summary>
+    Private Shared Sub Pick(grid As DataGridView, ParamArray rows() As Integer)
+        grid.ClearSelection()
+        grid.CurrentCell = grid(1, rows(0))
+        For Each r In rows
+            grid(1, r).Selected = True
+        Next
+        GetType(DataGridView).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+    End Sub
+
+    Private Shared Function Rows(grid As DataGridView, columns As Integer) As String()
+        Return Enumerable.Range(0, grid.RowCount).Select(
+            Function(r) String.Join("|", Enumerable.Range(0, columns).Select(Function(c) Trim(CStr(grid(c, r).Value))))).ToArray()
+    End Function
+
+    ''' <summary>Both files moved into the print set (upper list).</summary>
+    Private Shared Sub AddBoth(form As DateStampForm)
+        Pick(form.SourceGrid, 0, 1)
+        form.OkButton.PerformClick()
+    End Sub
+
+    ' The answers for the next modal windows (message boxes, file dialogs), in order.
+    Private Shared ReadOnly Steps As New Queue(Of Func(Of Form, Boolean))
+    Private Shared WithEvents StepTimer As Timer
+
+    Private Shared Sub Answer(ParamArray answers() As Func(Of Form, Boolean))
+        For Each a In answers
+            Steps.Enqueue(a)
+        Next
+        If StepTimer Is Nothing Then StepTimer = New Timer With {.Interval = 50, .Enabled = True}
+    End Sub
+
+    Private Shared Sub OnStep(sender As Object, e As EventArgs) Handles StepTimer.Tick
+        If Steps.Count = 0 Then Return
+        For Each f As Form In Application.OpenForms
+            If Not f.Modal OrElse Not f.Visible Then Continue For
+            Dim text As String = f.Text
+            Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            If field IsNot Nothing Then text &= ": " & CStr(field.GetValue(f))
+            If Steps.Peek()(f) Then
+                TestData.Messages.Add(text)
+                Steps.Dequeue()
+            End If
+            Return
+        Next
+    End Sub
+
+    Private Shared Function Box(result As DialogResult) As Func(Of Form, Boolean)
+        Return Function(f)
+                   f.DialogResult = result
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>A file dialog answered with a full path (mono's FileDialog).</summary>
+    Private Shared Function FileName(dialog As FileDialog, fullPath As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+                   Dim combo = CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox)
+                   If combo.FindForm() IsNot f Then Return False
+                   combo.Text = fullPath
+                   CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    Private Shared Function Captions() As String()
+        Return TestData.Messages.Select(Function(m) m.Split(":"c)(0)).ToArray()
+    End Function
+
+    Private Shared Function PdfFiles() As String()
+        Dim folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "PDF")
+        Return If(Directory.Exists(folder), Directory.GetFiles(folder, "*.pdf"), {})
+    End Function
+
+    ''' <summary>The text of the one PDF printed since there were <paramref name="before"/>.</summary>
+    Private Shared Function NewPdf(before As Integer) As String
+        For waited As Integer = 1 To 300
+            If PdfFiles().Length > before Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Threading.Thread.Sleep(500)
+        Dim f = PdfFiles().OrderBy(Function(x) File.GetLastWriteTimeUtc(x)).Last()
+        Dim p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-raw """ & f & """ -") With {
+                                          .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim text = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return text
+    End Function
+
+#End Region
+
+    ''' <summary>
+    ''' The lower list shows every member file with its date, the names from its .IND and how many
+    ''' files of that name there are; picked rows go to the upper list (the print set), where picked
+    ''' rows are removed again; 新しい→古い turns both lists round.
+    ''' </summary>
+    <Fact>
+    Public Sub FilesAreListedPickedIntoThePrintSetRemovedAndSorted()
+        Dim form = OpenWithTwoFiles()
+        Assert.True(form.Visible)
+        Assert.False(Forms.MainForm.Visible)
+        Dim today = Date.Today.ToShortDateString()
+        Dim old = New Date(2020, 1, 1).ToShortDateString()
+        Assert.Equal({"1|A01.MEI|" & old & "|試験物件|1階|8", "2|A02.MEI|" & today & "|新規物件（適当に記入）|新規区分（適当に記入）|2"},
+                     Rows(form.SourceGrid, 6))
+        Assert.Equal("2", form.HeaderTextBox.Text)
+
+        AddBoth(form)
+        Assert.Equal({"1|A01.MEI|" & old & "|試験物件|1階", "2|A02.MEI|" & today & "|新規物件（適当に記入）|新規区分（適当に記入）"},
+                     Rows(form.PreviewGrid, 5))
+        Assert.Equal("2", form.WidthTextBox.Text)
+
+        form.PortraitRadio.Checked = True                    ' 新しい→古い
+        Assert.Equal({"A02.MEI", "A01.MEI"}, Rows(form.SourceGrid, 2).Select(Function(r) r.Split("|"c)(1)))
+        Assert.Equal({"A02.MEI", "A01.MEI"}, Rows(form.PreviewGrid, 2).Select(Function(r) r.Split("|"c)(1)))
+
+        Pick(form.PreviewGrid, 0)
+        form.CancelButton.PerformClick()                     ' remove the picked row
+        Assert.Equal({"1|A01.MEI"}, Rows(form.PreviewGrid, 2))
+        Pick(form.PreviewGrid, 0)
+        form.CancelButton.PerformClick()
+        Assert.Equal("0", form.WidthTextBox.Text)
+        Assert.Empty(TestData.Messages)
+    End Sub
+
+    ''' <summary>
+    ''' A title is chosen from the list; a new one is added first, a blank or a duplicate is
+    ''' refused; the list comes back so after 終了 and a new opening.
+    ''' </summary>
+    <Fact>
+    Public Sub TitlesAreChosenAddedRefusedWhenBlankOrTwiceAndKept()
+        Dim form = OpenWithTwoFiles()
+        Assert.Equal({"総合管理表"}, form.PaperSizeList.Items.Cast(Of String))
+        Assert.Equal("総合管理表", form.CopiesTextBox.Text)
+
+        TestData.Answer(DialogResult.OK, DialogResult.OK)
+        form.CopiesTextBox.Text = "  "
+        form.ClearSelectionButton.PerformClick()             ' ﾀｲﾄﾙの追加
+        form.CopiesTextBox.Text = "総合管理表"
+        form.ClearSelectionButton.PerformClick()
+        Assert.Equal({"4589_ﾀｲﾄﾙ欄が空欄", "7789_ﾀｲﾄﾙ欄が重複"}, Captions())
+
+        form.CopiesTextBox.Text = "月次集計"
+        form.ClearSelectionButton.PerformClick()
+        Assert.Equal({"月次集計", "総合管理表"}, form.PaperSizeList.Items.Cast(Of String))
+        form.PaperSizeList.SelectedIndex = 1
+        Assert.Equal("総合管理表", form.CopiesTextBox.Text)
+
+        form.ApplyButton.PerformClick()                      ' 終了
+        Assert.True(Forms.MainForm.Visible)
+        Forms.MainForm.ToolStripButton9.PerformClick()       ' 総合 again
+        TestData.Pump()
+        Assert.Equal({"月次集計", "総合管理表"}, Forms.DateStampForm.PaperSizeList.Items.Cast(Of String))
+        Assert.Equal("月次集計", Forms.DateStampForm.CopiesTextBox.Text)
+    End Sub
+
+    ''' <summary>
+    ''' 印刷 sends one landscape table to the printer: per file its size groups (product weight, and
+    ''' yield and material weight where a plan is kept), its 小計, then the 合計, watermarked for the
+    ''' unregistered user. ﾌﾟﾚﾋﾞｭｰ shows the same pages and comes back here when closed; the copy to
+    ''' the clipboard is refused unregistered.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintsATableAFileWithSubtotalsAndTotalPreviewsAndRefusesTheCopy()
+        Dim form = OpenWithTwoFiles()
+        AddBoth(form)
+        Dim before = PdfFiles().Length
+
+        form.AddColumnButton.PerformClick()                  ' 印　刷
+        Dim page = NewPdf(before)
+        For Each expected In {"総合管理表", "A01", "試験物件", "1階", "A02", "新規物件（適当に記入）", "H 300x150x6.5x9",
+                              "H 200x100x5.5x8", "H 150x150x7x10", "SM490A", "H 100x100x6x8", "小", "合", "試用期間中"}
+            Assert.Contains(expected, page)
+        Next
+        ' Rows: A01's four groups and 小計, A02's four and 小計, 合計.
+        Assert.Equal(11, CuttingData.PrintRows.Length - 1)
+        Dim a01 = CuttingData.PrintRows(1)
+        Assert.Equal({"A01", "H 300x150x6.5x9", "SS400"}, {a01.FileName, a01.ItemName, a01.Material})
+        Assert.True(a01.Total > a01.Amount AndAlso a01.Rate > 0, "A01's first group has its plan's material weight and yield")
+        Assert.Equal(0, CuttingData.PrintRows(6).Total)                           ' A02 has no plan
+        Dim total = CuttingData.PrintRows(11)
+        Assert.Equal("合　　計", total.ItemName)
+        Assert.Equal(CuttingData.PrintRows(5).Amount + CuttingData.PrintRows(10).Amount, total.Amount)
+        Assert.Equal("小　　計", CuttingData.PrintRows(5).ItemName)
+
+        form.RemoveColumnButton.PerformClick()               ' ﾌﾟﾚﾋﾞｭｰ
+        TestData.Pump()
+        Assert.False(form.Visible)
+        Assert.True(Forms.PrintPreviewForm.Visible)
+        Assert.Same(form.Document, Forms.PrintPreviewForm.PreviewControl.Document)
+        Forms.PrintPreviewForm.CloseButton.PerformClick()
+        Assert.True(form.Visible)
+
+        TestData.Answer(DialogResult.OK)
+        form.ResetButton.PerformClick()                      ' ｸﾘｯﾌﾟﾎﾞｰﾄﾞへ複写
+        Assert.Equal({"7453_未登録ﾕｰｻﾞｰは利用不可能"}, Captions())
+    End Sub
+
+    ''' <summary>
+    ''' The 集計対象部材 boxes choose the weight formulas tallied: with 形鋼など cleared, the (Kg/m)
+    ''' rows of the files are left out and only the 小計 and 合計 lines stay.
+    ''' </summary>
+    <Fact>
+    Public Sub CategoryBoxesChooseTheFormulasTallied()
+        Dim form = OpenWithTwoFiles()
+        AddBoth(form)
+        form.ShowGridCheck.Checked = False                   ' 形鋼など
+        form.RemoveColumnButton.PerformClick()               ' ﾌﾟﾚﾋﾞｭｰ builds the rows
+        TestData.Pump()
+        Assert.Equal({"", "", "合　　計"}, CuttingData.PrintRows.Skip(1).Select(Function(r) r.ItemName))
+        Forms.PrintPreviewForm.CloseButton.PerformClick()
+    End Sub
+
+    ''' <summary>改善内容 and 歴史 show their texts and return to the main window.</summary>
+    <Fact>
+    Public Sub ChangeLogAndHistoryOpenFromTheirMenusAndReturn()
+        Dim main = TestData.StartProgram()
+
+        main.よろずや改善内容ToolStripMenuItem.PerformClick()
+        TestData.Pump()
+        Assert.True(Forms.ChangeLogForm.Visible)
+        Assert.False(main.Visible)
+        Assert.StartsWith("このファイルには、プログラムの改善内容", Forms.ChangeLogForm.ChangeLogText.Text)
+        Forms.ChangeLogForm.CloseButton.PerformClick()
+        Assert.True(main.Visible)
+        Assert.True(Forms.MaterialMasterForm.Visible)
+
+        main.ToolMenuItemTwelve.PerformClick()
+        TestData.Pump()
+        Assert.True(Forms.HistoryTextForm.Visible)
+        Assert.False(main.Visible)
+        Assert.StartsWith("このファイルには、プログラムの歴史", Forms.HistoryTextForm.HistoryTextBox.Text)
+        Forms.HistoryTextForm.CloseButton.PerformClick()
+        Assert.True(main.Visible)
+        Assert.Empty(TestData.Messages)
+    End Sub
+End Class
