@@ -27,7 +27,7 @@ Partial Public Class GroupEditorForm
         Dim groupName As String
         ' PageWidth is used here as the 1-based record index of the chosen member.
         index = PageWidth
-        calcMethod = Trim(CuttingData.Records(index).WeightMethod)
+        calcMethod = Trim(CuttingData.Masters(index).WeightMethod)
 
         ' Only a member weighed as unit weight times length can become the special group. Any
         ' other method ends the click with no change and no message.
@@ -35,11 +35,11 @@ Partial Public Class GroupEditorForm
             Dim i As Integer
             ' Every record is reset first, so exactly one record carries "MySpGr" when the file is
             ' saved.
-            For i = 1 To CuttingData.RecordCount
-                CuttingData.Records(i).GroupName = "Non99"
+            For i = 1 To CuttingData.MasterCount
+                CuttingData.Masters(i).ScaleMode = "Non99"
             Next
-            CuttingData.Records(index).GroupName = "MySpGr"
-            CuttingData.Records(index).SortKey = "SortNon"
+            CuttingData.Masters(index).ScaleMode = "MySpGr"
+            CuttingData.Masters(index).SortKey = "SortNon"
 
             CuttingData.FilePath = AppState.MemoFolder & "\F02_部材ﾏｽﾀｰNew.DAT"
             Dim fileNumber As Short
@@ -50,11 +50,11 @@ Partial Public Class GroupEditorForm
             FileOpen(fileNumber, CuttingData.FilePath, OpenMode.Random,
                                   OpenAccess.Default,
                                   OpenShare.Default,
-                                  Len(CuttingData.CurrentRecord))
+                                  Len(CuttingData.MasterBuffer))
             Dim j As Integer
-            For j = 1 To CuttingData.RecordCount
-                CuttingData.CurrentRecord = CuttingData.Records(j)
-                FilePut(fileNumber, CuttingData.CurrentRecord, j)
+            For j = 1 To CuttingData.MasterCount
+                CuttingData.MasterBuffer = CuttingData.Masters(j)
+                FilePut(fileNumber, CuttingData.MasterBuffer, j)
             Next
             FileClose(fileNumber)
 
@@ -64,13 +64,13 @@ Partial Public Class GroupEditorForm
 
             groupName = ""
             Dim k As Integer
-            For k = 1 To CuttingData.RecordCount
-                groupName = Trim(CuttingData.Records(k).GroupName)
+            For k = 1 To CuttingData.MasterCount
+                groupName = Trim(CuttingData.Masters(k).ScaleMode)
                 If groupName = "MySpGr" Then
                     '-------------------------------------------------------
                     '比重　　選択　　表示
                     '-------------------------------------------------------
-                    HeightInputBox.Text = Trim(CuttingData.Records(k).SpecificGravity)
+                    HeightInputBox.Text = Trim(CuttingData.Masters(k).GroupName)
                 End If
             Next
 

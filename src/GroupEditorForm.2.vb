@@ -202,7 +202,7 @@ Partial Public Class GroupEditorForm
         Call ApplyPrinterStatusDefaults()
 
         ' This clears any earlier materials, leaving elements 0 and 1 at their default values.
-        ReDim CuttingData.Materials(1)
+        ReDim CuttingData.SwapMaterials(1)
         Me.PrintTitleBox.ReadOnly = True
 
         Me._cursorYOffset = SystemInformation.CaptionHeight

@@ -94,8 +94,8 @@ CCWWEEEDD:
 
         ' This overwrites the part at index AppState.Mode01 in place.
         CuttingData.Parts(AppState.Mode01).Code = str
-        CuttingData.Parts(AppState.Mode01).Name = hankaku
-        CuttingData.Parts(AppState.Mode01).Category = Trim(SourceBox.Text)
+        CuttingData.Parts(AppState.Mode01).Size = hankaku
+        CuttingData.Parts(AppState.Mode01).Remark = Trim(SourceBox.Text)
 
         Dim Ttanni As Single
         ' Val reads only a leading number. Text with no leading digits gives 0.
@@ -280,8 +280,8 @@ CCWWEEEDD:
 
         Dim wstr As String
 
-        For R = 1 To CuttingData.MaterialCount
-            wstr = Trim(CuttingData.Materials(R).GroupName).ToUpper()
+        For R = 1 To CuttingData.MasterCount
+            wstr = Trim(CuttingData.Masters(R).GroupName).ToUpper()
             If wstr = Zs Then
                 Ds = "比較一致"
                 Exit For    '名称はみつかった
@@ -321,8 +321,8 @@ CCWWEEEDD:
         Dim FF As String   ' FILE NAME
         Dim FFF As String   ' FILE NAME
         Dim aw00 As Integer
-        For K = 1 To CuttingData.MaterialCount
-            FF = "\" & Trim(CuttingData.Materials(K).FileName) & ".DAT"
+        For K = 1 To CuttingData.MasterCount
+            FF = "\" & Trim(CuttingData.Masters(K).FileName) & ".DAT"
             FFF = AppState.TemplateFolder & FF
 
             IndexX = FreeFile()
@@ -607,9 +607,9 @@ CCWWEEEDD:
             Exit Sub
         End If
         ' This swaps two materials using SwapMaterials(1) as the holding slot.
-        CuttingData.SwapMaterials(1) = CuttingData.Materials(PageWidth)
-        CuttingData.Materials(PageWidth) = CuttingData.Materials(PageNumber)
-        CuttingData.Materials(PageNumber) = CuttingData.SwapMaterials(1)
+        CuttingData.SwapMaterials(1) = CuttingData.Masters(PageWidth)
+        CuttingData.Masters(PageWidth) = CuttingData.Masters(PageNumber)
+        CuttingData.Masters(PageNumber) = CuttingData.SwapMaterials(1)
         Dim sel As Short
         sel = PageWidth
         ItemsList.Visible = False
@@ -635,16 +635,16 @@ CCWWEEEDD:
         PageNumber = PageWidth
         PageWidth = PageWidth + 1
         ' The last valid position is MaterialCount.
-        If PageWidth > CuttingData.MaterialCount Then
+        If PageWidth > CuttingData.MasterCount Then
             wstr = "  最下位にありますので" & vbCrLf & vbCrLf
             wstr = wstr & "それ以上移動不可能です。" & vbCrLf & vbCrLf
             MsgBox(wstr, , "移動不可能")
             PageWidth = PageNumber
             Exit Sub
         End If
-        CuttingData.SwapMaterials(1) = CuttingData.Materials(PageWidth)
-        CuttingData.Materials(PageWidth) = CuttingData.Materials(PageNumber)
-        CuttingData.Materials(PageNumber) = CuttingData.SwapMaterials(1)
+        CuttingData.SwapMaterials(1) = CuttingData.Masters(PageWidth)
+        CuttingData.Masters(PageWidth) = CuttingData.Masters(PageNumber)
+        CuttingData.Masters(PageNumber) = CuttingData.SwapMaterials(1)
         Dim sel As Short
         sel = PageWidth
         ItemsList.Visible = False

@@ -121,7 +121,7 @@ Partial Public Class GroupEditorForm
         ' BeginPrint runs again for every render, including printing from the preview, so counters
         ' must be reset here rather than in ExecutePrint.
         _lastPage = 0       'ページ数カウント
-        _endColumn = CuttingData.EndColumn
+        _endColumn = CuttingData.PartCount
         _endRow = 0          '同一基礎画面印刷　行数
         _itemCounter = 0             '同一基礎画面印刷　計算書行数
 
@@ -226,7 +226,7 @@ Partial Public Class GroupEditorForm
         g.DrawString(_currentText, AppState.LargeFont, Brushes.Black, _drawX, _drawY)
 
         '計算方法
-        _currentText = "計算方法：" & CuttingData.CalculationMethod
+        _currentText = "計算方法：" & CuttingData.CalcMethod
         _drawX = _boxLeft + _indent
         _drawY = _boxTop + _lineOffset
 
@@ -253,7 +253,7 @@ Partial Public Class GroupEditorForm
         g.DrawString(_currentText, AppState.BodyFont, Brushes.Black, _drawX, _drawY)
 
         '作成日時
-        fileInfo = New System.IO.FileInfo(CuttingData.DataFilePath)
+        fileInfo = New System.IO.FileInfo(CuttingData.GroupFilePath)
         _lastWriteText = fileInfo.LastWriteTime.ToString
         _currentText = "作成日時：" & _lastWriteText
         _drawX = _boxLeft + _indent

@@ -55,7 +55,7 @@ Partial Public Class GroupEditorForm
             coll = _itemCounter
 
             itemname = CuttingData.Parts(accnt).ItemName
-            profile = CuttingData.Parts(accnt).Material
+            profile = CuttingData.Parts(accnt).Size
             profiledimension = CuttingData.Parts(accnt).Dimension
             profilelength = CuttingData.Parts(accnt).UnitLength
 

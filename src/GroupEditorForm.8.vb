@@ -235,19 +235,19 @@ Partial Public Class GroupEditorForm
 
         ' The groups array is 1-based and index 0 is unused. ReDim Preserve keeps the upper bound
         ' equal to GroupCount.
-        CuttingData.GroupCount = CuttingData.GroupCount + 1
-        ReDim Preserve CuttingData.Groups(CuttingData.GroupCount)
+        CuttingData.MasterCount = CuttingData.MasterCount + 1
+        ReDim Preserve CuttingData.Groups(CuttingData.MasterCount)
 
-        CuttingData.Groups(CuttingData.GroupCount).GroupName = Me._groupName                '1-01 部材ｸﾞﾙｰﾌﾟ
-        CuttingData.Groups(CuttingData.GroupCount).FaceMark = "Non99"               '2-02 面付加記号
+        CuttingData.Groups(CuttingData.MasterCount).GroupName = Me._groupName                '1-01 部材ｸﾞﾙｰﾌﾟ
+        CuttingData.Groups(CuttingData.MasterCount).FaceMark = "Non99"               '2-02 面付加記号
         ' GroupMark takes the group name, not the code, because deletion builds the parts file
         ' path from GroupMark. It must equal the file name built from the group name.
-        CuttingData.Groups(CuttingData.GroupCount).GroupMark = Me._groupName                '4-04 付加記号
-        CuttingData.Groups(CuttingData.GroupCount).CalcMethod = Me._calcMethod                '7-07 計算方法
-        CuttingData.Groups(CuttingData.GroupCount).SizeFormat = Me._calcFormula                '8-08 ｻｲｽﾞ記入方法
-        CuttingData.Groups(CuttingData.GroupCount).SiteStock = "1".ToString          '10-11 現場在庫
-        CuttingData.Groups(CuttingData.GroupCount).PickupGroup = "Non99"               '10-11 拾出しｸﾞﾙｰﾌﾟ
-        CuttingData.Groups(CuttingData.GroupCount).SortScreen = "AutSort"               '10-11 自動集計ｿｰﾄ画面
+        CuttingData.Groups(CuttingData.MasterCount).GroupMark = Me._groupName                '4-04 付加記号
+        CuttingData.Groups(CuttingData.MasterCount).CalcMethod = Me._calcMethod                '7-07 計算方法
+        CuttingData.Groups(CuttingData.MasterCount).SizeFormat = Me._calcFormula                '8-08 ｻｲｽﾞ記入方法
+        CuttingData.Groups(CuttingData.MasterCount).SiteStock = "1".ToString          '10-11 現場在庫
+        CuttingData.Groups(CuttingData.MasterCount).PickupGroup = "Non99"               '10-11 拾出しｸﾞﾙｰﾌﾟ
+        CuttingData.Groups(CuttingData.MasterCount).SortScreen = "AutSort"               '10-11 自動集計ｿｰﾄ画面
         CuttingData.GroupFilePath = AppState.MemoFolder & "\F02_部材ﾏｽﾀｰNew.DAT"
         'ファイル更新
         Dim ia要素X As Short
@@ -256,7 +256,7 @@ Partial Public Class GroupEditorForm
         ' holding group n.
         FileOpen(ia要素X, CuttingData.GroupFilePath, OpenMode.Random, , , Len(CuttingData.GroupBuffer))
         Dim ib要素W As Integer
-        For ib要素W = 1 To CuttingData.GroupCount
+        For ib要素W = 1 To CuttingData.MasterCount
             CuttingData.GroupBuffer = CuttingData.Groups(ib要素W)
             FilePut(ia要素X, CuttingData.GroupBuffer, ib要素W)
         Next
@@ -291,7 +291,7 @@ Partial Public Class GroupEditorForm
         _changeReason = "別に理由はない"
         Call LoadMaterialMaster()
         '部材ｸﾞﾙｰﾌﾟ
-        Me.ItemsList.SelectedIndex = CuttingData.GroupCount - 1
+        Me.ItemsList.SelectedIndex = CuttingData.MasterCount - 1
     End Sub
 
     Private Sub DeleteSelectedGroup(ByVal as回路X As Object, ByVal by回路Y As System.EventArgs) Handles SaveButton.Click
@@ -310,7 +310,7 @@ Partial Public Class GroupEditorForm
         ib要素X = "不一致"
 
         '部材ﾏｽﾀｰの合致探し
-        For ia回路X = 1 To CuttingData.GroupCount
+        For ia回路X = 1 To CuttingData.MasterCount
             ib要素Z = Trim(CuttingData.Groups(ia回路X).GroupName)
             'ｸﾞﾙｰﾌﾟ名が見つかった
             If _selectedCode = ib要素Z Then
@@ -346,7 +346,7 @@ Partial Public Class GroupEditorForm
         if要素Y = FreeFile()
         FileOpen(if要素Y, CuttingData.GroupFilePath, OpenMode.Random, , , Len(CuttingData.GroupBuffer))
         Dim ig要素X As Integer
-        For ig要素X = 1 To CuttingData.GroupCount
+        For ig要素X = 1 To CuttingData.MasterCount
             ib要素Z = Trim(CuttingData.Groups(ig要素X).GroupName)
             '削除対象のｸﾞﾙｰﾌﾟは書かない
             If _selectedCode = ib要素Z Then
@@ -401,19 +401,19 @@ Partial Public Class GroupEditorForm
         FileOpen(ia要素X, CuttingData.GroupFilePath, OpenMode.Random, , , Len(CuttingData.GroupBuffer))
         ' The groups array still holds the deleted group, so the list is reloaded from the file.
         ' Example: a file of 3 records gives GroupCount 3.
-        CuttingData.GroupCount = LOF(ia要素X) \ Len(CuttingData.GroupBuffer)
-        ReDim CuttingData.Groups(CuttingData.GroupCount)
+        CuttingData.MasterCount = LOF(ia要素X) \ Len(CuttingData.GroupBuffer)
+        ReDim CuttingData.Groups(CuttingData.MasterCount)
         Dim ib要素W As Short
-        For ib要素W = 1 To CuttingData.GroupCount
+        For ib要素W = 1 To CuttingData.MasterCount
             'レコードを読む
             FileGet(ia要素X, CuttingData.GroupBuffer, ib要素W)
             CuttingData.Groups(ib要素W) = CuttingData.GroupBuffer
         Next
         ' ファイルを閉じます。
         FileClose(ia要素X)
-        ReDim Preserve CuttingData.Groups(CuttingData.GroupCount)
-        CuttingData.GroupCount = CuttingData.GroupCount + 1
-        ReDim Preserve CuttingData.Groups(CuttingData.GroupCount)
+        ReDim Preserve CuttingData.Groups(CuttingData.MasterCount)
+        CuttingData.MasterCount = CuttingData.MasterCount + 1
+        ReDim Preserve CuttingData.Groups(CuttingData.MasterCount)
 
         Dim if回路X As String
         Dim if回路Y As String
@@ -440,7 +440,7 @@ Partial Public Class GroupEditorForm
             if回路X = if要素Y
             if回路Y = if回路X.ToUpper
             if回路Z = "不一致"
-            For ig要素X = 1 To CuttingData.GroupCount
+            For ig要素X = 1 To CuttingData.MasterCount
                 ig要素Y = Trim(CuttingData.Groups(ig要素X).GroupName).ToUpper
                 If if回路Y = ig要素Y Then
                     if回路Z = "一致"
@@ -452,20 +452,20 @@ Partial Public Class GroupEditorForm
                 Exit For
             End If
         Next if要素X
-        CuttingData.Groups(CuttingData.GroupCount).GroupName = if回路X '部材ｸﾞﾙｰﾌﾟ
-        CuttingData.Groups(CuttingData.GroupCount).GroupMark = if回路X '付加記号
-        CuttingData.Groups(CuttingData.GroupCount).CalcMethod = "単位重量(Kg/m)に、長さを掛ける" '計算方法
-        CuttingData.Groups(CuttingData.GroupCount).SizeFormat = "(Kg/m)x長さ" 'ｻｲｽﾞ記入方法
-        CuttingData.Groups(CuttingData.GroupCount).FaceMark = "Non99"  '面　付加記号
-        CuttingData.Groups(CuttingData.GroupCount).SiteStock = "1" '現場在庫数量
-        CuttingData.Groups(CuttingData.GroupCount).PickupGroup = "MySpGr" '自社在庫拾い出し
+        CuttingData.Groups(CuttingData.MasterCount).GroupName = if回路X '部材ｸﾞﾙｰﾌﾟ
+        CuttingData.Groups(CuttingData.MasterCount).GroupMark = if回路X '付加記号
+        CuttingData.Groups(CuttingData.MasterCount).CalcMethod = "単位重量(Kg/m)に、長さを掛ける" '計算方法
+        CuttingData.Groups(CuttingData.MasterCount).SizeFormat = "(Kg/m)x長さ" 'ｻｲｽﾞ記入方法
+        CuttingData.Groups(CuttingData.MasterCount).FaceMark = "Non99"  '面　付加記号
+        CuttingData.Groups(CuttingData.MasterCount).SiteStock = "1" '現場在庫数量
+        CuttingData.Groups(CuttingData.MasterCount).PickupGroup = "MySpGr" '自社在庫拾い出し
         'ファイルを閉じてから使用
         CuttingData.GroupFilePath = AppState.MemoFolder & "\F02_部材ﾏｽﾀｰNew.DAT"
         'ﾃﾞｰﾀｰﾌｧｲﾙのOPEN
         if要素X = FreeFile()
         'ファイルをOpen（重複しないこと）
         FileOpen(if要素X, CuttingData.GroupFilePath, OpenMode.Random, , , Len(CuttingData.GroupBuffer))
-        For ig要素X = 1 To CuttingData.GroupCount
+        For ig要素X = 1 To CuttingData.MasterCount
             CuttingData.GroupBuffer = CuttingData.Groups(ig要素X)
             FilePut(if要素X, CuttingData.GroupBuffer, ig要素X)
         Next

@@ -390,9 +390,9 @@ NextStep:
         For index = 1 To CuttingData.PartCount Step 1
             FileGet(fileNumber, CuttingData.PartBuffer, index)
             CuttingData.Parts(index) = CuttingData.PartBuffer
-            noteText = Trim(CuttingData.Parts(index).Note)
+            noteText = Trim(CuttingData.Parts(index).Remark)
             If noteText = "Non99" Then
-                CuttingData.Parts(index).Note = ""
+                CuttingData.Parts(index).Remark = ""
             Else
             End If
         Next
@@ -408,9 +408,9 @@ NextStep:
             If oldCode = partCode Then
                 CuttingData.Parts(index).Code = _abbreviation
             End If
-            noteText = Trim(CuttingData.Parts(index).Note)
+            noteText = Trim(CuttingData.Parts(index).Remark)
             If noteText = "" Then
-                CuttingData.Parts(index).Note = "Non99"
+                CuttingData.Parts(index).Remark = "Non99"
             End If
             CuttingData.PartBuffer = CuttingData.Parts(index)
             FilePut(fileNumber, CuttingData.PartBuffer, index)

@@ -35,6 +35,7 @@ Module TestData
         Directory.SetCurrentDirectory(target)
         Messages.Clear()
         _answers.Clear()
+        StartTimer()
         Return target
     End Function
 
@@ -74,23 +75,42 @@ Module TestData
         For Each r As DialogResult In results
             _answers.Enqueue(r)
         Next
+        StartTimer()
+    End Sub
+
+    Private Sub StartTimer()
         If _timer Is Nothing Then
             _timer = New Timer With {.Interval = 50}
             _timer.Start()
         End If
     End Sub
 
+    Private _unansweredSince As Date = Date.MaxValue
+
+    ''' <summary>
+    ''' Answers the next modal window with the next queued answer. A modal window that no answer
+    ''' meets for 10 s is cancelled and recorded as "UNANSWERED", so a test fails instead of hanging.
+    ''' </summary>
     Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs) Handles _timer.Tick
-        If _answers.Count = 0 Then Return
         For Each f As Form In Application.OpenForms
             If Not f.Modal Then Continue For
             Dim text As String = f.Text
             Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If field IsNot Nothing Then text &= ": " & CStr(field.GetValue(f))
-            Messages.Add(text)
-            f.DialogResult = _answers.Dequeue()
+            If _answers.Count > 0 Then
+                Messages.Add(text)
+                f.DialogResult = _answers.Dequeue()
+                _unansweredSince = Date.MaxValue
+            ElseIf _unansweredSince = Date.MaxValue Then
+                _unansweredSince = Now
+            ElseIf (Now - _unansweredSince).TotalSeconds > 10 Then
+                Messages.Add("UNANSWERED " & text)
+                f.DialogResult = DialogResult.Cancel
+                _unansweredSince = Date.MaxValue
+            End If
             Return
         Next
+        _unansweredSince = Date.MaxValue
     End Sub
 
     Public Sub Pump()
