@@ -188,7 +188,6 @@ Partial Public Class CuttingPlanForm
         '書名の設定
         Dim w_bf_shomeiHon As String = "F10"
         My.Forms.LogWindow.SetScreenId(w_bf_shomeiHon)
-        My.Forms.PartMaterialSortForm.LoadSettingsFile(w_bf_shomeiHon)
 
         Call LoadConditionFile()
 

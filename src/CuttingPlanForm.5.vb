@@ -291,14 +291,14 @@ Partial Public Class CuttingPlanForm
         Dim K_X, K_Y, KH As Single
         Dim i, k As Integer
         Dim Zno As Integer
-        Dim G As System.Drawing.Graphics
+        Dim G As Object
         Dim Xs, Xe, ym, yh As Single
         Dim Cell_W_Size, Cell_H_Size, Cell_W_Width As Single
         Dim MOJI_W_KANKAKU, MOJI_H_KANKAKU As Single
         Dim SZ As System.Drawing.SizeF
         Dim SW As Single
 
-        G = sender.Graphics
+        G = MillimeterGraphics.Wrap(sender.Graphics)
 
         ReportDocument.OriginAtMargins = False
 

@@ -570,7 +570,7 @@ Partial Public Class DateStampForm
         Dim updated As String, indexNote As String, fullPath As String, spare As String
         Dim folder As String = AppState.ReportFolder
         Dim baseName As String, indexTitle As String
-        Dim prefix As String = AppState.ReportFolder & "\"
+        Dim prefix As String = AppState.ReportFolder & Path.DirectorySeparatorChar
         Dim spareCount As Short
         Dim indexPath As String, fileName As String
         Dim foundPath As String = ""
@@ -580,7 +580,7 @@ Partial Public Class DateStampForm
         count = 0
         Dim i As Integer
         Dim info As FileInfo
-        For Each foundPath In My.Computer.FileSystem.GetFiles(folder, FileIO.SearchOption.SearchAllSubDirectories, "*.mei")
+        For Each foundPath In My.Computer.FileSystem.GetFiles(folder, FileIO.SearchOption.SearchAllSubDirectories, "*.MEI")
             count += 1
             ' Removing the folder prefix leaves a path relative to ReportFolder, which may include
             ' a subfolder.
@@ -608,7 +608,7 @@ Partial Public Class DateStampForm
             updated = info.LastWriteTime.ToShortDateString
             CuttingData.SourceRecords(i).CreatedAt = updated
             AppState.CurrentProjectName = AppState.CurrentProjectName
-            indexPath = AppState.ReportFolder & "\" & baseName & ".ind"
+            indexPath = AppState.ReportFolder & "\" & baseName & ".IND"
             indexTitle = ""
             indexNote = ""
             ' Title and note stay empty when no .ind file exists.

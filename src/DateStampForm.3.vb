@@ -1184,7 +1184,7 @@ Partial Public Class DateStampForm
     Private Sub OnPrintPage(sender As System.Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles Document.PrintPage
 
         ' 印刷用の Graphics を取得。
-        Dim gr As Graphics = e.Graphics
+        Dim gr As Object = MillimeterGraphics.Wrap(e.Graphics)
         ' 用紙の左上を原点とする。
         Document.OriginAtMargins = False
         ' 原点を座標変換

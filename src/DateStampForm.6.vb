@@ -376,6 +376,8 @@ Partial Public Class DateStampForm
 
         Call RowPrinter.LoadPartSequence()
         Call RowPrinter.LoadMaterialSequence()
+        ' The formulas' sort codes (CalcMethods = gr_ml), which BuildMemberKey puts first in each key.
+        My.Forms.PartMaterialSortForm.LoadCalcMethodRecords()
 
         ' There is room for 300 distinct member keys at indices 1 to 300. Index 0 is never used.
         ReDim CuttingData.gr_tasho_col(300)

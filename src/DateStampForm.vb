@@ -272,6 +272,7 @@ Partial Class DateStampForm
         Me.OkButton.TabIndex = 4
         Me.OkButton.UseVisualStyleBackColor = true
         'DataGridView2
+        Me.PreviewGrid.AllowUserToAddRows = false
         Me.PreviewGrid.AllowUserToResizeColumns = false
         Me.PreviewGrid.AllowUserToResizeRows = false
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
@@ -351,6 +352,7 @@ Partial Class DateStampForm
         Me.PasteMenuItem.Size = New System.Drawing.Size(148, 22)
         Me.PasteMenuItem.Text = "選択行を削除"
         'DataGridView1
+        Me.SourceGrid.AllowUserToAddRows = false
         Me.SourceGrid.AllowUserToResizeColumns = false
         Me.SourceGrid.AllowUserToResizeRows = false
         ' Only SourceGrid is anchored to the bottom, so it alone grows when the tab page gets

@@ -733,7 +733,7 @@ Partial Public Class DestinationEditorForm
     End Sub
 
     Private Sub OnPrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Document.PrintPage
-        Dim moe As Graphics = e.Graphics
+        Dim moe As Object = MillimeterGraphics.Wrap(e.Graphics)
         '用紙の左上起点の移動量を設定する
         moe.TranslateTransform(AppState.Measure01 * -1, AppState.Measure02 * -1)
         'ページの単位をセットする

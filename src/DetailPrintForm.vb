@@ -629,7 +629,7 @@ Public Class DetailPrintForm
     End Sub
 
     Private Sub PrintDocument_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
-        Dim g As Graphics = e.Graphics
+        Dim g As Object = MillimeterGraphics.Wrap(e.Graphics)
         Dim hasMore As Boolean = True
         PrintDocument.OriginAtMargins = False
         PrintDocument.DocumentName = "よろずや2019 " & AppState.CustomerName & " 版"
@@ -784,9 +784,6 @@ Public Class DetailPrintForm
         AppState.Title02 = "123456789HIJK"
         AppState.Title03 = "123456789HIJK"
         AppState.Title01 = "123456789HIJK"
-        If Not e.HasMorePages Then
-            g.Dispose()
-        End If
         e.HasMorePages = hasMore
     End Sub
 

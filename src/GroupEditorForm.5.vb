@@ -130,7 +130,7 @@ Partial Public Class GroupEditorForm
     Private Sub OnPrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Document.PrintPage
         _lastPage = _lastPage + 1       'ページ数　1加算
 
-        Dim g As System.Drawing.Graphics = e.Graphics
+        Dim g As Object = MillimeterGraphics.Wrap(e.Graphics)
         ' 用紙に応じて印刷開始位置を調整
         g.TranslateTransform(AppState.Measure01 * -1, AppState.Measure02 * -1)
         g.PageUnit = GraphicsUnit.Millimeter

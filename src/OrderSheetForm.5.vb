@@ -635,7 +635,7 @@ Partial Public Class OrderSheetForm
 
     Private Sub OnPrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PosterPrinter.PrintPage
 
-        Dim gra As Graphics = e.Graphics
+        Dim gra As Object = MillimeterGraphics.Wrap(e.Graphics)
         ' The offsets are subtracted, so positive Measure01 and Measure02 move the drawing left
         ' and up. The translation is in page units, which are millimetres by the time anything is
         ' drawn.

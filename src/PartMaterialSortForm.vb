@@ -843,7 +843,7 @@ Public Class PartMaterialSortForm
         Dim rowInPage As Int16
         Dim dateText As String
         Dim nowText As String
-        Dim g As Graphics = e.Graphics
+        Dim g As Object = MillimeterGraphics.Wrap(e.Graphics)
         PrintDocument.OriginAtMargins = False
         Dim moji As String
         Dim textWidth As Single

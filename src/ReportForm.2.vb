@@ -527,7 +527,7 @@ dosprint:
         AppState.CurrentProjectName = AppState.CurrentProjectName
     End Sub
     Private Sub OnPrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles ReportDocument.PrintPage
-        Dim ppx As System.Drawing.Graphics = e.Graphics
+        Dim ppx As Object = MillimeterGraphics.Wrap(e.Graphics)
         '
         ReportDocument.OriginAtMargins = False                  ' ﾌﾟﾘﾝﾀｰ上下余白無視 有効
         ' With OriginAtMargins False, this shift makes drawing coordinates count from the paper

@@ -27,8 +27,8 @@ Partial Module RowPrinter
         Dim s_1, S6, sngCol As Single
         Dim str_gyo As String = 行.ToString()
         Dim str_Usizai As String
-        Dim str_bnmei As String = Trim(CuttingData.フル部材(CInt(行)).部材名)
-        str_Usizai = Trim(CuttingData.フル部材(CInt(行)).U数材)
+        Dim str_bnmei As String = Trim(CuttingData.フル部材(CInt(行)).Mark)
+        str_Usizai = Trim(CuttingData.フル部材(CInt(行)).SizeText)
         Dim str_moto, str_saki As String
         Dim sng_sa1, sng_sa2 As Single
 
@@ -48,14 +48,14 @@ Partial Module RowPrinter
         End Select
 
         AppState.CurrentProjectName = AppState.CurrentProjectName
-        sng_kg = CuttingData.フル部材(CInt(行)).単位重量
-        int_su = CuttingData.フル部材(CInt(行)).本数
-        sng_len = CuttingData.フル部材(CInt(行)).長さ
+        sng_kg = CuttingData.フル部材(CInt(行)).KgPerMeter
+        int_su = CuttingData.フル部材(CInt(行)).Quantity
+        sng_len = CuttingData.フル部材(CInt(行)).Length
         ' CInt rounds halves to even, so 2.5 kg becomes 2.
-        int_kg = CInt(CuttingData.フル部材(CInt(行)).重量)
-        tekiyou = Trim(CuttingData.フル部材(CInt(行)).摘要)
-        qf_含塗異種 = Trim(CuttingData.フル部材(CInt(行)).含塗異種)
-        str_KGtani = Trim(CuttingData.フル部材(CInt(行)).ｋｇ単位)
+        int_kg = CInt(CuttingData.フル部材(CInt(行)).Weight)
+        tekiyou = Trim(CuttingData.フル部材(CInt(行)).Material)
+        qf_含塗異種 = Trim(CuttingData.フル部材(CInt(行)).AssemblyType)
+        str_KGtani = Trim(CuttingData.フル部材(CInt(行)).CalcTitle)
         str_stxt = ""
 
         ' The quantity unit printed at the end of the row; per-metre weights print no unit.

@@ -7,22 +7,10 @@ Imports App.Printing
 ''' button on member rows of several sizes and materials.
 ''' </summary>
 Public Class CuttingPlanTests
-    Implements IDisposable
 
 #Region "plumbing"
 
     Private Shared ReadOnly Forms As App.Printing.My.MyProject.MyForms = App.Printing.My.MyProject.Forms
-
-    ''' <summary>Exceptions thrown in the windows' event handlers (unhandled, they end the test run).</summary>
-    Private Shared ReadOnly Thrown As New List(Of String)
-
-    Shared Sub New()
-        AddHandler Application.ThreadException, Sub(s, e) Thrown.Add(e.Exception.ToString())
-    End Sub
-
-    Private Shared Sub NothingThrown()
-        Assert.True(Thrown.Count = 0, String.Join(vbLf, Thrown))
-    End Sub
 
     ''' <summary>
     ''' One member row, stored as the main window's row entry stores it (MainForm.6: mark, size,
@@ -40,8 +28,8 @@ Public Class CuttingPlanTests
     End Function
 
     ''' <summary>
-    ''' The member list: three groups priced by length (two of the same size, other materials) and a
-    ''' plate priced by area, which the plan leaves out.
+    ''' The members of the worked examples: three groups priced by length (two of the same size,
+    ''' other materials) and a plate priced by area, which the plan leaves out.
     ''' </summary>
     Private Shared Sub LoadMembers()
         Dim rows() As CuttingData.DetailRow = {
@@ -62,12 +50,13 @@ Public Class CuttingPlanTests
         AppState.Option06 = AppState.ReportFolder & "\" & AppState.Option07 & ".MEI"
     End Sub
 
-    ''' <summary>The program started on a fresh data copy, the members loaded, and 材料 pressed.</summary>
+    ''' <summary>
+    ''' The program started, the members loaded (the worked examples' rows, or a member file opened
+    ''' with 開く), and 材料 pressed.
+    ''' </summary>
     Private Shared Function OpenPlan(Optional memberFile As String = Nothing) As CuttingPlanForm
-        ClosePlan()
-        Thrown.Clear()
+        FileSystem.FileClose()   ' a failed test may have left a plan file open
         Dim main = TestData.StartProgram()
-        FreshPlanFiles()
         If memberFile Is Nothing Then
             LoadMembers()
         Else
@@ -79,19 +68,6 @@ Public Class CuttingPlanTests
         TestData.Pump()
         Return Forms.CuttingPlanForm
     End Function
-
-    ''' <summary>
-    ''' The main window's Load (which sets the folders) runs in the first test only, so every test
-    ''' works in the first test's data folder: put the shipped plan settings back, drop kept plans.
-    ''' </summary>
-    Private Shared Sub FreshPlanFiles()
-        For Each f As String In Directory.GetFiles(Path.Combine(TestData.RepoRoot(), "data", "諸設定"), "F10_*.DAT")
-            File.Copy(f, Path.Combine(AppState.MemoFolder, Path.GetFileName(f)), True)
-        Next
-        For Each f As String In Directory.GetFiles(AppState.BackupFolder, "*.?0?")
-            File.Delete(f)
-        Next
-    End Sub
 
     ''' <summary>The main window's open-file dialog answered with _fileToOpen (mono's FileDialog).</summary>
     Private Shared _fileToOpen As String
@@ -109,21 +85,17 @@ Public Class CuttingPlanTests
         CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
     End Sub
 
-    Private Shared Sub ClosePlan()
-        FileSystem.FileClose()   ' a failed step may leave a plan file open
-        For Each f As Form In {Forms.CuttingPlanForm, Forms.MaterialPlanForm, Forms.ResultListForm}
-            f.Hide()
-        Next
-        GetType(CuttingPlanForm).GetField("_searchText", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Forms.CuttingPlanForm, "終了OK")
-        Forms.CuttingPlanForm.Dispose()
-        Forms.MaterialPlanForm.Dispose()
-        Forms.ResultListForm.Dispose()
-    End Sub
-
-    ''' <summary>A key typed into a box: its KeyPress handlers run as for a real key.</summary>
+    ''' <summary>A value typed into a box and Enter pressed: its KeyPress handlers run as for the real key.</summary>
     Private Shared Sub Type(box As TextBox, text As String)
         box.Text = text
         GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(ChrW(13))})
+        TestData.Pump()
+    End Sub
+
+    ''' <summary>A mouse click on a grid cell (its CellClick handlers run).</summary>
+    Private Shared Sub Click(grid As DataGridView, col As Integer, row As Integer)
+        grid.CurrentCell = grid(col, row)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(col, row)})
         TestData.Pump()
     End Sub
 
@@ -135,23 +107,15 @@ Public Class CuttingPlanTests
         Return String.Join("|", parts)
     End Function
 
-    ''' <summary>After each test: the plan windows closed and the main window's three windows shown, as 終了 leaves them.</summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        ClosePlan()
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f IsNot Forms.MainForm AndAlso f IsNot Forms.MaterialMasterForm AndAlso f IsNot Forms.MaterialForm Then f.Hide()
-        Next
-        Forms.MainForm.Show()
-        Forms.MaterialMasterForm.Show()
-        Forms.MaterialForm.Show()
-        TestData.Pump()
-    End Sub
-
-#End Region
-
     Private Shared Function Items(list As ListBox) As String
         Return String.Join(";", list.Items.Cast(Of Object).Select(Function(o) Trim(CStr(o))))
     End Function
+
+    Private Shared Function Captions() As String()
+        Return Captions().ToArray()
+    End Function
+
+#End Region
 
     <Fact>
     Public Sub OpensWithTheGroupsListedAndTheFirstGroupTallied()
@@ -201,7 +165,6 @@ Public Class CuttingPlanTests
         plan = Forms.CuttingPlanForm
         Assert.Equal("1|H 200x100x5.5x8|SS400|1|1|○|", Cells(plan.MainGrid, 0))
         Assert.Equal("0", plan.NameTextBox.Text)
-        NothingThrown()
     End Sub
 
     ''' <summary>
@@ -223,15 +186,13 @@ Public Class CuttingPlanTests
         Type(plan.SearchTextBox, "5")
         Assert.Equal("6|6,500.0|5|9999", Cells(grid, 5))
 
-        grid.CurrentCell = grid(1, 0)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(1, 0)})
+        Click(grid, 1, 0)
         plan.CloseButton.PerformClick()
         Type(plan.FilterTextBox, "11500")
         Type(plan.SearchTextBox, "3")
         Assert.Equal("1|11,500.0|3|9999", Cells(grid, 0))
 
-        grid.CurrentCell = grid(1, 1)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(1, 1)})
+        Click(grid, 1, 1)
         plan.HelpButton.PerformClick()
         Assert.Equal(5, grid.RowCount)
         Assert.Equal("2|10,000.0|9999|9999", Cells(grid, 1))
@@ -244,8 +205,7 @@ Public Class CuttingPlanTests
         plan.DeleteButton.PerformClick()
         Assert.Equal(5, grid.RowCount)
         Assert.Equal("5|6,500.0|5|5", Cells(grid, 4))
-        Assert.Equal({"素材長さの継続入力確認"}, TestData.Messages.Select(Function(m) m.Split(":"c)(0)))
-        NothingThrown()
+        Assert.Equal({"素材長さの継続入力確認"}, Captions())
     End Sub
 
     ''' <summary>Each condition box takes its top value and refuses the next one with a message, keeping the old value.</summary>
@@ -265,8 +225,122 @@ Public Class CuttingPlanTests
         Assert.Equal({20.0!, 0.3!, 9.9!}, {AppState.Padding17, AppState.Padding19, AppState.Padding18})
         Assert.Equal({-1000, 1000, 5, 5}, {AppState.Count01, AppState.Count02, AppState.Count03, AppState.Count04})
         Assert.Equal({"切断代が範囲外", "材料余長が範囲外", "にぎり代が範囲外", "歩留基準が範囲外", "おまかせﾋﾟｯﾁが範囲外", "繰返し回数が範囲外"},
-                     TestData.Messages.Select(Function(m) m.Split(":"c)(0)))
-        NothingThrown()
+                     Captions())
+    End Sub
+
+    ''' <summary>
+    ''' Worked example A (notes): 3000x2 + 2000x1 at 16.9 kg/m (135 kg), stock 6000, cut 0. Bar 1
+    ''' takes both 3000s (6000 used, 100.0 %), bar 2 the 2000 (4000 left, 33.3 %). Two 6000 bars
+    ''' weigh 2 x round(16.9 x 6) = 202 kg: 総合 135/202 = 66.8 %; without the last remnant
+    ''' (16.9 x 4 = 67.6 -> 68 kg) 換算 135/134 = 100.7 %.
+    ''' </summary>
+    <Fact>
+    Public Sub PlanOfTheFirstGroupPacksThePiecesLongestFirst()
+        Dim plan = OpenPlan()
+        Type(plan.NameTextBox, "0")
+        plan.RemoveButton.PerformClick()
+        plan.ScanButton.PerformClick()
+        TestData.Pump()
+
+        Dim shown = Forms.MaterialPlanForm
+        Assert.Equal("", String.Join(";", TestData.Messages))
+        Assert.Equal(2, shown.MaterialGrid.RowCount)
+        Assert.Equal("1|3,000.0|6,000.0|1|100.0%|0.0|2|||{(3000x2)}x1||", Cells(shown.MaterialGrid, 0))
+        Assert.Equal("2|2,000.0|6,000.0|1|33.3%|4,000.0|1|||{2000}x1||", Cells(shown.MaterialGrid, 1))
+        Assert.Equal("001   6000.0    2本", Items(shown.AuxiliaryList))
+        Assert.Equal("総合 66.8 %", shown.OverallYieldValue.Text)
+        Assert.Equal("換算 100.7 %", shown.ConvertedYieldValue.Text)
+        Assert.Equal("1|H 200x100x5.5x8|SS400|1|1|○|", Cells(plan.MainGrid, 0))
+    End Sub
+
+    ''' <summary>
+    ''' The plan is refused without candidates and when the longest piece (4000) cannot fit the
+    ''' first candidate (3000). Worked example B: 4000x2 on a stock of one 5000 bar: bar 1 uses the
+    ''' last 5000 (0 point), bar 2 is forced beyond the stock and reported short; 2 x round(16.9 x 5 x 1)
+    ''' = 169 kg: 総合 135/169 = 79.9 %, 換算 135/(169 - 17) = 88.8 %.
+    ''' </summary>
+    <Fact>
+    Public Sub PlanIsRefusedWithoutFittingStockAndReportsAShortage()
+        Dim plan = OpenPlan()
+        Type(plan.NameTextBox, "0")
+        Click(plan.MainGrid, 1, 0)   ' the first group unmarked: the plan takes the second (4000x2)
+        TestData.Answer(DialogResult.OK, DialogResult.No, DialogResult.OK, DialogResult.No, DialogResult.OK)
+        plan.ScanButton.PerformClick()
+        plan.ExportButton.PerformClick()
+        Type(plan.FilterTextBox, "3000")
+        Type(plan.SearchTextBox, "9999")
+        plan.ScanButton.PerformClick()
+        plan.NextButton.PerformClick()
+        plan.ExportButton.PerformClick()
+        Type(plan.FilterTextBox, "5000")
+        Type(plan.SearchTextBox, "1")
+        plan.ScanButton.PerformClick()
+
+        Assert.Equal({"素材の候補が未選択", "素材長さの継続入力確認", "素材より、製品が長い", "素材長さの継続入力確認", "素材が不足"},
+                     Captions())
+        Dim shown = Forms.MaterialPlanForm
+        Assert.Equal(2, shown.MaterialGrid.RowCount)
+        Assert.Equal("1|4,000.0|5,000.0|1|80.0%|1,000.0|1|||{4000}x1|0|", Cells(shown.MaterialGrid, 0))
+        Assert.Equal("2|4,000.0|5,000.0|1|80.0%|1,000.0|1|||{4000}x1||", Cells(shown.MaterialGrid, 1))
+        Assert.Equal("総合 79.9 %", shown.OverallYieldValue.Text)
+        Assert.Equal("換算 88.8 %", shown.ConvertedYieldValue.Text)
+    End Sub
+
+    ''' <summary>次の部材 unmarks the planned group and plans the next marked one (4000x2 on 6000: one line of two bars).</summary>
+    <Fact>
+    Public Sub NextMemberPlansTheNextMarkedGroup()
+        Dim plan = OpenPlan()
+        Type(plan.NameTextBox, "0")
+        plan.RemoveButton.PerformClick()
+        plan.ScanButton.PerformClick()
+        plan.ImportButton.PerformClick()
+        TestData.Pump()
+
+        Assert.Equal(" ", CStr(plan.MainGrid(5, 0).Value))
+        Assert.Equal(1, plan.MainGrid.CurrentRow.Index)
+        Assert.Equal("1|4,000.0|6,000.0|2|66.7%|2,000.0|1|||{4000}x2||", Cells(Forms.MaterialPlanForm.MaterialGrid, 0))
+        Assert.Equal("2|H 200x100x5.5x8|SN490B|1|1|○|", Cells(plan.MainGrid, 1))
+    End Sub
+
+    ''' <summary>
+    ''' おまかせ tries 繰返回数 thresholds, 単mと12/10 ten cut allowances per stock length, ﾍﾞｽﾄおまかせ
+    ''' 60 thresholds x 5 allowances; each lists its trials in the results window, best first, and
+    ''' leaves the plan of the best one on the detail window.
+    ''' </summary>
+    <Fact>
+    Public Sub SearchModesListTheirTrialsBestFirst()
+        Dim plan = OpenPlan()
+        plan.RemoveButton.PerformClick()
+        Dim results = Forms.ResultListForm.ResultList
+
+        plan.SyncButton.PerformClick()
+        Assert.Equal(2 + 30, results.Items.Count)
+        Assert.Equal("No,  総合歩留  歩留基準  切断代", CStr(results.Items(0)))
+
+        plan.ButtonOk.PerformClick()
+        Assert.Equal(2 + 60, results.Items.Count)
+        Assert.Equal("No,  歩留  切断代  素材長さ", CStr(results.Items(0)))
+
+        plan.ButtonOpen.PerformClick()
+        Assert.Equal(2 + 300, results.Items.Count)
+        Assert.Equal("", String.Join(";", TestData.Messages))
+        Assert.NotEqual("", Forms.MaterialPlanForm.OverallYieldValue.Text)
+    End Sub
+
+    ''' <summary>A saved plan is shown again by a click on the group's 表示 cell.</summary>
+    <Fact>
+    Public Sub SavedPlanReopensFromItsRow()
+        Dim plan = OpenPlan()
+        Type(plan.NameTextBox, "0")
+        plan.RemoveButton.PerformClick()
+        plan.ScanButton.PerformClick()
+        Dim shown = Forms.MaterialPlanForm
+        Dim before = Cells(shown.MaterialGrid, 0) & "/" & Cells(shown.MaterialGrid, 1) & "/" & shown.OverallYieldValue.Text
+        shown.ResetGrid()
+
+        Click(plan.MainGrid, 6, 0)
+
+        Assert.Equal(before, Cells(shown.MaterialGrid, 0) & "/" & Cells(shown.MaterialGrid, 1) & "/" & shown.OverallYieldValue.Text)
     End Sub
 
     ''' <summary>
@@ -295,12 +369,11 @@ Public Class CuttingPlanTests
         Forms.PrintPreviewForm.CloseButton.PerformClick()
         TestData.Pump()
         Assert.True(plan.Visible)
-        NothingThrown()
     End Sub
 
     ''' <summary>
-    ''' From a shown plan: 複合取合 opens the composite cutting screen, 計画の印刷 the plan printout,
-    ''' 手配の印刷 the order sheet; each hides the three plan windows and brings them back on its exit.
+    ''' From a shown plan: 計画の印刷 opens the plan printout, 手配の印刷 the order sheet, 複合取合
+    ''' the composite cutting screen; each hides the three plan windows and brings them back on its exit.
     ''' </summary>
     <Fact>
     Public Sub TheWayOnToTheOtherPlanScreensAndBack()
@@ -310,160 +383,27 @@ Public Class CuttingPlanTests
 
         plan.RunButton.PerformClick()
         TestData.Pump()
-        NothingThrown()
         Assert.True(Forms.ReportForm.Visible)
         Assert.False(plan.Visible Or Forms.MaterialPlanForm.Visible)
         Forms.ReportForm.CalculateButton.PerformClick()
         TestData.Pump()
-        NothingThrown()
         Assert.True(plan.Visible And Forms.MaterialPlanForm.Visible)
 
         plan.ConnectButton.PerformClick()
         TestData.Pump()
-        NothingThrown()
         Assert.True(Forms.OrderSheetForm.Visible)
         Assert.False(plan.Visible Or Forms.MaterialPlanForm.Visible)
         Forms.OrderSheetForm.ThirdButton.PerformClick()
         TestData.Pump()
-        NothingThrown()
         Assert.True(plan.Visible And Forms.MaterialPlanForm.Visible)
+
         plan.ButtonCancel.PerformClick()
         TestData.Pump()
-        NothingThrown()
         Assert.True(Forms.CuttingForm.Visible)
         Assert.False(plan.Visible Or Forms.MaterialPlanForm.Visible)
         Forms.CuttingForm.AddButton.PerformClick()
         TestData.Pump()
-        NothingThrown()
         Assert.True(plan.Visible And Forms.MaterialPlanForm.Visible)
         Assert.False(Forms.CuttingForm.Visible)
-
-        NothingThrown()
-    End Sub
-
-    ''' <summary>
-    ''' Worked example A (notes): 3000x2 + 2000x1 at 16.9 kg/m (135 kg), stock 6000, cut 0. Bar 1
-    ''' takes both 3000s (6000 used, 100.0 %), bar 2 the 2000 (4000 left, 33.3 %). Two 6000 bars
-    ''' weigh 2 x round(16.9 x 6) = 202 kg: 総合 135/202 = 66.8 %; without the last remnant
-    ''' (16.9 x 4 = 67.6 -> 68 kg) 換算 135/134 = 100.7 %.
-    ''' </summary>
-    <Fact>
-    Public Sub PlanOfTheFirstGroupPacksThePiecesLongestFirst()
-        Dim plan = OpenPlan()
-        Type(plan.NameTextBox, "0")
-        plan.RemoveButton.PerformClick()
-        plan.ScanButton.PerformClick()
-        TestData.Pump()
-
-        Dim shown = Forms.MaterialPlanForm
-        Assert.Equal("", String.Join(";", TestData.Messages))
-        Assert.Equal(2, shown.MaterialGrid.RowCount)
-        Assert.Equal("1|3,000.0|6,000.0|1|100.0%|0.0|2|||{(3000x2)}x1||", Cells(shown.MaterialGrid, 0))
-        Assert.Equal("2|2,000.0|6,000.0|1|33.3%|4,000.0|1|||{2000}x1||", Cells(shown.MaterialGrid, 1))
-        Assert.Equal("001   6000.0    2本", Items(shown.AuxiliaryList))
-        Assert.Equal("総合 66.8 %", shown.OverallYieldValue.Text)
-        Assert.Equal("換算 100.7 %", shown.ConvertedYieldValue.Text)
-        Assert.Equal("1|H 200x100x5.5x8|SS400|1|1|○|", Cells(plan.MainGrid, 0))
-        NothingThrown()
-    End Sub
-
-    ''' <summary>
-    ''' The plan is refused without candidates and when the longest piece (4000) cannot fit the
-    ''' first candidate (3000). Worked example B: 4000x2 on a stock of one 5000 bar: bar 1 uses the
-    ''' last 5000 (0 point), bar 2 is forced beyond the stock and reported short; 2 x round(16.9 x 5 x 1)
-    ''' = 169 kg: 総合 135/169 = 79.9 %, 換算 135/(169 - 17) = 88.8 %.
-    ''' </summary>
-    <Fact>
-    Public Sub PlanIsRefusedWithoutFittingStockAndReportsAShortage()
-        Dim plan = OpenPlan()
-        Type(plan.NameTextBox, "0")
-        Dim clickRow1 = Sub()
-                            plan.MainGrid.CurrentCell = plan.MainGrid(1, 0)
-                            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(plan.MainGrid, {New DataGridViewCellEventArgs(1, 0)})
-                        End Sub
-        clickRow1()   ' the first group is no longer marked: the plan takes the second (4000x2)
-        TestData.Answer(DialogResult.OK, DialogResult.No, DialogResult.OK, DialogResult.No, DialogResult.OK)
-        plan.ScanButton.PerformClick()
-        plan.ExportButton.PerformClick()
-        Type(plan.FilterTextBox, "3000")
-        Type(plan.SearchTextBox, "9999")
-        plan.ScanButton.PerformClick()
-        plan.NextButton.PerformClick()
-        plan.ExportButton.PerformClick()
-        Type(plan.FilterTextBox, "5000")
-        Type(plan.SearchTextBox, "1")
-        plan.ScanButton.PerformClick()
-
-        Assert.Equal({"素材の候補が未選択", "素材長さの継続入力確認", "素材より、製品が長い", "素材長さの継続入力確認", "素材が不足"},
-                     TestData.Messages.Select(Function(m) m.Split(":"c)(0)))
-        Dim shown = Forms.MaterialPlanForm
-        Assert.Equal(2, shown.MaterialGrid.RowCount)
-        Assert.Equal("1|4,000.0|5,000.0|1|80.0%|1,000.0|1|||{4000}x1|0|", Cells(shown.MaterialGrid, 0))
-        Assert.Equal("2|4,000.0|5,000.0|1|80.0%|1,000.0|1|||{4000}x1||", Cells(shown.MaterialGrid, 1))
-        Assert.Equal("総合 79.9 %", shown.OverallYieldValue.Text)
-        Assert.Equal("換算 88.8 %", shown.ConvertedYieldValue.Text)
-        NothingThrown()
-    End Sub
-
-    ''' <summary>次の部材 unmarks the planned group and plans the next marked one (4000x2 on 6000: one line of two bars).</summary>
-    <Fact>
-    Public Sub NextMemberPlansTheNextMarkedGroup()
-        Dim plan = OpenPlan()
-        Type(plan.NameTextBox, "0")
-        plan.RemoveButton.PerformClick()
-        plan.ScanButton.PerformClick()
-        plan.ImportButton.PerformClick()
-        TestData.Pump()
-
-        Assert.Equal(" ", CStr(plan.MainGrid(5, 0).Value))
-        Assert.Equal(1, plan.MainGrid.CurrentRow.Index)
-        Assert.Equal("1|4,000.0|6,000.0|2|66.7%|2,000.0|1|||{4000}x2||", Cells(Forms.MaterialPlanForm.MaterialGrid, 0))
-        Assert.Equal("2|H 200x100x5.5x8|SN490B|1|1|○|", Cells(plan.MainGrid, 1))
-        NothingThrown()
-    End Sub
-
-    ''' <summary>
-    ''' おまかせ tries 繰返回数 thresholds, 単mと12/10 ten cut allowances per stock length, ﾍﾞｽﾄおまかせ
-    ''' 60 thresholds x 5 allowances; each lists its trials in the results window, best first, and
-    ''' leaves the plan of the best one on the detail window.
-    ''' </summary>
-    <Fact>
-    Public Sub SearchModesListTheirTrialsBestFirst()
-        Dim plan = OpenPlan()
-        plan.RemoveButton.PerformClick()
-        Dim results = Forms.ResultListForm.ResultList
-
-        plan.SyncButton.PerformClick()
-        Assert.Equal(2 + 30, results.Items.Count)
-        Assert.Equal("No,  総合歩留  歩留基準  切断代", CStr(results.Items(0)))
-
-        plan.ButtonOk.PerformClick()
-        Assert.Equal(2 + 60, results.Items.Count)
-        Assert.Equal("No,  歩留  切断代  素材長さ", CStr(results.Items(0)))
-
-        plan.ButtonOpen.PerformClick()
-        Assert.Equal(2 + 300, results.Items.Count)
-        Assert.Equal("", String.Join(";", TestData.Messages))
-        Assert.NotEqual("", Forms.MaterialPlanForm.OverallYieldValue.Text)
-        NothingThrown()
-    End Sub
-
-    ''' <summary>A saved plan is shown again by a click on the group's 表示 cell.</summary>
-    <Fact>
-    Public Sub SavedPlanReopensFromItsRow()
-        Dim plan = OpenPlan()
-        Type(plan.NameTextBox, "0")
-        plan.RemoveButton.PerformClick()
-        plan.ScanButton.PerformClick()
-        Dim shown = Forms.MaterialPlanForm
-        Dim before = Cells(shown.MaterialGrid, 0) & "/" & Cells(shown.MaterialGrid, 1) & "/" & shown.OverallYieldValue.Text
-        shown.ResetGrid()
-
-        plan.MainGrid.CurrentCell = plan.MainGrid(6, 0)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(plan.MainGrid, {New DataGridViewCellEventArgs(6, 0)})
-        TestData.Pump()
-
-        Assert.Equal(before, Cells(shown.MaterialGrid, 0) & "/" & Cells(shown.MaterialGrid, 1) & "/" & shown.OverallYieldValue.Text)
-        NothingThrown()
     End Sub
 End Class

@@ -13,26 +13,31 @@ Public Class DateStampTests
     Private Shared ReadOnly Forms As App.Printing.My.MyProject.MyForms = App.Printing.My.MyProject.Forms
 
     ''' <summary>
-    ''' The two member files, made as the user makes them: A01 (shipped, 4 size groups) opened and its
+    ''' The member files, made as the user makes them: A01 (shipped, 4 size groups) opened and its
     ''' first two groups planned with 材料計画 / 次の部材, which keeps A01.J01 and A01.J02; then saved as
-    ''' A02 with placeholder names (no plans). A01 is dated 2020-01-01 so the two files sort apart.
-    ''' The program is then started again (nothing loaded) and 総合 pressed.
+    ''' A02 (and A03) with placeholder names (no plans). A01 is dated 2020-01-01 and A02 2021-01-01,
+    ''' so the files sort apart. The program is then started again (nothing loaded) and 総合 pressed.
     ''' </summary>
-    Private Shared Function OpenWithTwoFiles() As DateStampForm
+    Private Shared Function OpenWithFiles(Optional third As Boolean = False) As DateStampForm
         Dim main = TestData.StartProgram()
         Answer(FileName(main.OpenFileDialog1, Path.Combine(AppState.ReportFolder, "A01.MEI")))
         main.ToolStripButton2.PerformClick()                 ' 開く
         main.ToolbarButtonThree.PerformClick()               ' 材料
         TestData.Pump()
         Dim plan = Forms.CuttingPlanForm
-        plan.RemoveButton.PerformClick()                     ' mﾋﾟｯﾁ candidates
+        plan.PrintButton.PerformClick()                      ' mﾋﾟｯﾁ candidates
         plan.ScanButton.PerformClick()                       ' 材料計画: group 1
         plan.ImportButton.PerformClick()                     ' 次の部材: group 2
         plan.RefreshButton.PerformClick()                    ' 終了: the plans kept beside A01
         TestData.Pump()
         Answer(FileName(main.SaveFileDialog1, Path.Combine(AppState.ReportFolder, "A02.MEI")), Box(DialogResult.No), Box(DialogResult.OK))
         main.ToolStripButton3.PerformClick()                 ' 保存 as A02, placeholder names
+        If third Then
+            Answer(FileName(main.SaveFileDialog1, Path.Combine(AppState.ReportFolder, "A03.MEI")), Box(DialogResult.No), Box(DialogResult.OK))
+            main.ToolStripButton3.PerformClick()
+        End If
         File.SetLastWriteTime(Path.Combine(AppState.ReportFolder, "A01.MEI"), New Date(2020, 1, 1))
+        File.SetLastWriteTime(Path.Combine(AppState.ReportFolder, "A02.MEI"), New Date(2021, 1, 1))
 
         ' A new run of the program in the same data folder.
         Dim folder = Directory.GetCurrentDirectory()
@@ -149,26 +154,28 @@ Public Class DateStampTests
     ''' </summary>
     <Fact>
     Public Sub FilesAreListedPickedIntoThePrintSetRemovedAndSorted()
-        Dim form = OpenWithTwoFiles()
+        Dim form = OpenWithFiles(third:=True)
         Assert.True(form.Visible)
         Assert.False(Forms.MainForm.Visible)
-        Dim today = Date.Today.ToShortDateString()
-        Dim old = New Date(2020, 1, 1).ToShortDateString()
-        Assert.Equal({"1|A01.MEI|" & old & "|試験物件|1階|8", "2|A02.MEI|" & today & "|新規物件（適当に記入）|新規区分（適当に記入）|2"},
-                     Rows(form.SourceGrid, 6))
-        Assert.Equal("2", form.HeaderTextBox.Text)
+        Dim d1 = New Date(2020, 1, 1).ToShortDateString(), d2 = New Date(2021, 1, 1).ToShortDateString()
+        Dim d3 = Date.Today.ToShortDateString()
+        Assert.Equal({"1|A01.MEI|" & d1 & "|試験物件|1階|8",
+                      "2|A02.MEI|" & d2 & "|新規物件（適当に記入）|新規区分（適当に記入）|2",
+                      "3|A03.MEI|" & d3 & "|新規物件（適当に記入）|新規区分（適当に記入）|2"}, Rows(form.SourceGrid, 6))
+        Assert.Equal("3", form.HeaderTextBox.Text)
 
-        AddBoth(form)
-        Assert.Equal({"1|A01.MEI|" & old & "|試験物件|1階", "2|A02.MEI|" & today & "|新規物件（適当に記入）|新規区分（適当に記入）"},
+        Pick(form.SourceGrid, 0, 2)
+        form.OkButton.PerformClick()                         ' add A01 and A03 to the print set
+        Assert.Equal({"1|A01.MEI|" & d1 & "|試験物件|1階", "2|A03.MEI|" & d3 & "|新規物件（適当に記入）|新規区分（適当に記入）"},
                      Rows(form.PreviewGrid, 5))
         Assert.Equal("2", form.WidthTextBox.Text)
 
         form.PortraitRadio.Checked = True                    ' 新しい→古い
-        Assert.Equal({"A02.MEI", "A01.MEI"}, Rows(form.SourceGrid, 2).Select(Function(r) r.Split("|"c)(1)))
-        Assert.Equal({"A02.MEI", "A01.MEI"}, Rows(form.PreviewGrid, 2).Select(Function(r) r.Split("|"c)(1)))
+        Assert.Equal({"1|A03.MEI", "2|A02.MEI", "3|A01.MEI"}, Rows(form.SourceGrid, 2))
+        Assert.Equal({"1|A03.MEI", "2|A01.MEI"}, Rows(form.PreviewGrid, 2))
 
         Pick(form.PreviewGrid, 0)
-        form.CancelButton.PerformClick()                     ' remove the picked row
+        form.CancelButton.PerformClick()                     ' remove the picked row (A03)
         Assert.Equal({"1|A01.MEI"}, Rows(form.PreviewGrid, 2))
         Pick(form.PreviewGrid, 0)
         form.CancelButton.PerformClick()
@@ -182,10 +189,11 @@ Public Class DateStampTests
     ''' </summary>
     <Fact>
     Public Sub TitlesAreChosenAddedRefusedWhenBlankOrTwiceAndKept()
-        Dim form = OpenWithTwoFiles()
+        Dim form = OpenWithFiles()
         Assert.Equal({"総合管理表"}, form.PaperSizeList.Items.Cast(Of String))
         Assert.Equal("総合管理表", form.CopiesTextBox.Text)
 
+        form.OptionsTabs.SelectedTab = form.ColumnsTab       ' 印刷設定など
         TestData.Answer(DialogResult.OK, DialogResult.OK)
         form.CopiesTextBox.Text = "  "
         form.ClearSelectionButton.PerformClick()             ' ﾀｲﾄﾙの追加
@@ -215,16 +223,18 @@ Public Class DateStampTests
     ''' </summary>
     <Fact>
     Public Sub PrintsATableAFileWithSubtotalsAndTotalPreviewsAndRefusesTheCopy()
-        Dim form = OpenWithTwoFiles()
+        Dim form = OpenWithFiles()
         AddBoth(form)
         Dim before = PdfFiles().Length
 
         form.AddColumnButton.PerformClick()                  ' 印　刷
         Dim page = NewPdf(before)
         For Each expected In {"総合管理表", "A01", "試験物件", "1階", "A02", "新規物件（適当に記入）", "H 300x150x6.5x9",
-                              "H 200x100x5.5x8", "H 150x150x7x10", "SM490A", "H 100x100x6x8", "小", "合", "試用期間中"}
+                              "H 200x100x5.5x8", "H 150x150x7x10", "SM490A", "H 100x100x6x8", "試用期間中"}
             Assert.Contains(expected, page)
         Next
+        Assert.Matches("小\s+計", page)
+        Assert.Matches("合\s+計", page)
         ' Rows: A01's four groups and 小計, A02's four and 小計, 合計.
         Assert.Equal(11, CuttingData.PrintRows.Length - 1)
         Dim a01 = CuttingData.PrintRows(1)
@@ -255,8 +265,9 @@ Public Class DateStampTests
     ''' </summary>
     <Fact>
     Public Sub CategoryBoxesChooseTheFormulasTallied()
-        Dim form = OpenWithTwoFiles()
+        Dim form = OpenWithFiles()
         AddBoth(form)
+        form.OptionsTabs.SelectedTab = form.ColumnsTab
         form.ShowGridCheck.Checked = False                   ' 形鋼など
         form.RemoveColumnButton.PerformClick()               ' ﾌﾟﾚﾋﾞｭｰ builds the rows
         TestData.Pump()
@@ -269,7 +280,7 @@ Public Class DateStampTests
     Public Sub ChangeLogAndHistoryOpenFromTheirMenusAndReturn()
         Dim main = TestData.StartProgram()
 
-        main.よろずや改善内容ToolStripMenuItem.PerformClick()
+        main.ヘルプToolStripMenuItem.DropDownItems(0).PerformClick()   ' 改善内容
         TestData.Pump()
         Assert.True(Forms.ChangeLogForm.Visible)
         Assert.False(main.Visible)
@@ -278,7 +289,7 @@ Public Class DateStampTests
         Assert.True(main.Visible)
         Assert.True(Forms.MaterialMasterForm.Visible)
 
-        main.ToolMenuItemTwelve.PerformClick()
+        main.ToolMenuItemTwelve.PerformClick()                          ' 歴史
         TestData.Pump()
         Assert.True(Forms.HistoryTextForm.Visible)
         Assert.False(main.Visible)

@@ -122,12 +122,12 @@ Public Class ImportDataTests
         TestData.Pump()
         Assert.True(f.Visible)
 
-        Dim general As String = PrintToPdf(Sub() f.PrintButton.PerformClick())
+        Dim general As String = PrintToPdf(Sub() f.PrintButton.PerformClick(), "印刷用紙の様式 = 一般様式")
         Assert.True(main.Visible)
         main.ToolbarButtonTwo.PerformClick()
         TestData.Pump()
         Forms.DetailPrintForm.QfFormatRadio.Checked = True
-        Dim qf As String = PrintToPdf(Sub() Forms.DetailPrintForm.PrintButton.PerformClick())
+        Dim qf As String = PrintToPdf(Sub() Forms.DetailPrintForm.PrintButton.PerformClick(), "印刷用紙の様式 = ＱＦ様式")
 
         For Each page In {general, qf}
             Assert.Contains("加工明細書", page)
@@ -136,8 +136,6 @@ Public Class ImportDataTests
             Assert.Contains("SM490A", page)
             Assert.Contains("区分毎合計", page)
         Next
-        Assert.Contains("一般様式", general)
-        Assert.Contains("ＱＦ様式", qf)
         Assert.Contains("組品重量", qf)
     End Sub
 
@@ -319,7 +317,7 @@ Public Class ImportDataTests
         Dim n As Integer = FreeFile()
         FileOpen(n, AppState.TemplateFolder & "\BH.DAT", OpenMode.Random, , , Len(CuttingData.CurrentRecord))
         For i As Integer = 1 To CInt(LOF(n) \ Len(CuttingData.CurrentRecord))
-            Dim r As CuttingData.PartRecord
+            Dim r As New CuttingData.PartRecord()
             FileGet(n, r, i)
             result.Add(Trim(r.Category) & " " & Trim(r.PartName) & " " & r.StandardUnitWeight.ToString("0.0##"))
         Next
@@ -377,21 +375,24 @@ Public Class ImportDataTests
     End Sub
 
     ''' <summary>Runs a print to the PDF printer (CUPS queue "PDF", files in ~/PDF) and returns the new file's text.</summary>
-    Private Shared Function PrintToPdf(print As Action) As String
+    Private Shared Function PrintToPdf(print As Action, marker As String) As String
         Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Directory.CreateDirectory(folder)
         Dim before As New HashSet(Of String)(Directory.GetFiles(folder))
         print()
         TestData.Pump()
-        Dim found As String = Nothing
         For i As Integer = 1 To 300
-            found = Directory.GetFiles(folder, "*.pdf").FirstOrDefault(Function(p) Not before.Contains(p))
-            If found IsNot Nothing AndAlso New FileInfo(found).Length > 0 Then Exit For
+            For Each pdf In Directory.GetFiles(folder, "*.pdf").Where(Function(p) Not before.Contains(p))
+                Dim text As String = PdfText(pdf)
+                If text.Contains(marker) Then Return text
+            Next
             Threading.Thread.Sleep(100)
         Next
-        Assert.NotNull(found)
-        Threading.Thread.Sleep(500)
-        Dim text As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", $"""{found}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
+        Throw New Xunit.Sdk.XunitException("no PDF with " & marker & " in " & folder)
+    End Function
+
+    Private Shared Function PdfText(pdf As String) As String
+        Dim text As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", $"""{pdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}}
         text.Start()
         Dim result As String = text.StandardOutput.ReadToEnd()
         text.WaitForExit()

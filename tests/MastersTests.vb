@@ -19,13 +19,6 @@ Public Class MastersTests
 
     ''' <summary>The program started afresh on a new copy of the data folder, its list windows settled.</summary>
     Private Shared Function Start() As MainForm
-        For Each f As Form In New Form() {Forms.PlateEntryForm, Forms.RegistrationForm, Forms.PartMaterialSortForm,
-                                          Forms.MemberConversionForm, Forms.ItemRegistrationForm, Forms.MaterialMasterForm, Forms.MaterialForm}
-            f.Dispose()
-        Next
-        Dim old As MainForm = Forms.MainForm
-        old.GetType().GetField("_closingState", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(old, "終了OK")
-        old.Dispose()
         AppState.Caption01 = "ﾌｫｰﾑ非表示中"
         AppState.PathPart03 = Nothing   ' the last group picked (kept only while the program runs)
         AppState.SaveNotRequired = "保存は不必要"
