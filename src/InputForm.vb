@@ -247,7 +247,7 @@ LOOP_NEXT:
             Case "行う"
                 My.Forms.MainForm.RadioButton2.Focus()
             Case "行わない"
-                Call 既登録ナンバーの表示()
+                Call My.Forms.MainForm.ShowInputForm()
         End Select
         Me.Close()
     End Sub

@@ -160,6 +160,22 @@ Public Class ImportDataTests
     End Sub
 
     <Fact>
+    Public Sub BtSizeTypedWithStarsCountsAsCompleteAndStaysPicked()
+        Start()
+        Dim f = OpenBhBtEntry()
+        f.StarModeRadio.Checked = True
+        Raise(f.TypeInputBox, "OnKeyPress", New KeyPressEventArgs("T"c))
+        f.StarSizeBox.Text = "300*200*6*9"
+        Raise(f.StarSizeBox, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        TestData.Pump()
+
+        f.ConfirmButton.PerformClick()
+        TestData.Pump()
+        Assert.StartsWith("BT 300x200x6x9", CStr(Forms.MaterialMasterForm.MaterialListBox.SelectedItem))
+        Assert.Contains(ReadBhDat(), Function(r) r.StartsWith("BT 300x200x6x9 "))
+    End Sub
+
+    <Fact>
     Public Sub BhSizeAtTheMinimumWebHeightIsRefusedAndNothingIsWritten()
         Start()
         Dim before = ReadBhDat()
@@ -174,6 +190,22 @@ Public Class ImportDataTests
         f.ConfirmButton.PerformClick()
         TestData.Pump()
         Assert.Equal(before, ReadBhDat())
+    End Sub
+
+    <Fact>
+    Public Sub BhBtEntryCancelledWithoutMarkManagementLeavesBhDatAsItWas()
+        Dim main = Start()
+        main.RadioButton2.Checked = True
+        main.Button9.PerformClick()
+        Assert.Equal("行わない", AppState.LabelText01)
+        Dim before = ReadBhDat()
+        Dim f = OpenBhBtEntry()
+
+        f.CancelButton.PerformClick()
+        TestData.Pump()
+
+        Assert.Equal(before, ReadBhDat())
+        Assert.True(main.Enabled)
     End Sub
 
     <Fact>
@@ -392,7 +424,7 @@ Public Class ImportDataTests
     End Function
 
     Private Shared Function PdfText(pdf As String) As String
-        Dim text As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", $"""{pdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}}
+        Dim text As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", $"-q ""{pdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
         text.Start()
         Dim result As String = text.StandardOutput.ReadToEnd()
         text.WaitForExit()
