@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports App.Printing
-
 ''' <summary>
 ''' The composite (manual) cutting screen (複合取合), opened from the plan screen's 複合取合 button on
 ''' one group of member rows: H 200x100 SS400 at 10 kg/m, pieces 2000 x 3 and 1500 x 2 (90 kg),

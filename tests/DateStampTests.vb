@@ -1,7 +1,3 @@
-Imports System.Linq
-Imports System.Reflection
-Imports App.Printing
-
 ''' <summary>
 ''' 総合管理 (DateStampForm) over two member files made through the program, and the two text
 ''' screens of the main window's help menu (ChangeLogForm, HistoryTextForm).

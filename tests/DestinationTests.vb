@@ -1,7 +1,3 @@
-Imports System.Linq
-Imports System.Reflection
-Imports App.Printing
-
 ''' <summary>
 ''' The order sheet 02 (手配書印刷02, DestinationEditorForm): opened from the main window's menu
 ''' 手配書02 on a member file whose rows were entered through the main window's entry row, and

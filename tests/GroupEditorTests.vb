@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports App.Printing
-
 ''' <summary>
 ''' The member master editor (部材ﾏｽﾀｰ管理, GroupEditorForm, F16), opened from the main window's
 ''' toolbar 辞書, and its manual reorder window (ReorderForm, F24), driven as the user does it on

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Import, data-folder and detail-print screens (issue 13): clipboard import, data folder,
 ''' detail printout, BH/BT entry, project/category names, past-data copy.

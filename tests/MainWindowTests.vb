@@ -1,7 +1,3 @@
-Imports System.Linq
-Imports System.Reflection
-Imports App.Printing
-
 ''' <summary>
 ''' The main window's jobs: row entry, row tools, member files and settings, each driven as the
 ''' user does it, through the window's own controls and handlers.

@@ -1,7 +1,3 @@
-Imports System.Linq
-Imports System.Reflection
-Imports App.Printing
-
 ''' <summary>
 ''' The list windows beside the main window (groups and parts, material grades), the plate entry,
 ''' the old-format conversion, the sort settings and the registration screen, each driven as the

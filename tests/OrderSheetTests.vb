@@ -1,5 +1,3 @@
-Imports System.Linq
-
 ''' <summary>
 ''' The material order sheet (OrderSheetForm, 材料手配書の印刷) and its preview (WantedPosterPrintForm),
 ''' opened from the plan screen's 手配の印刷 on three members whose plans are computed.
