@@ -1,7 +1,3 @@
-Imports System.Linq
-Imports System.Reflection
-Imports App.Printing
-
 ''' <summary>
 ''' The material-plan screen (材料計画) and its two companions, driven from the main window's 材料
 ''' button on member rows of several sizes and materials.
@@ -112,7 +108,7 @@ Public Class CuttingPlanTests
     End Function
 
     Private Shared Function Captions() As String()
-        Return Captions().ToArray()
+        Return TestData.Messages.Select(Function(m) m.Split(":"c)(0)).ToArray()
     End Function
 
 #End Region
