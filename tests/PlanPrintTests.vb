@@ -163,6 +163,7 @@ Public Class PlanPrintTests
         Dim seen As New List(Of String)
         WhenShown(preview, Sub()
                                Dim control = preview.PrintPreviewControl
+                               control.Refresh()
                                seen.Add(report.Visible & " " & (control.Document Is report.ReportDocument))
                                Dim baseZoom = control.Zoom
                                Scroll(preview.ZoomScrollBar, 20)
