@@ -1,6 +1,3 @@
-Imports System.Dynamic
-Imports Microsoft.VisualBasic.CompilerServices
-
 ''' <summary>
 ''' Stands for a printout's Graphics where the print routines take it As Object. Under Mono,
 ''' libgdiplus ignores PageUnit (Millimeter, as the printouts set it) for text: DrawString reads
@@ -10,7 +7,7 @@ Imports Microsoft.VisualBasic.CompilerServices
 ''' other member goes to the Graphics as it is, late bound as the print routines call it.
 ''' </summary>
 Public Class MillimeterGraphics
-    Inherits DynamicObject
+    Inherits System.Dynamic.DynamicObject
 
     Private ReadOnly _graphics As Graphics
 
@@ -24,7 +21,7 @@ Public Class MillimeterGraphics
         Return New MillimeterGraphics(graphics)
     End Function
 
-    Public Overrides Function TryInvokeMember(binder As InvokeMemberBinder, args() As Object, ByRef result As Object) As Boolean
+    Public Overrides Function TryInvokeMember(binder As System.Dynamic.InvokeMemberBinder, args() As Object, ByRef result As Object) As Boolean
         If _graphics.PageUnit = GraphicsUnit.Millimeter Then
             Select Case binder.Name.ToLowerInvariant()
                 Case "drawstring"
@@ -38,22 +35,22 @@ Public Class MillimeterGraphics
                         Return True
                     End If
                 Case "measurestring"
-                    Dim size As SizeF = CType(NewLateBinding.LateGet(_graphics, Nothing, "MeasureString", args, Nothing, Nothing, Nothing), SizeF)
+                    Dim size As SizeF = CType(CompilerServices.NewLateBinding.LateGet(_graphics, Nothing, "MeasureString", args, Nothing, Nothing, Nothing), SizeF)
                     result = New SizeF(size.Width * 25.4F / 96, size.Height * 25.4F / 96)
                     Return True
             End Select
         End If
-        result = NewLateBinding.LateGet(_graphics, Nothing, binder.Name, args, Nothing, Nothing, Nothing)
+        result = CompilerServices.NewLateBinding.LateGet(_graphics, Nothing, binder.Name, args, Nothing, Nothing, Nothing)
         Return True
     End Function
 
-    Public Overrides Function TryGetMember(binder As GetMemberBinder, ByRef result As Object) As Boolean
-        result = NewLateBinding.LateGet(_graphics, Nothing, binder.Name, New Object() {}, Nothing, Nothing, Nothing)
+    Public Overrides Function TryGetMember(binder As System.Dynamic.GetMemberBinder, ByRef result As Object) As Boolean
+        result = CompilerServices.NewLateBinding.LateGet(_graphics, Nothing, binder.Name, New Object() {}, Nothing, Nothing, Nothing)
         Return True
     End Function
 
-    Public Overrides Function TrySetMember(binder As SetMemberBinder, value As Object) As Boolean
-        NewLateBinding.LateSet(_graphics, Nothing, binder.Name, New Object() {value}, Nothing, Nothing)
+    Public Overrides Function TrySetMember(binder As System.Dynamic.SetMemberBinder, value As Object) As Boolean
+        CompilerServices.NewLateBinding.LateSet(_graphics, Nothing, binder.Name, New Object() {value}, Nothing, Nothing)
         Return True
     End Function
 End Class

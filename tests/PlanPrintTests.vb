@@ -1,7 +1,3 @@
-Imports System.Linq
-Imports System.Reflection
-Imports App.Printing
-
 ''' <summary>
 ''' The plan printout (材料計画の印刷, ReportForm) and its preview (PrintPreviewForm3), opened by the
 ''' plan screen's 計画の印刷 on a plan computed there. The member rows: 3000 x2 and 2000 x1 of
