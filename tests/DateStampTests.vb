@@ -72,51 +72,6 @@ Public Class DateStampTests
         form.OkButton.PerformClick()
     End Sub
 
-    ' The answers for the next modal windows (message boxes, file dialogs), in order.
-    Private Shared ReadOnly Steps As New Queue(Of Func(Of Form, Boolean))
-    Private Shared WithEvents StepTimer As Timer
-
-    Private Shared Sub Answer(ParamArray answers() As Func(Of Form, Boolean))
-        For Each a In answers
-            Steps.Enqueue(a)
-        Next
-        If StepTimer Is Nothing Then StepTimer = New Timer With {.Interval = 50, .Enabled = True}
-    End Sub
-
-    Private Shared Sub OnStep(sender As Object, e As EventArgs) Handles StepTimer.Tick
-        If Steps.Count = 0 Then Return
-        For Each f As Form In Application.OpenForms
-            If Not f.Modal OrElse Not f.Visible Then Continue For
-            Dim text As String = f.Text
-            Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-            If field IsNot Nothing Then text &= ": " & CStr(field.GetValue(f))
-            If Steps.Peek()(f) Then
-                TestData.Messages.Add(text)
-                Steps.Dequeue()
-            End If
-            Return
-        Next
-    End Sub
-
-    Private Shared Function Box(result As DialogResult) As Func(Of Form, Boolean)
-        Return Function(f)
-                   f.DialogResult = result
-                   Return True
-               End Function
-    End Function
-
-    ''' <summary>A file dialog answered with a full path (mono's FileDialog).</summary>
-    Private Shared Function FileName(dialog As FileDialog, fullPath As String) As Func(Of Form, Boolean)
-        Return Function(f)
-                   Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
-                   Dim combo = CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox)
-                   If combo.FindForm() IsNot f Then Return False
-                   combo.Text = fullPath
-                   CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
-                   Return True
-               End Function
-    End Function
-
     Private Shared Function Captions() As String()
         Return TestData.Messages.Select(Function(m) m.Split(":"c)(0)).ToArray()
     End Function

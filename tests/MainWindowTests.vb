@@ -9,7 +9,6 @@ Public Class MainWindowTests
     ''' <summary>The program started afresh on a new copy of the data folder.</summary>
     Private Shared Function Start() As MainForm
         CloseMainWindow()
-        _steps.Clear()
         Return TestData.StartProgram()
     End Function
 
@@ -64,44 +63,6 @@ Public Class MainWindowTests
         Return Trim(CStr(main.DataGridView1(col, row).Value))
     End Function
 
-    ' The answers for the next modal windows, in order: each step takes the open modal form and
-    ' answers it (message box, the row-entry question, a file dialog, an input box).
-    Private Shared ReadOnly _steps As New Queue(Of Func(Of Form, Boolean))
-    Private Shared WithEvents _timer As Timer
-
-    Private Shared Sub Answer(ParamArray steps() As Func(Of Form, Boolean))
-        For Each s In steps
-            _steps.Enqueue(s)
-        Next
-        If _timer Is Nothing Then
-            _timer = New Timer With {.Interval = 50}
-            _timer.Start()
-        End If
-    End Sub
-
-    Private Shared Sub OnTick(sender As Object, e As EventArgs) Handles _timer.Tick
-        If _steps.Count = 0 Then Return
-        For Each f As Form In Application.OpenForms
-            If Not f.Modal OrElse Not f.Visible Then Continue For
-            Dim text As String = f.Text
-            Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-            If field IsNot Nothing Then text &= ": " & CStr(field.GetValue(f))
-            If _steps.Peek()(f) Then
-                TestData.Messages.Add(text)
-                _steps.Dequeue()
-            End If
-            Return
-        Next
-    End Sub
-
-    ''' <summary>A message box (or any dialog) closed with the given result.</summary>
-    Private Shared Function Box(result As DialogResult) As Func(Of Form, Boolean)
-        Return Function(f)
-                   f.DialogResult = result
-                   Return True
-               End Function
-    End Function
-
     ''' <summary>The main window's two-button question answered with button 1 or 2.</summary>
     Private Shared Function Confirm(button As Integer) As Func(Of Form, Boolean)
         Return Function(f)
@@ -122,19 +83,6 @@ Public Class MainWindowTests
                    Return True
                End Function
     End Function
-
-    ''' <summary>A file dialog of the main window answered with the given full path.</summary>
-    Private Shared Function FileName(dialog As FileDialog, path As String) As Func(Of Form, Boolean)
-        Return Function(f)
-                   Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
-                   Dim combo As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox)
-                   If combo.FindForm() IsNot f Then Return False
-                   combo.Text = path
-                   CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
-                   Return True
-               End Function
-    End Function
-
 
     ''' <summary>A part picked in the member list window: its group, then its line (0-based).</summary>
     Private Shared Sub PickPart(group As String, line As Integer)

@@ -9,7 +9,7 @@ Module TestData
 
     ''' <summary>Caption and text of each message box or dialog that was answered, in order.</summary>
     Public ReadOnly Messages As New List(Of String)
-    Private ReadOnly _answers As New Queue(Of DialogResult)
+    Private ReadOnly _answers As New Queue(Of Func(Of Form, Boolean))
     Private WithEvents _timer As Timer
 
     Private _handlerError As Exception
@@ -73,10 +73,41 @@ Module TestData
     ''' <summary>Queues the answers for the next modal message boxes or dialogs, in order.</summary>
     Public Sub Answer(ParamArray results() As DialogResult)
         For Each r As DialogResult In results
-            _answers.Enqueue(r)
+            _answers.Enqueue(Box(r))
         Next
         StartTimer()
     End Sub
+
+    ''' <summary>
+    ''' Queues answering steps for the next modal windows, in order: each step takes the open modal
+    ''' window and answers it (True), or leaves it for later (False).
+    ''' </summary>
+    Public Sub Answer(ParamArray steps() As Func(Of Form, Boolean))
+        For Each s As Func(Of Form, Boolean) In steps
+            _answers.Enqueue(s)
+        Next
+        StartTimer()
+    End Sub
+
+    ''' <summary>A message box (or any dialog) closed with the given result.</summary>
+    Public Function Box(result As DialogResult) As Func(Of Form, Boolean)
+        Return Function(f)
+                   f.DialogResult = result
+                   Return True
+               End Function
+    End Function
+
+    ''' <summary>A file dialog (Mono's FileDialog) answered with the given full path.</summary>
+    Public Function FileName(dialog As FileDialog, fullPath As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+                   Dim combo As ComboBox = CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox)
+                   If combo.FindForm() IsNot f Then Return False
+                   combo.Text = fullPath
+                   CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+                   Return True
+               End Function
+    End Function
 
     Private Sub StartTimer()
         If _timer Is Nothing Then
@@ -93,13 +124,13 @@ Module TestData
     ''' </summary>
     Private Sub OnTick(ByVal sender As Object, ByVal e As EventArgs) Handles _timer.Tick
         For Each f As Form In Application.OpenForms
-            If Not f.Modal Then Continue For
+            If Not f.Modal OrElse Not f.Visible Then Continue For
             Dim text As String = f.Text
-            Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If field IsNot Nothing Then text &= ": " & CStr(field.GetValue(f))
-            If _answers.Count > 0 Then
+            If _answers.Count > 0 AndAlso _answers.Peek()(f) Then
                 Messages.Add(text)
-                f.DialogResult = _answers.Dequeue()
+                _answers.Dequeue()
                 _unansweredSince = Date.MaxValue
             ElseIf _unansweredSince = Date.MaxValue Then
                 _unansweredSince = Now
