@@ -30,21 +30,6 @@ Public Class DestinationTests
         Return main
     End Function
 
-    Private Shared Sub Wait(condition As Func(Of Boolean), Optional seconds As Integer = 5)
-        Dim until As Date = Now.AddSeconds(seconds)
-        Do
-            TestData.Pump()
-            If condition() Then Return
-            Threading.Thread.Sleep(20)
-        Loop While Now < until
-    End Sub
-
-    ''' <summary>A key typed into a box: its KeyPress handlers run as for a real key.</summary>
-    Private Shared Sub Key(box As Control, ch As Char)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(ch)})
-        TestData.Pump()
-    End Sub
-
     Private Shared Sub Click(box As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
     End Sub

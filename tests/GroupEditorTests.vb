@@ -36,15 +36,6 @@ Public Class GroupEditorTests
         Return Forms.GroupEditorForm
     End Function
 
-    Private Shared Sub Wait(condition As Func(Of Boolean), Optional seconds As Integer = 5)
-        Dim until As Date = Now.AddSeconds(seconds)
-        Do
-            TestData.Pump()
-            If condition() Then Return
-            Threading.Thread.Sleep(20)
-        Loop While Now < until
-    End Sub
-
     Private Shared Function Groups(f As GroupEditorForm) As String()
         Return f.ItemsList.Items.Cast(Of Object)().Select(Function(o) Trim(CStr(o))).ToArray()
     End Function

@@ -39,12 +39,6 @@ Public Class MainWindowTests
         GetType(MainForm).GetMethod(routine, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(main, Nothing)
     End Sub
 
-    ''' <summary>A key typed into a box: its KeyPress handlers run as for a real key.</summary>
-    Private Shared Sub Key(box As Control, ch As Char)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New KeyPressEventArgs(ch)})
-        TestData.Pump()
-    End Sub
-
     Private Shared Sub Click(box As Control)
         GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
     End Sub

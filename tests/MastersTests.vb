@@ -23,25 +23,9 @@ Public Class MastersTests
         Return main
     End Function
 
-    ''' <summary>Runs the message loop until the condition holds (or 5 s pass).</summary>
-    Private Shared Sub Wait(condition As Func(Of Boolean))
-        Dim until As Date = Now.AddSeconds(5)
-        Do
-            TestData.Pump()
-            If condition() Then Return
-            Threading.Thread.Sleep(20)
-        Loop While Now < until
-    End Sub
-
     ''' <summary>Runs a Private routine of a form, as the program's own code calls it.</summary>
     Private Shared Sub Run(target As Object, routine As String)
         target.GetType().GetMethod(routine, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(target, Nothing)
-        TestData.Pump()
-    End Sub
-
-    ''' <summary>A key typed into a control: its KeyPress handlers run as for a real key.</summary>
-    Private Shared Sub Key(target As Control, ch As Char)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {New KeyPressEventArgs(ch)})
         TestData.Pump()
     End Sub
 

@@ -144,6 +144,22 @@ Module TestData
         _unansweredSince = Date.MaxValue
     End Sub
 
+    ''' <summary>Runs the message loop until the condition holds (or the seconds pass).</summary>
+    Public Sub Wait(condition As Func(Of Boolean), Optional seconds As Integer = 5)
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do
+            Pump()
+            If condition() Then Return
+            Threading.Thread.Sleep(20)
+        Loop While Now < until
+    End Sub
+
+    ''' <summary>A key typed into a control: its KeyPress handlers run as for a real key.</summary>
+    Public Sub Key(target As Control, ch As Char)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {New KeyPressEventArgs(ch)})
+        Pump()
+    End Sub
+
     Public Sub Pump()
         Try
             For i As Integer = 1 To 20
