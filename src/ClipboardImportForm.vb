@@ -1581,6 +1581,7 @@ G120_読み直し:
                 Case Is = "(㎡)x(Kg/㎡)"
 
                     CuttingData.SelectedCalcMethod = "面積(㎡)に、単位重量(Kg/㎡)を掛ける"
+                    CuttingData.CalcPieceWeight = ltr単位重量
                     ltr重量単 = CuttingData.CalcPieceWeight
                     CuttingData.CalcQuantity = CShort(ltr数量)
                     WeightCalculator.ComputeTotal()
@@ -1589,6 +1590,7 @@ G120_読み直し:
                 Case Is = "本数x(Kg/本)"
 
                     CuttingData.SelectedCalcMethod = "本数（数量）に、重量(Kg/本)を掛ける"
+                    CuttingData.CalcPieceWeight = ltr単位重量
                     ltr重量単 = CuttingData.CalcPieceWeight
                     CuttingData.CalcQuantity = CShort(ltr数量)
                     WeightCalculator.ComputeTotal()

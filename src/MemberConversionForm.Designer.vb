@@ -524,6 +524,7 @@ Partial Class MemberConversionForm
         '
         'DetailGrid
         '
+        Me.DetailGrid.AllowUserToAddRows = False
         Me.DetailGrid.AllowUserToResizeRows = False
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control

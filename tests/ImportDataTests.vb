@@ -12,17 +12,21 @@ Public Class ImportDataTests
     Public Sub ClipboardRowsLandInTheMainGridWithWeightsAfterTheUnknownCodeGetsItsMethodAndExportIsRefused()
         Dim main = Start()
         Clipboard.SetText("A1" & vbTab & "H-200x100" & vbTab & "6000" & vbTab & "2" & vbTab & "SS400" & vbTab & "20.9" & vbTab & "○" & vbCrLf &
-                          "A2" & vbTab & "ZZ 50x50" & vbTab & "3000" & vbTab & "1" & vbTab & "SS400" & vbTab & "3.5" & vbTab & "●" & vbCrLf)
+                          "A2" & vbTab & "ZZ 50x50" & vbTab & "3000" & vbTab & "1" & vbTab & "SS400" & vbTab & "3.5" & vbTab & "●" & vbCrLf &
+                          "A3" & vbTab & "KP 12x100x100" & vbTab & "" & vbTab & "16" & vbTab & "SS400" & vbTab & "0.94" & vbTab & "○" & vbCrLf)
         main.ToolStripButton11.PerformClick()
         TestData.Pump()
         Dim f = Forms.ClipboardImportForm
 
         f.LoadDataButton.PerformClick()
-        Assert.Equal(1, f.UnknownCodeList.Items.Count)
+        Assert.Equal(2, f.UnknownCodeList.Items.Count)
         Assert.Contains("ZZ", CStr(f.UnknownCodeList.Items(0)))
         Assert.False(f.LoadDataButton.Enabled)
         f.UnknownCodeList.SelectedIndex = 0
         f.UnknownUnitLengthRadio.Checked = True
+        f.ChangeMethodLowerButton.PerformClick()
+        f.UnknownCodeList.SelectedIndex = 1
+        f.UnknownWeightPerPieceRadio.Checked = True
         f.ChangeMethodLowerButton.PerformClick()
         f.FinishCodeCheckButton.PerformClick()
         Assert.Contains(File.ReadAllLines(AppState.MemoFolder & "\F18_ｸﾘｯﾌﾟ_計算方法.DAT"), Function(l) l.StartsWith("ZZ ") AndAlso l.Contains("(Kg/m)x長さ"))
@@ -36,10 +40,12 @@ Public Class ImportDataTests
         names.ConfirmButton.PerformClick()
         TestData.Pump()
 
-        ' H 200x100: 20.9 kg/m x 6 m = 125.4 -> 125 kg, x2 = 250; ZZ: 3.5 x 3 = 10.5 kg, row 11 kg
-        Assert.Equal("2", main.Label10.Text)
+        ' H 200x100: 20.9 kg/m x 6 m = 125.4 -> 125 kg, x2 = 250; ZZ: 3.5 x 3 = 10.5 kg, row 11 kg;
+        ' KP: its own 0.94 kg a piece, x16 = 15.04 -> 15 kg
+        Assert.Equal("3", main.Label10.Text)
         Assert.Equal({"A1", "H 200x100", "6000", "2", "125", "250", "SS400"}, GridRow(main, 0))
         Assert.Equal({"A2", "ZZ 50x50", "3000", "1", "10.5", "11", "SS400"}, GridRow(main, 1))
+        Assert.Equal({"A3", "KP 12x100x100", "", "16", "0.94", "15", "SS400"}, GridRow(main, 2))
         Assert.True(f.Visible)
 
         TestData.Answer(DialogResult.OK)

@@ -232,7 +232,7 @@ Public Class MastersTests
         Assert.True(conv.Visible)
         Assert.False(main.Visible)
         Assert.Equal(If(layout = "一般用ﾌｧｲﾙ", conv.OldFormatCheck, conv.CompatibleCheck).Checked, True)
-        Assert.Equal(3, conv.DetailGrid.RowCount)
+        Assert.Equal("ｱﾝｶｰ M16x400", conv.DetailGrid(2, 2).Value)
         ' Only the code that neither the master nor the user's list knows waits for a method.
         Assert.Equal(1, conv.UnknownCodeList.Items.Count)
         Assert.False(conv.ContinueImportButton.Enabled)
