@@ -245,6 +245,15 @@ Public Class OrderSheetTests
         Next
         Assert.Contains("印刷様式：基本様式", pages(0))
         Assert.Contains("印刷様式：KM様式", pages(1))
+
+        ' Printed texts stand where the code places them: every word inside the page, the 重量
+        ' figure left of the 単価 column.
+        Dim boxes = NewPdfs(before, 2, "-bbox")(0)
+        Dim pageWidth = Val(Text.RegularExpressions.Regex.Match(boxes, "<page width=""([\d.]+)""").Groups(1).Value)
+        Dim words = Text.RegularExpressions.Regex.Matches(boxes, "xMin=""([\d.]+)"" yMin=""([\d.]+)"" xMax=""([\d.]+)""[^>]*>([^<]*)<").Cast(Of Text.RegularExpressions.Match)().
+            Select(Function(m) (Left:=Val(m.Groups(1).Value), Top:=Val(m.Groups(2).Value), Right:=Val(m.Groups(3).Value), Word:=m.Groups(4).Value)).ToArray()
+        Assert.All(words, Sub(w) Assert.True(w.Right < pageWidth, w.Word & " ends at " & w.Right))
+        Assert.True(words.First(Function(w) w.Word = "564").Right < words.Where(Function(w) w.Word = "単価").OrderBy(Function(w) w.Top).First().Left)
     End Sub
 
     ''' <summary>A sheet holds 28 rows (基本様式) or 25 (KM様式): checked members plus item rows.</summary>
@@ -327,7 +336,7 @@ Public Class OrderSheetTests
     End Function
 
     ''' <summary>The text of the PDFs printed since there were <paramref name="before"/>, oldest first.</summary>
-    Private Shared Function NewPdfs(before As Integer, count As Integer) As String()
+    Private Shared Function NewPdfs(before As Integer, count As Integer, Optional options As String = "-raw") As String()
         For waited As Integer = 1 To 300
             If PdfFiles().Length >= before + count Then Exit For
             Threading.Thread.Sleep(100)
@@ -337,7 +346,7 @@ Public Class OrderSheetTests
         Dim files = PdfFiles().OrderBy(Function(f) File.GetLastWriteTimeUtc(f)).Skip(before).ToArray()
         Assert.Equal(count, files.Length)
         Return files.Select(Function(f)
-                                Dim p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-raw """ & f & """ -") With {
+                                Dim p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", options & " """ & f & """ -") With {
                                     .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
                                 Dim text = p.StandardOutput.ReadToEnd()
                                 p.WaitForExit()
