@@ -570,7 +570,7 @@ Partial Public Class DateStampForm
         Dim updated As String, indexNote As String, fullPath As String, spare As String
         Dim folder As String = AppState.ReportFolder
         Dim baseName As String, indexTitle As String
-        Dim prefix As String = AppState.ReportFolder & Path.DirectorySeparatorChar
+        Dim prefix As String = Path.GetFullPath(AppState.ReportFolder) & Path.DirectorySeparatorChar
         Dim spareCount As Short
         Dim indexPath As String, fileName As String
         Dim foundPath As String = ""

@@ -302,7 +302,7 @@ Partial Public Class MainForm
         '---------------
         '
         kiroku$ = AppState.Option07 & ".*"
-        dd$ = AppState.BackupFolder & "\"
+        dd$ = Path.GetFullPath(AppState.BackupFolder) & Path.DirectorySeparatorChar
         ww$ = ""
         nl = 0
         ReDim data(2)
