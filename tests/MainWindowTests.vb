@@ -384,4 +384,18 @@ Public Class MainWindowTests
         Assert.Contains("物件名            =改名物件", index)
         Assert.Contains("区分名称 2010_1201=2階", index)
     End Sub
+
+    ''' <summary>取合消去 on the opened A01 (the data folder's path holds a '.'): its plan files go, its .MEI and .IND stay.</summary>
+    <Fact>
+    Public Sub PlanFilesAreDeletedAndTheMemberFileKept()
+        Dim main = Start()
+        Dim folder = AppState.BackupFolder
+        Answer(FileName(main.OpenFileDialog1, Path.Combine(folder, "A01.MEI")))
+        main.ToolStripButton2.PerformClick()
+        For Each ext In {"I01", "J01", "M01"}
+            File.WriteAllText(Path.Combine(folder, "A01." & ext), "")
+        Next
+        main.ApplyButton.PerformClick()
+        Assert.Equal({"A01.IND", "A01.MEI"}, Directory.GetFiles(folder, "A01.*").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+    End Sub
 End Class

@@ -2,7 +2,8 @@
 
 ''' <summary>
 ''' Starts each test on a fresh copy of the shipped data folder, as the program is started
-''' from its data folder. The copy's program-folder line (6) and report-folder line (7) point into the copy, as an install does.
+''' from its data folder. The copy's path holds a '.', as a temporary folder's may. Its program-folder line (6) points
+''' into the copy, as an install does, and its report-folder line (7) holds what the program writes back at its exit.
 ''' Modal message boxes and dialogs are answered by <see cref="Answer"/>.
 ''' </summary>
 Module TestData
@@ -23,13 +24,13 @@ Module TestData
     Public Function StartInDataCopy() As String
         CloseAllForms()
         Dim source As String = Path.Combine(RepoRoot(), "data")
-        Dim target As String = Path.Combine(Path.GetTempPath(), "app-printing-" & Guid.NewGuid().ToString("N"))
+        Dim target As String = Path.Combine(Path.GetTempPath(), "app-printing." & Guid.NewGuid().ToString("N"))
         My.Computer.FileSystem.CopyDirectory(source, target)
         Dim driveFile As String = Path.Combine(target, "諸設定", "F01_ﾄﾞﾗｲﾌﾞ.DAT")
         Dim lines() As String = File.ReadAllLines(driveFile)
         For i As Integer = 0 To lines.Length - 1
             If lines(i).StartsWith("""(6),") Then lines(i) = """(6),ﾌﾟﾛｸﾞﾗﾑﾌｫﾙﾀﾞ=" & target & """"
-            If lines(i).StartsWith("""(7),") Then lines(i) = """(7),ﾚﾎﾟｰﾄﾌｫﾙﾀﾞ=" & Path.Combine(target, "ﾃﾞｰﾀ") & """"
+            If lines(i).StartsWith("""(7),") Then lines(i) = """(7),ﾚﾎﾟｰﾄﾌｫﾙﾀﾞ=" & target & "\ﾃﾞｰﾀ"""
         Next
         File.WriteAllLines(driveFile, lines)
         Directory.SetCurrentDirectory(target)
