@@ -228,8 +228,8 @@ Public Class ClipboardImportForm
             End If
 
             位置 = バッファ文字.IndexOf("=")
-            ' A line without "=" makes IndexOf return -1, and Substring then throws.
-            KeyName = バッファ文字.Substring(0, 位置) '　左側（KeyName)
+            ' A line without "=" gives an empty KeyName and the whole line as KeyValue.
+            KeyName = バッファ文字.Substring(0, Math.Max(位置, 0)) '　左側（KeyName)
             KeyValue = バッファ文字.Substring(位置 + 1) '  右側（KeyValue)
 
             行数 = 行数 + 1
@@ -963,6 +963,7 @@ G120_読み直し:
         End Select
 
         読込み部材数 = 0
+        Dim 旧明細 As Object = CuttingData.DetailRows
         Call 取込みデータの展開(dataNo, 読込み部材数)
 
         不明略号数 = 0
@@ -972,6 +973,7 @@ G120_読み直し:
         ' user must set methods, press the finish button and then load again.
         If 不明略号数 = 0 Then
         ElseIf 不明略号数 >= 1 Then
+            CuttingData.DetailRows = 旧明細
             Call 不明略号_表示()
             Call 不明略号_画面配置()
             Cursor.Current = Cursors.Default
@@ -987,6 +989,7 @@ G120_読み直し:
             Case Is = "ﾃﾞｰﾀ適切"
             Case Is = "ﾃﾞｰﾀ不適切"
                 Cursor.Current = Cursors.Default
+                CuttingData.DetailRows = 旧明細
                 Exit Sub
         End Select
 
@@ -1003,6 +1006,7 @@ G120_読み直し:
         MainContext.CatalogStore.MainForm.PromptFileName(ファイル名入力)
 
         If ファイル名入力 = "ﾌｧｲﾙ名入力はｷｬﾝｾﾙ" Then
+            CuttingData.DetailRows = 旧明細
             ResultList.Items.Clear()
             Me.Show()
             Exit Sub
@@ -1057,13 +1061,16 @@ G120_読み直し:
     ''' Every tab and every line feed counts as a field separator, so a row of n fields that ends in
     ''' a line feed adds n. The average per line must equal the number of selected columns. Example:
     ''' three rows of four fields with CRLF endings give 9 tabs + 3 LF = 12, and 12 / 3 = 4. The
-    ''' text needs at least one line feed, because the line count is the divisor.
+    ''' text needs at least one line feed, because the line count is the divisor; text without one
+    ''' is rejected. Each line must also hold exactly that many fields.
     ''' </summary>
     Private Sub データ数の正誤_ｸﾘｯﾌﾟ項目指定(ByVal col As Object, ByRef dataNo As Object, ByRef F3ﾃﾞｰﾀの正誤 As Object)
         Dim 区切り数 As Integer
         Dim 位置 As ULong
         Dim メッセージ As String
         Dim 行当り数 As Integer
+        Dim 行内区切り数 As Integer = 0
+        Dim 行数不揃い As Boolean = False
 
         Dim clipboardText As String = Clipboard.GetText()
         Dim 文字数 As ULong = CULng(clipboardText.Length)
@@ -1083,6 +1090,7 @@ G120_読み直し:
             Select Case 読込み文字
                 Case Is = vbTab
                     区切り数 = 区切り数 + 1
+                    行内区切り数 = 行内区切り数 + 1
                     If 区切り数 >= 1 Then
                         項目文字 = ""
                     End If
@@ -1090,6 +1098,10 @@ G120_読み直し:
                 Case Is = vbLf
                     区切り数 = 区切り数 + 1
                     dataNo = dataNo + 1
+                    If 行内区切り数 + 1 <> col Then
+                        行数不揃い = True
+                    End If
+                    行内区切り数 = 0
                     If dataNo >= 1 Then
                         項目文字 = ""
                     End If
@@ -1100,12 +1112,16 @@ G120_読み直し:
             End Select
         Next
 
-        行当り数 = CInt(区切り数 / dataNo)
+        If dataNo = 0 Then
+            行当り数 = 0
+        Else
+            行当り数 = CInt(区切り数 / dataNo)
+        End If
 
-        ' CInt rounds the average, so rows of different lengths can still pass when they average
-        ' out. Rows of 3 and 5 fields give 2 + 4 tabs + 2 LF = 8, and 8 / 2 = 4, which matches
-        ' four selected columns.
-        If 行当り数 = col Then
+        ' CInt rounds the average, so each line's own field count is checked as well. Rows of 3
+        ' and 5 fields give 2 + 4 tabs + 2 LF = 8, and 8 / 2 = 4, which matches four selected
+        ' columns on average but is still rejected.
+        If 行当り数 = col AndAlso Not 行数不揃い Then
         Else
             F3ﾃﾞｰﾀの正誤 = "ﾃﾞｰﾀ不適切"
             メッセージ = ""
@@ -1163,8 +1179,7 @@ G120_読み直し:
         本数 = 0
         材質 = ""
         ' These values are reset only here, before the first row. A kind that no selected column
-        ' supplies keeps this initial value on every row. A row shorter than the selected columns
-        ' keeps the previous row's values for the missing fields.
+        ' supplies keeps this initial value on every row.
         kg_m = 0
         単組 = ""
         表示文字 = ""
@@ -1176,11 +1191,11 @@ G120_読み直し:
         ' When the text ends with a line feed, Split on LF leaves a final empty element, and the
         ' loop stops at 全行数 - 1, so that element is skipped. Example:
         ' "a<TAB>b<CR><LF>c<TAB>d<CR><LF>" splits into three elements, and rows 1 and 2 are read.
-        ' A last line without a trailing line feed is not read. The CR stays at the end of each
-        ' line's last field.
+        ' A last line without a trailing line feed is not read. The CR at the end of each line is
+        ' removed before the line is split.
         Do
             行番 = 行番 + 1
-            行文字 = 行配列(行番 - 1)
+            行文字 = 行配列(行番 - 1).TrimEnd(ControlChars.Cr)
             項目配列 = Split(行文字, vbTab)
             項目数 = 項目配列.Length
 
@@ -1190,8 +1205,7 @@ G120_読み直し:
 
                 ' Steps past "無視" settings, so each clipboard field goes to the next "選択" setting
                 ' in list order. With settings マーク(選択), サイズ(無視), 長さ(選択), field 0 goes to マーク and
-                ' field 1 to 長さ. A row with more fields than selected settings runs past the last
-                ' setting.
+                ' field 1 to 長さ.
                 Do
                     ｶﾗﾑ番 = ｶﾗﾑ番 + 1
                     選択無視 = CuttingData.ColumnSettings(ｶﾗﾑ番).Selection
@@ -1230,14 +1244,26 @@ G120_読み直し:
                                 Catch ex As Exception
                                     長さ = 0
                                 End Try
-                            ' Quantity and kg/m have no fallback, so non-numeric text there raises
-                            ' an exception out of the load.
+                            ' Unreadable quantity or kg/m becomes 0 and is reported as a read error
+                            ' with its line.
                             Case Is = "4"
-                                本数 = CInt(項目)
+                                Try
+                                    本数 = CInt(項目)
+                                Catch ex As Exception
+                                    本数 = 0
+                                    _clipboardStatus = "ｴﾗｰ発生ＮＧ"
+                                    _errorLine = CInt(行番)
+                                End Try
                             Case Is = "5"
                                 材質 = Trim(項目)
                             Case Is = "6"
-                                kg_m = CSng(項目)
+                                Try
+                                    kg_m = CSng(項目)
+                                Catch ex As Exception
+                                    kg_m = 0
+                                    _clipboardStatus = "ｴﾗｰ発生ＮＧ"
+                                    _errorLine = CInt(行番)
+                                End Try
                             ' Only the first character counts. "○" maps to TN, "●" to KM, and
                             ' anything else to No. An empty field makes Asc throw, and the catch
                             ' turns it into No.
@@ -1278,11 +1304,23 @@ G120_読み直し:
                                     長さ = 0
                                 End Try
                             Case Is = "4"
-                                本数 = CInt(項目)
+                                Try
+                                    本数 = CInt(項目)
+                                Catch ex As Exception
+                                    本数 = 0
+                                    _clipboardStatus = "ｴﾗｰ発生ＮＧ"
+                                    _errorLine = CInt(行番)
+                                End Try
                             Case Is = "5"
                                 材質 = Trim(項目)
                             Case Is = "6"
-                                kg_m = CSng(項目)
+                                Try
+                                    kg_m = CSng(項目)
+                                Catch ex As Exception
+                                    kg_m = 0
+                                    _clipboardStatus = "ｴﾗｰ発生ＮＧ"
+                                    _errorLine = CInt(行番)
+                                End Try
                         End Select
                         単組 = "No"
                 End Select
@@ -1611,7 +1649,7 @@ G120_読み直し:
 
     ''' <summary>
     ''' Each line is a 3-character number, three spaces, the code padded to 6 Shift-JIS bytes, then
-    ''' the method name. A code over 6 bytes makes the padding negative, and New String throws.
+    ''' the method name. A code over 6 bytes gets no padding.
     ''' </summary>
     Private Sub 不明略号_表示()
         UnknownCodeList.Items.Clear()
@@ -1639,7 +1677,7 @@ G120_読み直し:
             ItemString(1) = itm.ToString().PadLeft(3, " "c)
             ItemString(2) = "   "
             ItemString(3) = 計算方法名称
-            ItemString(4) = New String(" "c, 6 - 半角数)
+            ItemString(4) = New String(" "c, Math.Max(0, 6 - 半角数))
             ItemString(5) = 計算変換文字
 
             計算変表題 = String.Concat(ItemString)
@@ -1681,7 +1719,7 @@ G120_読み直し:
             itmString(1) = itm.ToString().PadLeft(3, " "c)
             itmString(2) = "   "
             itmString(3) = 計算方法名称
-            itmString(4) = New String(" "c, 6 - 半角数)
+            itmString(4) = New String(" "c, Math.Max(0, 6 - 半角数))
             itmString(5) = 計算変換文字
 
             登録済み文字 = String.Concat(itmString)
@@ -1693,8 +1731,8 @@ G120_読み直し:
 
     ''' <summary>
     ''' Each line is "Code,MethodName,MethodTitle", trimmed because 計算方法_書き込み pads the fields. Every
-    ''' line needs three fields, and there are no comment lines. Up to 100 entries are read, then
-    ''' the array is cut to the 1-based count.
+    ''' line needs three fields, and there are no comment lines. The array starts with 100 slots and
+    ''' grows as needed, then is cut to the 1-based count.
     ''' </summary>
     Public Sub 計算方法_読込み()
         Dim 計算方法名称 As String
@@ -1717,6 +1755,9 @@ G120_読み直し:
 
         Do While EOF(FileNumber) <> True
             部材数_私の部材 = 部材数_私の部材 + 1
+            If 部材数_私の部材 > UBound(CuttingData.MyEntries) Then
+                ReDim Preserve CuttingData.MyEntries(部材数_私の部材 * 2)
+            End If
             読み取り文字 = LineInput(FileNumber)
 
             ReDim 項目(2)
@@ -1740,8 +1781,8 @@ G120_読み直し:
 
     ''' <summary>
     ''' Pads the fields to 8, 40 and 14 Shift-JIS bytes. "(Kg/m)x長さ" is 11 bytes and gets 3 spaces;
-    ''' "単位重量(Kg/m)に、長さを掛ける" is 30 bytes and gets 10. A longer value makes New String throw after
-    ''' the Output open has already emptied the file.
+    ''' "単位重量(Kg/m)に、長さを掛ける" is 30 bytes and gets 10. A code over 8 bytes gets no padding; a
+    ''' longer method value makes New String throw after the Output open has already emptied the file.
     ''' </summary>
     Private Sub 計算方法_書き込み()
         Dim 名称欄 As String
@@ -1773,7 +1814,7 @@ G120_読み直し:
 
             文字数 = 計算方法名称
             半角数 = Encoding.GetEncoding("shift_jis").GetByteCount(文字数)
-            名称欄 = 計算方法名称 & New String(" "c, 8 - 半角数)
+            名称欄 = 計算方法名称 & New String(" "c, Math.Max(0, 8 - 半角数))
 
             文字数 = 計算変換文字
             半角数 = Encoding.GetEncoding("shift_jis").GetByteCount(文字数)
@@ -1903,12 +1944,11 @@ G120_読み直し:
 
         登録可否 = "不一致"
         Dim itm As Integer
-        ' The comparison is exact and case-sensitive against trimmed codes; the new code itself is
-        ' not trimmed.
+        ' The comparison is exact and case-sensitive against trimmed codes.
         For itm = 1 To 部材数_私の部材
             d計算方法 = Trim(CuttingData.MyEntries(itm).Code)
 
-            If d計算方法 = str Then
+            If d計算方法 = Trim(str) Then
                 登録可否 = "一致"
                 Exit For
 
@@ -2194,7 +2234,7 @@ G120_読み直し:
             ItemString(1) = itm.ToString().PadLeft(3, " "c)
             ItemString(2) = "   "
             ItemString(3) = 計算方法名称
-            ItemString(4) = New String(" "c, 6 - 半角数)
+            ItemString(4) = New String(" "c, Math.Max(0, 6 - 半角数))
             ItemString(5) = 計算変換文字
 
             計算変表題 = String.Concat(ItemString)

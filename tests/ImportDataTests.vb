@@ -18,6 +18,17 @@ Public Class ImportDataTests
         TestData.Pump()
         Dim f = Forms.ClipboardImportForm
 
+        ' one row without a line feed, and rows of 7, 7 and 6 fields (7 on average), are refused
+        Dim sheet As String = Clipboard.GetText()
+        Dim zz As String = "A2" & vbTab & "ZZ 50x50" & vbTab & "3000" & vbTab & "1" & vbTab & "SS400" & vbTab & "3.5"
+        For Each pasted As String In {zz & vbTab & "●", zz & vbTab & "●" & vbCrLf & zz & vbTab & "●" & vbCrLf & zz & vbCrLf}
+            Clipboard.SetText(pasted)
+            TestData.Answer(DialogResult.OK)
+            f.LoadDataButton.PerformClick()
+        Next
+        Assert.Equal(2, TestData.Messages.Where(Function(m) m.StartsWith("ﾃﾞｰﾀの数量に矛盾がある")).Count())
+        Clipboard.SetText(sheet)
+
         f.LoadDataButton.PerformClick()
         Assert.Equal(2, f.UnknownCodeList.Items.Count)
         Assert.Contains("ZZ", CStr(f.UnknownCodeList.Items(0)))
@@ -54,6 +65,20 @@ Public Class ImportDataTests
         f.ExitButton.PerformClick()
         TestData.Pump()
         Assert.True(main.Visible)
+
+        ' 材質 moved to the last column: a CRLF row's material keeps no CR
+        main.ToolStripButton11.PerformClick()
+        TestData.Pump()
+        f = Forms.ClipboardImportForm
+        f.ColumnCheckList.SelectedIndex = 4
+        f.MoveDownButton.PerformClick()
+        f.MoveDownButton.PerformClick()
+        Clipboard.SetText("B1" & vbTab & "H-200x100" & vbTab & "6000" & vbTab & "2" & vbTab & "20.9" & vbTab & "○" & vbTab & "SS400" & vbCrLf)
+        AnswerFileDialog(main.SaveFileDialog1, Path.Combine(Path.GetFullPath(AppState.ReportFolder), "取込C.MEI"))
+        TestData.Answer(DialogResult.Yes)
+        f.LoadDataButton.PerformClick()
+        TestData.Pump()
+        Assert.Equal("SS400", CuttingData.DetailRows(1).Material)
     End Sub
 
     ' ---- job 2: data folder ----
