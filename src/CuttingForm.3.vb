@@ -39,7 +39,7 @@ Partial Public Class CuttingForm
             If eofLine = ";" Then
             Else
                 equalPos = wEOF.IndexOf("=")
-                keyName = wEOF.Substring(0, equalPos)
+                keyName = wEOF.Substring(0, Math.Max(equalPos, 0))
                 dataValue = wEOF.Substring(equalPos + 1)
                 ' Values are taken by position among the non-comment lines, not by the key before
                 ' "="; the eight lines must stay in the order SaveState writes slots 1 to 8.
@@ -145,6 +145,9 @@ Partial Public Class CuttingForm
         ' ExitForm only when no exit is already under way.
         If _searchText = "終了No" Then
             ExitForm()
+            If _searchText = "終了No" Then
+                e.Cancel = True
+            End If
         End If
     End Sub
     Private Sub HandleFormLoad(sender As Object, e As System.EventArgs) Handles MyBase.Load
@@ -304,6 +307,7 @@ Partial Public Class CuttingForm
         ConfirmAbortEdit(From10_取合)
         Select Case From10_取合
             Case "終了しない"
+                _searchText = "終了No"
                 Return
             Case "終了する"
         End Select

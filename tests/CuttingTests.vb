@@ -210,8 +210,9 @@ Public Class CuttingTests
 
     ''' <summary>
     ''' 取合の編集 on plan 0002 copies it to 0003 (marked X, starred) with every product at 0; the
-    ''' {2000+1500}x2 line returned gives 2 of each back; leaving is refused while the copy is
-    ''' edited unless confirmed; 現在の編集の中止 deletes the copy and stars plan 0002 again.
+    ''' {2000+1500}x2 line returned gives 2 of each back; leaving (終了 or the close box) is refused
+    ''' while the copy is edited unless confirmed; 現在の編集の中止 deletes the copy and stars plan 0002
+    ''' again.
     ''' </summary>
     <Fact>
     Public Sub SavedPlanIsReEditedAPatternReturnedAndTheEditAborted()
@@ -233,6 +234,11 @@ Public Class CuttingTests
         TestData.Answer(DialogResult.No)
         f.AddButton.PerformClick()
         Assert.True(f.Visible)
+        TestData.Answer(DialogResult.No)
+        f.Close()
+        TestData.Pump()
+        Assert.True(f.Visible)
+        Assert.Equal({"取合の編集中止？", "取合の編集中止？"}, TestData.Messages.Skip(2).Select(Function(m) m.Split(":"c)(0)))
         f.BrowseButton.PerformClick()
         Assert.Equal(2, f.HistoryGrid.RowCount)
         Assert.Equal("☆", Cells(f.HistoryGrid, 1).Split("|"c)(6))
