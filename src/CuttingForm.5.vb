@@ -146,10 +146,11 @@ Partial Public Class CuttingForm
             TestButton.Enabled = True
             _currentLength = CuttingData.Products(_currentIndex).Length
             HostBox.Text = _currentLength
-            ' This is the largest count that fits the remaining length, capped by the
-            ' product's remaining stock. For example, 6000 left and a 1450 length give
-            ' Int(4.13) = 4, and with only 3 in stock the result is 3.
-            _flags = Int(_remainingLength / _currentLength)
+            ' This is the largest count that fits the remaining length, each piece taking its
+            ' length plus AppState.Padding17, capped by the product's remaining stock. For
+            ' example, 6000 left and a 1450 length with no padding give Int(4.13) = 4, and
+            ' with only 3 in stock the result is 3.
+            _flags = Int(_remainingLength / (_currentLength + AppState.Padding17))
 
             If _flags > remaining Then
                 _flags = remaining
@@ -197,9 +198,9 @@ Partial Public Class CuttingForm
             _pieces(_pieceCount).Position = _pieceCount
             _pieces(_pieceCount).Length = _currentLength
 
-            ' Each piece here takes off only its length. The loop repeats once per requested
-            ' piece.
-            _remainingLength = _remainingLength - _currentLength
+            ' Each piece here takes off its length plus the padding, as a single cut does. The
+            ' loop repeats once per requested piece.
+            _remainingLength = _remainingLength - (_currentLength + AppState.Padding17)
             UpdateRatioLabels()
         Next
 
@@ -532,7 +533,8 @@ Partial Public Class CuttingForm
         If CuttingData.LastLineIndex >= 1 Then
             AppState.CurrentProjectName = AppState.CurrentProjectName
 
-            rowIndex = ItemsGrid.CurrentCell.RowIndex
+            If e.RowIndex < 0 Then Exit Sub
+            rowIndex = e.RowIndex
 
             rowNumber = rowIndex + 1
 
