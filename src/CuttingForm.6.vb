@@ -247,10 +247,8 @@ Partial Public Class CuttingForm
             Next
             My.Forms.MainForm.SortRowIndices()
             resultText = ""
-            ' columnIndex and rowIndex hold the last cell visited and stay 0 when no cell is
-            ' selected. In that case, or when only the top-left cell is last, the collected rows
-            ' are discarded.
-            If columnIndex = 0 And rowIndex = 0 Then
+            ' With no selected cells the collected rows are discarded.
+            If cellCount = 0 Then
                 AppState.ChangeCount = 0
                 ReDim AppState.PageBreakPositions(AppState.ChangeCount)
                 resultText = resultText
@@ -488,8 +486,8 @@ Partial Public Class CuttingForm
         Call RefreshPieceList()
         Call RefreshDetailRows()
         PrimaryGrid.ClearSelection()
-        ' Only the cut length is subtracted here. A return adds Padding17 as well.
-        _remainingLength = _remainingLength - _currentCutLength
+        ' The cut length and Padding17 are subtracted here. A return adds both back.
+        _remainingLength = _remainingLength - _currentCutLength - AppState.Padding17
         Call UpdateRatioLabels()
         UserBox.Text = ChoicesList.Items.Count '取合数
         HostBox.Text = 0
@@ -577,8 +575,8 @@ Partial Public Class CuttingForm
             ReDim Preserve _pieces(_pieceCount)
         End If
         Call RefreshPieceList()
-        ' A returned piece adds back its length plus AppState.Padding17. ApplyCut subtracts only
-        ' the length.
+        ' A returned piece adds back its length plus AppState.Padding17. ApplyCut subtracts the
+        ' same amount.
         _remainingLength = _remainingLength + cutLength + AppState.Padding17
         Call UpdateRatioLabels()
         UserBox.Text = ChoicesList.Items.Count '取合数

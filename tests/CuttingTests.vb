@@ -121,7 +121,7 @@ Public Class CuttingTests
     ''' <summary>
     ''' The notes' example by hand: bar 6000, working length 6000. 2000 taken: 3995 left, 33.3 %;
     ''' candidates 2000 (66.7 %), 1500 twice (83.3 %), none three times; 2 more passes of 2000 in
-    ''' stock → 取合本数 3; one more 2000 fits. ２分 takes 1500 without the cut: 2495, 58.3 %, 取合本数 2.
+    ''' stock → 取合本数 3; one more 2000 fits. ２分 takes 1500 with its cut: 2490, 58.3 %, 取合本数 2.
     ''' Confirmed x 2: {2000+1500}x2, remaining 2000 x 1; after the confirm the yields count the
     ''' products used (70 kg) against the bars (2 x 60 kg): 総合 58.3 %, 換算 70 / (120 − 25) = 73.7 %
     ''' (the last bar's 2500 remnant weighs 25 kg). Then 2000 x 1 and 完了: lines sorted by their
@@ -138,7 +138,7 @@ Public Class CuttingTests
         Click(f.PrimaryGrid, 0)
         Assert.Equal("3995.0|33.3%|2000.0|66.7%|1500.0|83.3%|0.0|---|3|1", Labels(f))
         f.ResetButton.PerformClick()
-        Assert.Equal("2495.0|58.3%|2000.0|91.7%|0.0|---|0.0|---|2|0", Labels(f))
+        Assert.Equal("2490.0|58.3%|2000.0|91.7%|0.0|---|0.0|---|2|0", Labels(f))
         f.SyncButton.PerformClick()
         Assert.Equal({"1|2,000.0|6,000.0|2|58.3%|2,500.0|2||手動|{2000+1500}x2||"}, Rows(f.ItemsGrid))
         Assert.Equal({1, 0}, Remaining())
@@ -164,9 +164,9 @@ Public Class CuttingTests
     End Sub
 
     ''' <summary>
-    ''' The taking rules: 候補ｲﾝ takes the count in its box without the cut (3995 → 1995), 最長 the first
-    ''' product that still fits with its cut (1500: 495 left); a 1500 clicked then is refused (1505 >
-    ''' 495); a held piece put back returns its length and cut (495 + 2005 = 2500) and its count.
+    ''' The taking rules: 候補ｲﾝ takes the count in its box with the cut (3995 → 1990), 最長 the first
+    ''' product that still fits with its cut (1500: 485 left); a 1500 clicked then is refused (1505 >
+    ''' 485); a held piece put back returns its length and cut (485 + 2005 = 2490) and its count.
     ''' </summary>
     <Fact>
     Public Sub PiecesAreTakenAndPutBackByTheirRules()
@@ -174,9 +174,9 @@ Public Class CuttingTests
         NewPattern(f)
         Click(f.PrimaryGrid, 0)
         f.TestButton.PerformClick()
-        Assert.Equal("1995.0", f.ModeNoteLabel.Text)
+        Assert.Equal("1990.0", f.ModeNoteLabel.Text)
         f.ApplyButton.PerformClick()
-        Assert.Equal("495.0", f.ModeNoteLabel.Text)
+        Assert.Equal("485.0", f.ModeNoteLabel.Text)
         Assert.Equal({1, 1}, Remaining())
 
         TestData.Answer(DialogResult.OK)
@@ -185,7 +185,7 @@ Public Class CuttingTests
         Assert.Equal(3, f.ChoicesList.Items.Count)
 
         f.ChoicesList.SelectedIndex = 0
-        Assert.Equal("2500.0", f.ModeNoteLabel.Text)
+        Assert.Equal("2490.0", f.ModeNoteLabel.Text)
         Assert.Equal({"2,000.0", "1,500.0"}, f.ChoicesList.Items.Cast(Of Object).Select(Function(o) Trim(CStr(o))))
         Assert.Equal({2, 1}, Remaining())
     End Sub
