@@ -236,6 +236,7 @@ Retry_:
         'RefreshCandidateGrid()で素材候補一覧表を表示する
 
         AppState.StatusNote = "未選択"
+        _discountRate = 0
 
         'ファイルから素材候補一覧表に素材データーを転送
         Dim fno As Integer '番号
@@ -249,14 +250,16 @@ Retry_:
         FileOpen(fno, fpn, OpenMode.Input)
         AppState.Count06 = 0 '素材番号
         Dim fields(2) As String 'stringの一次元動的配列
-        ' Starts with room for 20 entries at indexes 1..20. The ReDim Preserve after reading trims
-        ' the array to the number of lines read. An empty file leaves Count06 at 0.
+        ' Starts with room for 20 entries at indexes 1..20 and grows while reading. The ReDim
+        ' Preserve after reading trims the array to the number of lines read. An empty file leaves
+        ' Count06 at 0.
         ReDim CuttingData.Candidates(20) '素材数の入れ物を空にし初期化
         While EOF(fno) = False
             bya = LineInput(fno) 'コンマ区切りの行を取得
             ' "9000,12" splits into "9000" and "12". The two fields are parsed with CSng and CInt.
             fields = Split(bya, ",") 'コンマで分ける
             AppState.Count06 = AppState.Count06 + 1
+            If AppState.Count06 > UBound(CuttingData.Candidates) Then ReDim Preserve CuttingData.Candidates(AppState.Count06 * 2)
             CuttingData.Candidates(AppState.Count06).Length = CSng(fields(0).ToString) '素材長さ
             CuttingData.Candidates(AppState.Count06).Quantity = CInt(fields(1).ToString) '素材本数を入れておく
             CuttingData.Candidates(AppState.Count06).CalculatedQuantity = CInt(fields(1).ToString) '重量から逆算した本数を入れておく
@@ -667,7 +670,7 @@ Retry_:
     Private Sub OnEditClick(ByVal sender As Object, _
                     ByVal e As System.EventArgs) Handles CloseButton.Click
         '素材候補が無いか未選択の時は案内を表示する
-        If AppState.Count06 = 0 Or FilterTextBox.Text = "" Then
+        If AppState.Count06 = 0 Or FilterTextBox.Text = "" Or _discountRate < 1 Or _discountRate > AppState.Count06 Then
 
             Dim _mssg As String
             _mssg = "・ 『 m ﾋﾟｯﾁ 』 ﾎﾞﾀﾝを押す。" & vbCrLf & vbCrLf
@@ -714,7 +717,7 @@ Retry_:
     ''' </summary>
     Private Sub OnDeleteClick(ByVal sender As Object, _
                     ByVal e As System.EventArgs) Handles HelpButton.Click
-        If AppState.Count06 = 0 Or FilterTextBox.Text = "" Then
+        If AppState.Count06 = 0 Or FilterTextBox.Text = "" Or _discountRate < 1 Or _discountRate > AppState.Count06 Then
 
             Dim _mssg As String
             _mssg = "・ 『 m ﾋﾟｯﾁ 』 ﾎﾞﾀﾝを押す。" & vbCrLf & vbCrLf
