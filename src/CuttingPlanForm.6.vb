@@ -450,8 +450,8 @@ Partial Public Class CuttingPlanForm
         Dim Total As Single
 
         Amari = "" : Biko = ""
-        ' GroupItems holds at most 30 distinct bar lengths, starting at index 1.
-        ReDim CuttingData.GroupItems(30)
+        ' GroupItems has room for one distinct bar length per planned line, starting at index 1.
+        ReDim CuttingData.GroupItems(CuttingData.LastLineIndex)
         Lena = CuttingData.BaseLength
         ' RunNesting always records at least one line, so Case 1 runs and resets GroupCount.
         For i As Integer = 1 To CuttingData.LastLineIndex
