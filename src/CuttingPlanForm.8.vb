@@ -477,7 +477,7 @@ Partial Public Class CuttingPlanForm
     Public Sub RunArrangement()
         Dim yieldStd As Single
         Dim stepVal As Single
-        Dim cutAllowance As Integer
+        Dim cutAllowance As Single
         Dim savedStd As Single
         Dim savedWeight As Single
         Dim progressCtl As Object = LoadProgressBar

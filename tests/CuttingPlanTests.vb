@@ -301,17 +301,19 @@ Public Class CuttingPlanTests
     ''' <summary>
     ''' おまかせ tries 繰返回数 thresholds, 単mと12/10 ten cut allowances per stock length, ﾍﾞｽﾄおまかせ
     ''' 60 thresholds x 5 allowances; each lists its trials in the results window, best first, and
-    ''' leaves the plan of the best one on the detail window.
+    ''' leaves the plan of the best one on the detail window; おまかせ keeps a cut of 2.5 as it was.
     ''' </summary>
     <Fact>
     Public Sub SearchModesListTheirTrialsBestFirst()
         Dim plan = OpenPlan()
         plan.RemoveButton.PerformClick()
+        Type(plan.NameTextBox, "2.5")
         Dim results = Forms.ResultListForm.ResultList
 
         plan.SyncButton.PerformClick()
         Assert.Equal(2 + 30, results.Items.Count)
         Assert.Equal("No,  総合歩留  歩留基準  切断代", CStr(results.Items(0)))
+        Assert.Equal(2.5!, AppState.Padding17)
 
         plan.ButtonOk.PerformClick()
         Assert.Equal(2 + 60, results.Items.Count)
