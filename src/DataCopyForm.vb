@@ -95,9 +95,9 @@ Public Class DataCopyForm
         ' The source path is read from the text box, not from the dialog, so a typed path is used
         ' as it stands.
         hwiWS23 = Trim(PathTextBox.Text)
-        ' The folder check runs only while hwiWS21 is "未完了". Once it passes, later clicks here and
-        ' on CopyOrderButton copy from whatever path the text box then holds, without checking
-        ' again.
+        ' hwiWS21 is set back to "未完了" on every click, so the folder check runs each time
+        ' against the path the text box then holds.
+        hwiWS21 = "未完了"
         If hwiWS21 = "未完了" Then
             hwiCD26 = "確認OK"
             ' hwiSB06 requires the MSTDR folder and all five 諸設定 files, including the F19 ones.
@@ -248,8 +248,9 @@ Public Class DataCopyForm
 
 
         hwiWS23 = Trim(PathTextBox.Text)
-        ' This shares hwiWS21 and hwiSB06 with CopyPartsButton. A check passed there is not
-        ' repeated here, and this check also demands the MSTDR folder and the two master files.
+        ' This shares hwiWS21 and hwiSB06 with CopyPartsButton. The check is repeated on every
+        ' click, and this check also demands the MSTDR folder and the two master files.
+        hwiWS21 = "未完了"
         If hwiWS21 = "未完了" Then
             hwiCD26 = "確認OK"
             Call hwiSB06_確認()
@@ -432,6 +433,7 @@ sb_Exit:
         hwiWS23 = Trim(PathTextBox.Text)
         ' This uses its own flag hwiWS24 and hwiSB07, which checks only the four F31 files and not
         ' MSTDR. Passing one check does not satisfy the other.
+        hwiWS24 = "未完了"
         If hwiWS24 = "未完了" Then
             hwiCD26 = "確認OK"
             Call hwiSB07_確認()
