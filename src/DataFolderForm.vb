@@ -93,6 +93,7 @@ Public Class DataFolderForm
             '変数_取込テストデータフォルダー
             AppState.ReportFolder = AppState.BackupFolder
             FolderPathLabel.Text = AppState.ReportFolder
+            Call F9_M700_INDEX_DATA_READ()
 
             ' Replacing "未実施" with the current time means later loads skip this branch while
             ' DetailText08 keeps that value.
@@ -131,6 +132,7 @@ Public Class DataFolderForm
 
             'INDEXファイル読込み
             Call F9_M700_INDEX_DATA_READ()
+            AppState.ChangeCount = 0
         Else
             Exit Sub
         End If
@@ -167,7 +169,7 @@ Public Class DataFolderForm
                 l_pos = l_cell_hairetu_jihan.IndexOf("=")
 
                 ' 部分文字列の取得
-                l_1d_code = l_cell_hairetu_jihan.Substring(0, l_pos)
+                l_1d_code = l_cell_hairetu_jihan.Substring(0, Math.Max(l_pos, 0))
                 l_1d_data = l_cell_hairetu_jihan.Substring(l_pos + 1)
 
                 ' Values are assigned by the position of each non-comment line, not by the key
@@ -315,9 +317,9 @@ Public Class DataFolderForm
         End If
 
         ' Skips the folder path and the separator after it. Example: "C:\data" has length 7, so
-        ' "C:\data\a.mei".Substring(8) gives "a.mei". This assumes the folder path has no trailing
-        ' separator.
-        Dim slash_jihi_katayose_lng As Integer = Len(data_folder) + 1
+        ' "C:\data\a.mei".Substring(8) gives "a.mei". A trailing separator on the folder path, as
+        ' on a drive root, is not counted twice.
+        Dim slash_jihi_katayose_lng As Integer = Len(data_folder.TrimEnd("\"c)) + 1
         'fla_mei取込み(data_folderに格納されているmeiファイルを取り込む)
         Dim fla_mei_list(pa_jun) As Object
         ReDim CuttingData.Entries(pa_jun)
@@ -332,14 +334,15 @@ Public Class DataFolderForm
 
             Dim kannma_lng As Integer
             ' The name is split at the first period, so "a.b.mei" gives the extension "b.mei" and
-            ' is not listed. A file name with no period makes Substring throw.
+            ' is not listed. A file name with no period is taken whole with an empty extension.
             kannma_lng = jihi_slash_nozoi.IndexOf(".")
+            If kannma_lng < 0 Then kannma_lng = jihi_slash_nozoi.Length
 
             Dim hanntei_file_MEI As String
 
             ' 文字列をピリオドの位置で分割
             Dim file_name As String = jihi_slash_nozoi.Substring(0, kannma_lng)
-            Dim fla_kaku As String = jihi_slash_nozoi.Substring(kannma_lng + 1)
+            Dim fla_kaku As String = Mid(jihi_slash_nozoi, kannma_lng + 2)
 
             '字比カタヨセテストファイル
             If fla_kaku.ToLower = "mei" Then
@@ -369,9 +372,10 @@ Public Class DataFolderForm
             For dddd = 1 To pa_jun
                 Dim file_ddd As String = CStr(fla_mei_list(dddd))
                 Dim kannma_lng As Integer = file_ddd.IndexOf(".")
+                If kannma_lng < 0 Then kannma_lng = file_ddd.Length
                 ' 文字列をピリオドの位置で分割
                 Dim file_name_ddd As String = file_ddd.Substring(0, kannma_lng)
-                Dim fla_kaku_ddd As String = file_ddd.Substring(kannma_lng + 1)
+                Dim fla_kaku_ddd As String = Mid(file_ddd, kannma_lng + 2)
 
                 If file_name_ddd = mei_file_name Then
                     ' RelatedCount counts every file sharing the entry's base name, the ".mei"
@@ -481,7 +485,7 @@ Public Class DataFolderForm
             l_pos = l_cell_hairetu_jihan.IndexOf("=")
 
             ' 部分文字列の取得
-            l_1d_code = l_cell_hairetu_jihan.Substring(0, l_pos)
+            l_1d_code = l_cell_hairetu_jihan.Substring(0, Math.Max(l_pos, 0))
             l_1d_data = l_cell_hairetu_jihan.Substring(l_pos + 1)
 
             'アイテム所在情報の設定
@@ -750,6 +754,7 @@ Public Class DataFolderForm
             For Each cell In FileGrid.SelectedCells
                 i = cell.ColumnIndex   '列インデックスの取得
                 j = cell.RowIndex      '行インデックスの取得
+                If j >= CuttingData.EntryCount Then Continue For
 
                 lin_count = lin_count + 1
 
@@ -784,10 +789,8 @@ Public Class DataFolderForm
 
             gyo_hanrei = ""
 
-            ' i and j hold the last cell enumerated, or 0 and 0 when nothing is selected. When
-            ' that cell is the first cell of the first row, or nothing is selected, the list is
-            ' emptied, so neither delete nor open acts.
-            If i = 0 And j = 0 Then
+            ' When nothing is selected the list is emptied, so neither delete nor open acts.
+            If lin_count = 0 Then
                 'この時点でⅮG０行目指定
                 AppState.ChangeCount = 0
                 ReDim AppState.PageBreakPositions(AppState.ChangeCount)
@@ -903,7 +906,7 @@ Public Class DataFolderForm
                     'データフォルダー内のファイル数と指定件数を比較しmeiファイルだけ集大成
 
                     '新しいデータ内で、削除予定のデータと同一のデータは削除
-                    Dim slash_jihi_katayose_lng As Integer = Len(data_folder) + 1
+                    Dim slash_jihi_katayose_lng As Integer = Len(data_folder.TrimEnd("\"c)) + 1
                     '比較用ファイル名
                     Dim ind_file_slash_nozoi(file_count) As Object
 
@@ -915,9 +918,10 @@ Public Class DataFolderForm
                     For aaa = 1 To file_count
                         Dim jihi_slash_nozoi As String = data_folder_mei_file(aaa).Substring(slash_jihi_katayose_lng)
                         Dim kannma_lng As Integer = jihi_slash_nozoi.IndexOf(".")
+                        If kannma_lng < 0 Then kannma_lng = jihi_slash_nozoi.Length
                         ' 文字列をピリオドの位置で分割
                         Dim file_name_aaa As String = jihi_slash_nozoi.Substring(0, kannma_lng)
-                        Dim fla_kaku_aaa As String = jihi_slash_nozoi.Substring(kannma_lng + 1)
+                        Dim fla_kaku_aaa As String = Mid(jihi_slash_nozoi, kannma_lng + 2)
                         ind_file_slash_nozoi(aaa) = file_name_aaa
                     Next aaa
 
@@ -952,6 +956,7 @@ Public Class DataFolderForm
                     'データフォルダーの再設定
 
                     Call F9_M700_INDEX_DATA_READ()
+                    AppState.ChangeCount = 0
 
                 Case vbNo
                     del_cmp = del_cmp
@@ -973,6 +978,7 @@ Public Class DataFolderForm
 
         'INDEXファイル読込み
         Call F9_M700_INDEX_DATA_READ()
+        AppState.ChangeCount = 0
 
 
     End Sub

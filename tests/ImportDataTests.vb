@@ -92,6 +92,7 @@ Public Class ImportDataTests
             File.SetLastWriteTime(Path.Combine(folder, "A01" & ext), New Date(2024, 12, 1))
             File.SetLastWriteTime(Path.Combine(folder, "B02" & ext), New Date(2024, 12, 2))
         Next
+        File.WriteAllText(Path.Combine(folder, "README"), "")   ' a file without any "." is passed over
         main.ToolbarButtonFive.PerformClick()
         TestData.Pump()
         Dim f = Forms.DataFolderForm
@@ -99,6 +100,14 @@ Public Class ImportDataTests
         Assert.False(main.Visible)
         Assert.Equal({"A01", "B02"}, ListedFiles(f))
         Assert.Equal({"1", "A01", "2024/12/01", "試験物件", "1階", "2"}, Enumerable.Range(0, 6).Select(Function(c) CStr(f.FileGrid(c, 0).Value)).ToArray())
+
+        ' the blank last row selected: 削除 asks nothing and 開く opens nothing
+        SelectFileRow(f, 2)
+        f.DeleteSelectedButton.PerformClick()
+        f.OpenRowButton.PerformClick()
+        Assert.Empty(TestData.Messages)
+        Assert.True(f.Visible)
+        Assert.Equal({"A01", "B02"}, ListedFiles(f))
 
         f.NewestFirstRadio.Checked = True
         Assert.Equal({"B02", "A01"}, ListedFiles(f))
