@@ -275,6 +275,7 @@ Partial Public Class DateStampForm
         fileNo = FreeFile()
         filePath = AppState.MemoFolder & "\F10_BM条件.DAT"
         FileOpen(fileNo, filePath, OpenMode.Input)
+        Try
         lineCount = 0
 
         Do Until EOF(fileNo)
@@ -288,10 +289,9 @@ Partial Public Class DateStampForm
             If firstChar = ";" Then
                 '   文頭が「;」の場合はコメントと判定
             Else
-                ' Every non-comment line, blank ones included, must contain "=", because the key
-                ' is cut at that position.
+                ' A non-comment line without "=" gives an empty key and the whole line as the value.
                 pos = lineText.IndexOf("=")
-                key = lineText.Substring(0, pos)
+                key = lineText.Substring(0, Math.Max(pos, 0))
                 value = lineText.Substring(pos + 1)
 
                 ' Comment lines do not advance this count, so they can sit anywhere without
@@ -337,7 +337,9 @@ Partial Public Class DateStampForm
 
         Loop
 
-        FileClose(fileNo)
+        Finally
+            FileClose(fileNo)
+        End Try
 
         AppState.Text09 = resultText
 
