@@ -62,8 +62,7 @@ Module DecimalRounder
             End Select
         Next
 
-        ' For values from 1 to below 1000, the integer digits are taken back out of Scale.
-        ' Values of 1000 or more get no adjustment.
+        ' For values of 1 or more, the integer digits are taken back out of Scale.
         Select Case InputValue
             Case Is < 1
 
@@ -76,15 +75,17 @@ Module DecimalRounder
             Case 100 To 999.99999999999999999D
 
                 Scale = Scale / 1000
+            Case Is >= 1000
+                Scale = Scale / CDec(10 ^ Len(Trim(Str(Int(InputValue)))))
         End Select
         ' "9999" stays only when no digits follow the scanned ones.
         fractionText = "9999"
 
-        ' tailLength is the number of characters left after the scan, less one for the decimal
+        ' tailLength is the number of digits left after the scan, not counting the decimal
         ' point.
-        tailLength = textLength - digitCount - 1
+        tailLength = Len(Replace(Mid(valueText, position + 1), ".", ""))
         If tailLength >= 1 Then
-            fractionText = Right(valueText, tailLength)
+            fractionText = Replace(Mid(valueText, position + 1), ".", "")
             App.Devices.MainContext.CatalogStore.MainForm.FractionTextBox.Text = fractionText
         End If
 
@@ -166,7 +167,7 @@ Module DecimalRounder
                             ' A lone 5 is decided by the parity of the last scanned digit,
                             ' which is the first character of tailText.
                             If fractionLength = 1 Then
-                                tailText = Right(valueText, tailLength + 1)
+                                tailText = Mid(valueText, position)
                                 digitText = Val(Mid(tailText, 1, 1))
                                 If digitText Mod 2 = 0 Then
                                     epsilon = 0.00000000005D

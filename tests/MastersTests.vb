@@ -186,6 +186,13 @@ Public Class MastersTests
         Assert.Equal("PL 12", plate.PartNameLabel.Text)
         Assert.Equal("94.2", plate.QuantityLabel.Text)
 
+        ' A whole 1 m² keeps its area in either mode: 1000 x 1000 weighs the unit weight.
+        plate.PlateWidthBox.Text = "1000"
+        Key(plate.PlateWidthBox, ChrW(Keys.Enter))
+        plate.PlateHeightBox.Text = "1000"
+        Key(plate.PlateHeightBox, ChrW(Keys.Enter))
+        Assert.Equal("94.2", plate.ResultLabel.Text)
+
         plate.PlateWidthBox.Text = "150"
         Key(plate.PlateWidthBox, ChrW(Keys.Enter))
         plate.PlateHeightBox.Text = "683"
