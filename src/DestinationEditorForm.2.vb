@@ -604,6 +604,10 @@ Partial Public Class DestinationEditorForm
             End Select
         Next index
 
+        ' The visible rows change, so collected grid row positions no longer apply.
+        AppState.ChangeCount = 0
+        ReDim AppState.PageBreakPositions(AppState.ChangeCount)
+
         'データグリッドビューの行数
         Me._rowLimit = 0
 
@@ -641,6 +645,7 @@ Partial Public Class DestinationEditorForm
             Next resetIndex
 
             Me._rowLimit = Me._itemCount
+            RefreshGrid()
 
         Else
             RefreshGrid()
@@ -712,14 +717,13 @@ Partial Public Class DestinationEditorForm
                 End If
             Next
 
-            ' EditPanel is updated before the check below, so it sees the list before any reset.
+            ' EditPanel is updated before the check below.
             My.Forms.MainForm.SortRowIndices()
 
             status = ""
 
-            ' columnIndex and rowIndex hold the last cell enumerated. With no selected cells both
-            ' stay 0, so the list is cleared in that case too.
-            If columnIndex = 0 And rowIndex = 0 Then
+            ' With no selected cells the list is cleared.
+            If cellCount = 0 Then
                 AppState.ChangeCount = 0
                 ReDim AppState.PageBreakPositions(AppState.ChangeCount)
                 status = status
@@ -857,6 +861,8 @@ Partial Public Class DestinationEditorForm
             Me._items(index).DisplayState = "表示中"
         Next index
         Me._rowLimit = Me._itemCount
+        AppState.ChangeCount = 0
+        ReDim AppState.PageBreakPositions(AppState.ChangeCount)
 
         '////////////////////////////////////////////////////////////////////////////////////
         RefreshGrid()
@@ -898,10 +904,9 @@ Partial Public Class DestinationEditorForm
                 '行頭の文字が「;」ではない場合
 
                 separatorIndex = cleanText.IndexOf("=")
-                ' Every counted line must contain "=". Without one, including a blank line,
-                ' IndexOf returns -1 and Substring(0, -1) throws. The value is everything after
-                ' the first "=", so "TEL=a=b" gives "a=b".
-                keyText = cleanText.Substring(0, separatorIndex)
+                ' A counted line without "=" gives an empty key and the whole line as the value.
+                ' The value is everything after the first "=", so "TEL=a=b" gives "a=b".
+                keyText = cleanText.Substring(0, Math.Max(separatorIndex, 0))
                 valueText = cleanText.Substring(separatorIndex + 1)
 
                 lineNumber = lineNumber + 1
