@@ -306,7 +306,7 @@ Partial Public Class GroupEditorForm
         Dim result As Short
 
         ' 9999 is the "nothing selected" marker set when editing starts.
-        If _selectedIndex = 9999 Then
+        If _selectedIndex = 9999 OrElse ItemListBox.SelectedIndex < 0 Then
             Beep()
             message = message & "  削除すべきﾃﾞｰﾀが分かりません。" & vbCrLf & vbCrLf
             message = message & "右のﾘｽﾄ内の不要なﾃﾞｰﾀをｸﾘｯｸし" & vbCrLf & vbCrLf
@@ -337,6 +337,7 @@ Partial Public Class GroupEditorForm
             _categoryNames(j) = remaining(j)
         Next
         remaining = Nothing
+        Dim deletedIndex As Integer = _selectedIndex
 
         '-------------------------------------------------------
         'ファイル書き　込み
@@ -352,7 +353,7 @@ Partial Public Class GroupEditorForm
             ' SizeValueBox. Minus 2 turns the 1-based deleted position into the 0-based row just
             ' above it: deleting entry 3 selects row 1, the old entry 2. Deleting entry 1 gives
             ' -1, which means no selection.
-            ItemListBox.SelectedIndex = _selectedIndex - 2
+            ItemListBox.SelectedIndex = deletedIndex - 2
         Catch ex As Exception
 
         End Try
@@ -371,7 +372,7 @@ Partial Public Class GroupEditorForm
         Dim previousFolder As String = _externalFolder
 
         If _externalFolder = "保存場所未指定" Then
-            PrintFolderDialog.SelectedPath = 17
+            PrintFolderDialog.RootFolder = Environment.SpecialFolder.MyComputer
         Else
             PrintFolderDialog.SelectedPath = _externalFolder
         End If
