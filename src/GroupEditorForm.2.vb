@@ -272,6 +272,7 @@ Partial Public Class GroupEditorForm
         strfilename = AppState.MemoFolder + "\" + "F16_部材管理_諸条件.DAT"
         ' FileOpen throws if the conditions file is missing, so the form cannot load without it.
         FileOpen(intfilenumber, strfilename, OpenMode.Input)
+        Try
 
         intror = 0
         While Not EOF(intfilenumber)
@@ -292,11 +293,11 @@ Partial Public Class GroupEditorForm
             Dim strValue As String
             Dim intPos As Integer
 
-            ' Every non-comment line must contain '='. Without it IndexOf returns -1 and
-            ' Substring(0, -1) throws. An empty line is not treated as a comment, so it also
-            ' throws here.
+            ' A non-comment line without '=' is a value line, as WriteFormattedFile writes it:
+            ' the item is empty and the whole line is the value. An empty line is not treated as
+            ' a comment, so StripEnclosingQuotes throws on it above.
             intPos = strLine.IndexOf("=")
-            strItem = strLine.Substring(0, intPos)
+            strItem = strLine.Substring(0, Math.Max(intPos, 0))
             strValue = strLine.Substring(intPos + 1)
             ' Values are matched by position, not by the item name before '='. The first data line
             ' fills the first field and the second fills the next, so "x=D:\a" as the first data
@@ -312,7 +313,9 @@ Partial Public Class GroupEditorForm
 
         End While
 
-        FileClose(intfilenumber)
+        Finally
+            FileClose(intfilenumber)
+        End Try
 
         Me.SaveLocationBox.Text = Me._externalFolder
 
@@ -333,6 +336,7 @@ Partial Public Class GroupEditorForm
         intfilenumber = FreeFile()
         strfilename = AppState.MemoFolder + "\" + "F16_部材管理_印刷条件.DAT"
         FileOpen(intfilenumber, strfilename, OpenMode.Input)
+        Try
 
         intror = 0
         While Not EOF(intfilenumber)
@@ -351,7 +355,7 @@ Partial Public Class GroupEditorForm
             Dim intPos As Integer
 
             intPos = strLine.IndexOf("=")
-            strItem = strLine.Substring(0, intPos)
+            strItem = strLine.Substring(0, Math.Max(intPos, 0))
             strValue = strLine.Substring(intPos + 1)
             intror = intror + 1
 
@@ -367,7 +371,9 @@ Partial Public Class GroupEditorForm
 
         End While
 
-        FileClose(intfilenumber)
+        Finally
+            FileClose(intfilenumber)
+        End Try
 
         ' A value matching none of these cases leaves every radio button as it was.
         Select Case Me._keyword
