@@ -9,7 +9,7 @@ Partial Public Class GroupEditorForm
         Dim firstChar As String = ""
         Dim lineText As String
         Dim cleanText As String = ""
-        ' Index 0 is unused, so at most 80 remark lines fit.
+        ' Index 0 is unused; room for 80 remark lines, grown if more are read.
         _categoryNames = New String(80) {}
         fileNo = FreeFile()
         Dim filePath As String = AppState.MemoFolder & "\F16_部材管理_備考.DAT"
@@ -23,6 +23,9 @@ Partial Public Class GroupEditorForm
             If firstChar = ";" Then
             Else
                 count += 1
+                If count > UBound(_categoryNames) Then
+                    ReDim Preserve _categoryNames(count)
+                End If
                 _categoryNames(count) = cleanText
             End If
         End While
@@ -87,6 +90,9 @@ Partial Public Class GroupEditorForm
         Dim fileNo As Short
         Dim countText, scaleMode As String
         Dim recordNo As Integer
+        If ItemsList.SelectedIndex < 0 Then
+            Exit Sub
+        End If
         ' Masters is 1-based (index 0 unused), so list position 0 is record 1.
         selectedNo = CShort(ItemsList.SelectedIndex + 1)
         PageWidth = selectedNo
@@ -133,8 +139,8 @@ Partial Public Class GroupEditorForm
         CuttingData.GroupFilePath = AppState.TemplateFolder & fileName
 
         fileNo = CShort(FreeFile())
-        ' Holds up to 1000 parts while reading, then is trimmed to PartCount after the file is
-        ' closed.
+        ' Holds 1000 parts, or PartCount when the file holds more, while reading, then is trimmed
+        ' to PartCount after the file is closed.
         ReDim CuttingData.Parts(1000)
         fileNo = CShort(FreeFile())
         FileOpen(fileNo, CuttingData.GroupFilePath, OpenMode.Random, , , Len(CuttingData.PartBuffer))
@@ -142,6 +148,9 @@ Partial Public Class GroupEditorForm
         ' leftover trailing bytes are ignored. For example, a 2000-byte file with 100-byte records
         ' holds 20 parts.
         CuttingData.PartCount = CShort((LOF(fileNo) \ Len(CuttingData.PartBuffer)))
+        If CuttingData.PartCount > 1000 Then
+            ReDim CuttingData.Parts(CuttingData.PartCount)
+        End If
         Erase _displayNames
         ReDim _displayNames(CuttingData.PartCount)
         Dim displayName, remark As String
@@ -315,7 +324,7 @@ Partial Public Class GroupEditorForm
             Dim message As String = ""
             Dim unitWeight As Single
 
-            If PrintHeightBox.Text = "" Then
+            If Trim(PrintHeightBox.Text) = "" Then
                 Beep()
                 message = "略号欄を記入して下さい。（半角5文字以内）" & vbCrLf & " " & vbCrLf
                 MsgBox(message, , "略号未記入")
@@ -333,7 +342,6 @@ Partial Public Class GroupEditorForm
 
             Select Case byteCount
 
-                ' A symbol of only spaces trims to 0 bytes and passes with no further check.
                 Case 0
 
                 Case 1, 2, 3, 4, 5
