@@ -7,7 +7,7 @@ Partial Public Class GroupEditorForm
         Dim do要素X As String '-# 処理メッセージ要素
 
         '■ｸﾞﾙｰﾌﾟ名欄記入ｱﾘ
-        If Me.PrintTitleBox.Text = "" Then
+        If Trim(Me.PrintTitleBox.Text) = "" Then
             Beep()
             do要素Y = "ｸﾞﾙｰﾌﾟ名欄を記入して下さい。（半角5文字以内）" & vbCrLf & " " & vbCrLf
             MsgBox(do要素Y, vbOKOnly, "ｸﾞﾙｰﾌﾟ名未記入")
@@ -71,7 +71,7 @@ Partial Public Class GroupEditorForm
         End Select
 
         '■略号欄記入ｱﾘ
-        If Me.PrintHeightBox.Text = "" Then
+        If Trim(Me.PrintHeightBox.Text) = "" Then
             Beep()
             do要素Y = "略号欄を記入して下さい。（半角5文字以内）" & vbCrLf & " " & vbCrLf
             MsgBox(do要素Y, vbOKOnly, "略号未記入")
@@ -139,7 +139,7 @@ Partial Public Class GroupEditorForm
         End If
 
         '■部材ｻｲｽﾞ欄記入ｱﾘ
-        If Me.TitleBox.Text = "" Then
+        If Trim(Me.TitleBox.Text) = "" Then
             Beep()
             do要素Y = "部材ｻｲｽﾞを記入して下さい。（半角26文字以内）" & vbCrLf & " " & vbCrLf
             MsgBox(do要素Y, vbOKOnly, "部材ｻｲｽﾞ未記入")
