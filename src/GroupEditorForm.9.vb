@@ -20,6 +20,11 @@ Partial Public Class GroupEditorForm
         Dim byteCount As Short = System.Text.Encoding.GetEncoding("shift_jis").GetByteCount(nameText)
         Select Case byteCount
             Case 0
+                Beep()
+                message = "新しいｸﾞﾙｰﾌﾟ名を記入して下さい。（半角5文字以内）" + vbCrLf + " " + vbCrLf
+                MsgBox(message, , "ｸﾞﾙｰﾌﾟ名未記入")
+                Me.LeftBox.Text = ""
+                Exit Sub
             Case 1, 2, 3, 4, 5
                 Select Case _groupName
                     Case "BH", "bh", "BT", "bt", "PL", "pl"
@@ -58,6 +63,24 @@ Partial Public Class GroupEditorForm
                 Exit Sub
             Case Else
         End Select
+        Dim oldFilePath As String = AppState.TemplateFolder + oldFileName
+        ' The old file is looked up in TemplateFolder, the same folder the rename works in. When
+        ' it is missing the handler stops before any rename.
+        Dim fileFound As Boolean = Global.App.Devices.MainContext.FileHelper.FileSystem.FileExists(oldFilePath)
+        If fileFound = False Then
+        Else
+            GoTo NextStep
+        End If
+        Beep()
+        message = ""
+        message = message + "旧部材ﾌｧｲﾙ　→　" + oldFileName + "　が" + vbCrLf + vbCrLf + vbCrLf
+        message = message + "発見できません。" + vbCrLf + vbCrLf
+        message = message + "ｸﾞﾙｰﾌﾟ名の変更作業を中止します。" + vbCrLf + vbCrLf
+        Dim styleText As String
+        styleText = CStr(MsgBoxStyle.Critical)
+        answer = CShort(MsgBox(message, styleText, "旧部材ﾌｧｲﾙが無い"))
+        Exit Sub
+NextStep:
         ' The group name and its file code are kept equal, so the data file is renamed to match
         ' the new group name.
         CuttingData.Groups(PageWidth).GroupName = _groupName
@@ -77,24 +100,6 @@ Partial Public Class GroupEditorForm
             FilePut(fileNumber, CuttingData.GroupBuffer, index)
         Next
         FileClose(fileNumber)
-        Dim oldFilePath As String = AppState.TemplateFolder + oldFileName
-        ' The old file is looked up in TemplateFolder, the same folder the rename works in. When
-        ' it is missing the handler stops before any rename.
-        Dim fileFound As Boolean = Global.App.Devices.MainContext.FileHelper.FileSystem.FileExists(oldFilePath)
-        If fileFound = False Then
-        Else
-            GoTo NextStep
-        End If
-        Beep()
-        message = ""
-        message = message + "旧部材ﾌｧｲﾙ　→　" + oldFileName + "　が" + vbCrLf + vbCrLf + vbCrLf
-        message = message + "発見できません。" + vbCrLf + vbCrLf
-        message = message + "ｸﾞﾙｰﾌﾟ名の変更作業を中止します。" + vbCrLf + vbCrLf
-        Dim styleText As String
-        styleText = CStr(MsgBoxStyle.Critical)
-        answer = CShort(MsgBox(message, styleText, "旧部材ﾌｧｲﾙが無い"))
-        Exit Sub
-NextStep:
         Dim newFileName As String
         ' Only the file name is passed as the new name, without the folder or the leading
         ' backslash used in the old path.
@@ -329,6 +334,12 @@ NextStep:
         Dim byteCount As Short = System.Text.Encoding.GetEncoding("shift_jis").GetByteCount(codeText)
         Select Case byteCount
             Case 0
+                Beep()
+                message = "新略号名を記入して下さい。（半角5文字以内）" + vbCrLf + " " + vbCrLf
+                MsgBox(message, , "略号未記入")
+                Me.LeftBox.Text = ""
+                Me.LeftBox.Focus()
+                Exit Sub
             Case 1, 2, 3, 4, 5
                 Select Case _abbreviation
                     Case "BH", "bh", "BT", "bt", "PL", "pl"
@@ -372,16 +383,20 @@ NextStep:
         ' naming the rename uses.
         Dim groupFileName As String = "\" + Trim(CuttingData.Groups(PageWidth).FileCode) + ".DAT"
         Dim groupFilePath As String = AppState.TemplateFolder + groupFileName
-        ' Parts is sized for indices 0 to 1000 and filled from index 1, so it holds at most 1000
-        ' records.
+        ' Parts is sized for indices 0 to 1000 and filled from index 1, and is enlarged below
+        ' when the file holds more than 1000 records.
         ReDim CuttingData.Parts(1000)
         Dim fileNumber As Short
         fileNumber = CShort(FreeFile())
         FileOpen(fileNumber, groupFilePath, OpenMode.Random, , , Len(CuttingData.PartBuffer))
+        Try
         ' The record count is the file length divided by the record length, with the remainder
         ' dropped. For example, 6000 bytes at 120 bytes per record gives 50, and a trailing
         ' partial record is never read or rewritten. The count must fit in a Short.
         CuttingData.PartCount = CShort(LOF(fileNumber) \ Len(CuttingData.PartBuffer))
+        If CuttingData.PartCount > 1000 Then
+            ReDim CuttingData.Parts(CuttingData.PartCount)
+        End If
         Dim noteText As String
         noteText = ""
         ' Blank notes are stored as the marker "Non99". The marker is cleared in memory on read,
@@ -416,7 +431,9 @@ NextStep:
             FilePut(fileNumber, CuttingData.PartBuffer, index)
             AppState.CurrentProjectName = AppState.CurrentProjectName
         Next
-        FileClose(fileNumber)
+        Finally
+            FileClose(fileNumber)
+        End Try
         DispatchCommand()
     End Sub
     Private Sub SaveCalcMethod(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcSheetButton.Click
