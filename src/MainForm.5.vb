@@ -26,6 +26,7 @@ Partial Public Class MainForm
         IO_FILEPASS = AppState.MemoFolder & "\F01_各ﾌｫｰﾑ初期化.DAT"
 
         FileOpen(IO_FNO, IO_FILEPASS, OpenMode.Input)
+        Try
 
         RecNO = 0
 
@@ -50,9 +51,9 @@ Partial Public Class MainForm
 
             '=で分割
             KeyP = DelBuf.IndexOf("=")
-            ' A non-comment line without "=" makes IndexOf return -1, and Substring then throws
-            ' ArgumentOutOfRangeException. A blank line ends the same way.
-            Key_Name = DelBuf.Substring(0, KeyP)
+            ' A non-comment line without "=" is a value line, as WriteFormattedFile writes it. A
+            ' blank line makes StripEnclosingQuotes throw above.
+            Key_Name = DelBuf.Substring(0, Math.Max(KeyP, 0))
 
 
             '=から後ろのデータを取り出す
@@ -110,7 +111,9 @@ Partial Public Class MainForm
             End Select
         Loop
 
-        FileClose(IO_FNO)
+        Finally
+            FileClose(IO_FNO)
+        End Try
 
         Call CompleteInitialization()
 
@@ -239,6 +242,10 @@ Partial Public Class MainForm
             Call RegistrationModule.StripEnclosingQuotes(wkINLINE, DelBuf)
 
             v_RecNo = v_RecNo + 1
+
+            If v_RecNo > UBound(CuttingData.vbF03_材質) Then
+                ReDim Preserve CuttingData.vbF03_材質(v_RecNo)
+            End If
 
             CuttingData.vbF03_材質(v_RecNo) = DelBuf
 
@@ -486,10 +493,8 @@ Partial Public Class MainForm
         Call SortRowIndices()
 
         strbuf = ""
-        ' egol and egor keep the last cell seen in the loop, so with no selected cells they stay 0
-        ' and the list is cleared after sorting. A selection whose last visited cell is the
-        ' top-left one is cleared too.
-        If egol = 0 And egor = 0 Then
+        ' With no selected cells j stays 0 and the list is cleared after sorting.
+        If j = 0 Then
             AppState.ChangeCount = 0
             ReDim AppState.PageBreakPositions(AppState.ChangeCount)
             strbuf = strbuf

@@ -279,6 +279,14 @@ Public Class MainWindowTests
         Assert.Contains("指定行の削除", TestData.Messages.Last())
         Assert.Equal(3, AppState.PageCount)
         Assert.Equal({"G1", "G2", "C1", ""}, {Cell(main, 1, 0), Cell(main, 1, 1), Cell(main, 1, 2), Cell(main, 1, 3)})
+
+        ' その行削除 with the top-left cell (column 0 of row 1) selected: that row goes.
+        main.DataGridView1.ClearSelection()
+        main.DataGridView1.CurrentCell = main.DataGridView1(0, 0)
+        GetType(DataGridView).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.DataGridView1, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+        Answer(Box(DialogResult.Yes))
+        main.Button3.PerformClick()
+        Assert.Equal("G2 C1", Marks(main))
     End Sub
     <Fact>
     Public Sub RowToolsCopyCutPasteAndChangeSelectedRowsTogether()
