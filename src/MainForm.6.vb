@@ -8,6 +8,7 @@ Partial Public Class MainForm
         If AppState.OutputFolderName = "ﾌｫｰﾑﾛｰﾄﾞ状態" Then
             ' In the load state input is refused: the form is reset, the hint panel hidden and
             ' focus moved to LogoPicture.
+            e.Handled = True   '入力された文字を残さない
             qn()     'フォーカス設定を除く、必要な初期設定
             qm()
             gbk.Hide()
@@ -144,6 +145,7 @@ Partial Public Class MainForm
         'フォームロードの状態か、判定する
         If AppState.OutputFolderName = "ﾌｫｰﾑﾛｰﾄﾞ状態" Then
             ' Same load-state refusal as in the length box.
+            e.Handled = True   '入力された文字を残さない
             qn()     'フォーカス設定を除く、必要な初期設定
             qm()
             gbk.Hide()
@@ -473,6 +475,7 @@ jp:
                             answer = 7
                     End Select
                 End If
+                dlg.Dispose()
 
                 '--------------------------------------------------------------------------------
 
