@@ -29,6 +29,7 @@ Partial Public Class MainForm
                     answer = 7
             End Select
         End If
+        dialog.Dispose()
         Select Case answer
             Case 6 '継続
                 ClearInput()
@@ -92,10 +93,11 @@ Partial Public Class MainForm
             FileClose(m1)
             m3 = m3
             EnsureIndexFile(AppState.Option06)
+            ' The save flag is cleared only when the file is saved.
+            AppState.SaveNotRequired = "保存は不必要"
         End If
-        ' These states are set even when the save dialog is cancelled.
+        ' The entry state is reset even when the save dialog is cancelled.
         AppState.OutputFolderName = "ﾌｫｰﾑﾛｰﾄﾞ状態"
-        AppState.SaveNotRequired = "保存は不必要"
     End Sub
     ''' <summary>
     ''' Builds the .IND path from the text before the first dot in the file name, so "A.MEI" gives
@@ -377,7 +379,7 @@ Partial Public Class MainForm
 
         AppState.OffsetY = 0
         AppState.OffsetX = 0
-        t11 = Mid(t11, m1 + 1, t2 - m1)
+        t11 = Mid(t11, m1 + 1)
         t2u = Trim$(CuttingData.DetailRows(ln + 1).UnitType)
         Select Case t2u
             Case "(Kg/m)x長さ"
@@ -437,7 +439,7 @@ Partial Public Class MainForm
             If t1 = " " Then Exit For
             kfn = kfn & t1
         Next m1
-        t11 = Mid(t11, m1 + 1, t2 - m1)
+        t11 = Mid(t11, m1 + 1)
         Dim ev0 As String
         Dim ex0 As Integer
         Dim gj As String
@@ -522,7 +524,7 @@ Partial Public Class MainForm
             Next m1
             ' Size list items are compared by their text after the first space. The leading text
             ' of each item is ignored.
-            w1 = Mid(t2ss, m1 + 1, t2xx - m1)
+            w1 = Mid(t2ss, m1 + 1)
             zvx0 = Trim$(w1)
             If t2s = zvx0 Then
                 mz = ex0

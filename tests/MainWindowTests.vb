@@ -391,6 +391,14 @@ Public Class MainWindowTests
         Dim index = File.ReadAllText(Path.Combine(folder, "T05.IND"))
         Assert.Contains("物件名            =改名物件", index)
         Assert.Contains("区分名称 2010_1201=2階", index)
+
+        ' 保存 cancelled writes nothing, so 新規 still asks where to save the six rows (T06) before it
+        ' clears them; its new name is cancelled.
+        Answer(Box(DialogResult.Cancel))
+        main.ToolStripButton3.PerformClick()
+        Answer(FileName(main.SaveFileDialog1, Path.Combine(folder, "T06.MEI")), Box(DialogResult.Cancel))
+        main.ToolStripButton1.PerformClick()
+        Assert.Equal(6 * Len(CuttingData.DetailRecord), New FileInfo(Path.Combine(folder, "T06.MEI")).Length)
     End Sub
 
     ''' <summary>取合消去 on the opened A01 (the data folder's path holds a '.'): its plan files go, its .MEI and .IND stay.</summary>
