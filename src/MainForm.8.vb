@@ -241,6 +241,8 @@ Partial Public Class MainForm
         Exit Sub
       End If
 
+      Dim pastedCount As Integer = AppState.RefreshCount
+
       ' ReDim without Preserve empties Rows, so the current rows are held in TempRows first.
       ' CopyCount must still be the row count from before the paste.
       ReDim CuttingData.TempRows(AppState.CopyCount)
@@ -299,8 +301,8 @@ Partial Public Class MainForm
       '保持作業中の表示行数を計算するための変数に作業直前の全行数を格納
       AppState.CopyCount = AppState.PageCount
       RefreshRowGrid()
-      DetailGrid.FirstDisplayedScrollingRowIndex = firstRow + AppState.RefreshCount
-      DetailGrid.CurrentCell = DetailGrid.Item(columnIndex, currentRow + AppState.RefreshCount)
+      DetailGrid.FirstDisplayedScrollingRowIndex = firstRow + pastedCount
+      DetailGrid.CurrentCell = DetailGrid.Item(columnIndex, currentRow + pastedCount)
       RowCountLabel.Text = AppState.PageCount
 
     End If
@@ -507,8 +509,8 @@ Partial Public Class MainForm
     '同じﾏｰｸを確認
 
     CuttingData.DuplicateCount = 0
-    ' There is room for 500 duplicate pairs. Slot 0 is unused, and the array is cut down to
-    ' DuplicateCount after the scan.
+    ' Room starts at 500 duplicate pairs and grows as needed. Slot 0 is unused, and the array is
+    ' cut down to DuplicateCount after the scan.
     ReDim CuttingData.Duplicates(500)
 
     If AppState.PageCount = 0 Then
@@ -538,6 +540,9 @@ Partial Public Class MainForm
             If mark = otherMark Then
               'Noが若い番号に        と        Noが古い番号に
               CuttingData.DuplicateCount = CuttingData.DuplicateCount + 1
+              If CuttingData.DuplicateCount > UBound(CuttingData.Duplicates) Then
+                ReDim Preserve CuttingData.Duplicates(CuttingData.DuplicateCount * 2)
+              End If
               CuttingData.Duplicates(CuttingData.DuplicateCount).Mark = mark
               CuttingData.Duplicates(CuttingData.DuplicateCount).FirstNo = rowNo
               CuttingData.Duplicates(CuttingData.DuplicateCount).SecondNo = otherRowNo

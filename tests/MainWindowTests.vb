@@ -347,6 +347,16 @@ Public Class MainWindowTests
         main.ToolMenuItemThree.PerformClick()        ' 組立品に一括変更
         Assert.Equal("●", Cell(main, 8, 4))
         Assert.Equal("non", Cell(main, 7, 2))
+
+        ' ﾏｰｸの重複確認 with 33 rows of one mark: all 528 pairs are listed.
+        main.Button1.PerformClick()
+        PickPart("H", 0)
+        For i As Integer = 1 To 32
+            EnterRow(main, "G1", "1000", "1", "/"c)
+        Next
+        Answer(Box(DialogResult.OK))
+        main.HelpMenuAbout.PerformClick()
+        Assert.Contains("528  No,036 と  No,037  G1", TestData.Messages.Last())
     End Sub
     <Fact>
     Public Sub MemberFilesAreSavedOpenedAddedAndRenamed()
