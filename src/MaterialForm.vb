@@ -31,7 +31,7 @@ Public Class MaterialForm
         x = MaterialList.SelectedIndex
         y = x + 1
         Select Case x
-            Case 0
+            Case Is <= 0
                 System.Media.SystemSounds.Hand.Play()
             Case Else
                 ' Row x is zai(y); it is swapped with zai(y - 1), the entry above.
@@ -107,7 +107,7 @@ Public Class MaterialForm
             y = Len(stxt)
             ' This pads the number to two characters, e.g. 3 gives " 3  name" and 12 gives "12
             ' name".
-            stxt = New String(" ", 2 - y) + stxt + "  " + CuttingData.selectedzai
+            stxt = New String(" ", Math.Max(0, 2 - y)) + stxt + "  " + CuttingData.selectedzai
 
             MaterialList.Items.Add(stxt)
         Next
@@ -170,7 +170,7 @@ Public Class MaterialForm
                         CuttingData.zai(w) = z(x)
                     End If
                 Next
-                CuttingData.zaino = CuttingData.zaino - 1
+                CuttingData.zaino = w
                 Call RefreshMaterialList()
                 ' This clamps the selection to the new last row, e.g. deleting row 4 of 5 selects
                 ' row 3. When the list becomes empty the index is -1, which clears the selection.
@@ -231,6 +231,11 @@ Public Class MaterialForm
                     w = w + 1
                     CuttingData.zai(w) = z(x)
                 Next
+                If w = CuttingData.zaino Then
+                    w = w + 1
+                    CuttingData.zai(w) = Trim(NameTextBox.Text)
+                    added_zaiid = w - 1
+                End If
                 NameTextBox.Text = ""
                 CuttingData.zaino = CuttingData.zaino + 1
                 Call RefreshMaterialList()

@@ -156,6 +156,17 @@ Public Class MastersTests
                      mf.MaterialList.Items.Cast(Of Object)().Select(Function(o) CStr(o).Substring(4)))
         mf.NoMaterialButton.PerformClick()
         Assert.Equal("材質指定無し", main.TextBox9.Text)
+        ' With no grade picked, a delete removes none and an added grade goes last.
+        TestData.Answer(DialogResult.Yes)
+        mf.DeleteButton.PerformClick()
+        Assert.Equal(5, mf.MaterialList.Items.Count)
+        mf.NoMaterialButton.PerformClick()
+        mf.NameTextBox.Text = "SS400"
+        TestData.Answer(DialogResult.Yes)
+        mf.AddButton.PerformClick()
+        Assert.Equal(" 6  SS400", CStr(mf.MaterialList.Items(5)))
+        TestData.Answer(DialogResult.Yes)
+        mf.DeleteButton.PerformClick()
 
         ' What the exit writes is what the next start lists.
         Run(main, "SaveMaterials")
