@@ -94,7 +94,7 @@ Public Class MaterialMasterForm
         二段目_下左右伸縮 = 三段目_Top - (CalcMethodLabel.Height * 1.5)
         '
         ListBox02_Top = RegisteredMaterialLabel.Height * 2.0
-        ListBox02_Height = 二段目_下左右伸縮 - ListBox02_Height
+        ListBox02_Height = 二段目_下左右伸縮 - ListBox02_Top
         エキストラ = 8
         MaterialListBox.Top = ListBox02_Top
         MaterialListBox.Height = ListBox02_Height - エキストラ
@@ -541,9 +541,14 @@ Public Class MaterialMasterForm
         Next
         FileClose(ワーク部材_dbf)
         ' Row 1, the part just added, is saved as the remembered selection. The list reloads
-        ' through SelectedIndexChanged, which fires only when the group index actually changes.
+        ' through SelectedIndexChanged, which fires only when the group index actually changes,
+        ' so it is reloaded directly when the special group is already selected.
         CuttingData.グループテーブル(低MySpGr).グループ_SelectedIndex = CStr(1)
-        GroupListBox.SelectedIndex = 低MySpGr - 1
+        If GroupListBox.SelectedIndex = 低MySpGr - 1 Then
+            LoadGroupMaterials()
+        Else
+            GroupListBox.SelectedIndex = 低MySpGr - 1
+        End If
     End Sub
 
 
