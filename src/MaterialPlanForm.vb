@@ -86,7 +86,8 @@ Public Class MaterialPlanForm
         Dim clickしたrow位置 As Int32
         Dim row位置 As Int32
 
-        clickしたrow位置 = MaterialGrid.CurrentCell.RowIndex
+        If e.RowIndex < 0 Then Exit Sub
+        clickしたrow位置 = e.RowIndex
         '----- 最上位行を０行として-1の位置にある -----
         row位置 = clickしたrow位置 + 1
 
