@@ -212,8 +212,8 @@ Public Class MemberConversionForm
             numberText = (i.ToString.PadLeft(3, " "c))
             ' Pads the code to 6 Shift_JIS bytes so the method text lines up in the fixed-pitch
             ' list font. For example, "L" is 1 byte and gets 5 spaces, while a full-width
-            ' character is 2 bytes and gets 4. A code over 6 bytes makes the count negative.
-            entryText = entryText & numberText & "   " & code & New String(" "c, 6 - byteCount) & textPart
+            ' character is 2 bytes and gets 4. A code over 6 bytes gets no padding.
+            entryText = entryText & numberText & "   " & code & New String(" "c, Math.Max(0, 6 - byteCount)) & textPart
 
             PersonalCodeList.Items.Add(entryText)
         Next
@@ -236,7 +236,7 @@ Public Class MemberConversionForm
             entryText = ""
             Dim numberText As String
             numberText = (i.ToString.PadLeft(3, " "c))
-            entryText = entryText & numberText & "   " & code & New String(" "c, 6 - byteCount) & textPart
+            entryText = entryText & numberText & "   " & code & New String(" "c, Math.Max(0, 6 - byteCount)) & textPart
 
             PersonalCodeList.Items.Add(entryText)
         Next
@@ -268,9 +268,9 @@ Public Class MemberConversionForm
             work = code
             byteCount = System.Text.Encoding.GetEncoding("shift_jis").GetByteCount(work)
             ' Fields are padded to fixed widths counted in Shift_JIS bytes: code 8, method text
-            ' 40, method code 14. A field longer than its width makes the pad count negative,
-            ' which New String rejects.
-            codeField = code & New String(" "c, 8 - byteCount)
+            ' 40, method code 14. A code over 8 bytes gets no padding; a longer method field makes
+            ' the pad count negative, which New String rejects.
+            codeField = code & New String(" "c, Math.Max(0, 8 - byteCount))
 
             work = textPart
             byteCount = System.Text.Encoding.GetEncoding("shift_jis").GetByteCount(work)
@@ -491,7 +491,7 @@ NextRow:
             entryText = ""
             Dim numberText As String
             numberText = (i.ToString.PadLeft(3, " "c))
-            entryText = entryText & numberText & "   " & code & New String(" "c, 6 - byteCount) & textPart
+            entryText = entryText & numberText & "   " & code & New String(" "c, Math.Max(0, 6 - byteCount)) & textPart
 
             UnknownCodeList.Items.Add(entryText)
         Next
@@ -680,7 +680,7 @@ NextRow:
         ' Duplicates are checked against the personal list only, comparing trimmed codes.
         For i = 1 To personalCount
             existing = Trim(CuttingData.PersonalCodes(i).Code)
-            If existing = newCode Then
+            If existing = Trim(newCode) Then
                 result = "一致"
                 Exit For
             End If
@@ -833,7 +833,7 @@ NextRow:
             Dim numberText As String
             numberText = (i.ToString.PadLeft(3, " "c))
             Dim padding As String
-            padding = New String(" "c, 6 - byteCount)
+            padding = New String(" "c, Math.Max(0, 6 - byteCount))
 
             entryText = entryText & numberText & "   " & code & padding & textPart
 
@@ -931,7 +931,8 @@ NextRow:
         Dim markText As String = ""
 
         sizeText = ""
-        rowIndex = DetailGrid.CurrentCell.RowIndex
+        If e.RowIndex < 0 Then Exit Sub
+        rowIndex = e.RowIndex
         Dim rowNo As Short
         rowNo = rowIndex + 1
         markText = Trim(CuttingData.DetailRows(rowNo).Mark)
@@ -1003,7 +1004,7 @@ NextRow:
             numberText = (i.ToString.PadLeft(3, " "c))
 
             Dim padding As String
-            padding = New String(" "c, 6 - byteCount)
+            padding = New String(" "c, Math.Max(0, 6 - byteCount))
 
             entryText = entryText & numberText & "   " & code & padding & textPart
 
@@ -1283,6 +1284,9 @@ NextRow:
         Dim parts(5) As Object
 
         ReDim CuttingData.DetailRows(AppState.Mode03)
+
+        unknownCount = 0
+        ReDim CuttingData.UnknownCodes(100)
 
         Dim i, k As Integer
 
