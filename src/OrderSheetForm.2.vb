@@ -197,6 +197,7 @@ Partial Public Class OrderSheetForm
 
             '１行読込み、コメント行ならは飛ばし、データ読み込みを継続する
             str1 = LineInput(ansu)
+            If Len(str1) < 2 Then Continue Do
             AxB = str1
             AxC = str2
 
@@ -207,7 +208,7 @@ Partial Public Class OrderSheetForm
             str1 = AxB
             str1 = Mid(str2, 1, 1)
             'コメント行かどうかの判断処理　( if文の直後にコメント行なら読まず次に移る、データ行ならば下の処理を行う )
-            If str1 = ";" Then
+            If str1 = ";" OrElse Trim(str2) = "" Then
 
             Else
 
@@ -333,10 +334,9 @@ Partial Public Class OrderSheetForm
 
             Else
 
-                ' Every non-comment line, including a blank one, must contain "=". Otherwise
-                ' IndexOf returns -1 and Substring throws.
+                ' A non-comment line without "=" gives an empty key and the whole line as the value.
                 Dim aa As Integer = str2.IndexOf("=")
-                項目 = str2.Substring(0, aa)
+                項目 = str2.Substring(0, Math.Max(aa, 0))
                 データ = str2.Substring(aa + 1)
                 idx = idx + 1
 
@@ -751,7 +751,8 @@ Partial Public Class OrderSheetForm
     Private Sub SelectVendorRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles SecondGrid.CellClick
         'DataGridViewをクリックした時の処理
 
-        Dim 行番号 As Integer = SecondGrid.CurrentCell.RowIndex
+        If e.RowIndex < 0 Then Exit Sub
+        Dim 行番号 As Integer = e.RowIndex
 
         ' Quantity maps the 0-based grid row to the 1-based array index. 0 means no row is
         ' selected.
@@ -898,6 +899,10 @@ Partial Public Class OrderSheetForm
     Private Sub UpdateVendorRow(ByVal sender As Object, ByVal e As System.EventArgs) Handles SeventhButton.Click
         '修正が発生されたとき
         Dim msg_button As String = "修正ﾎﾞﾀﾝ"
+        If Quantity = 0 Then
+            MsgBox("修正する行を指示して下さい。", MsgBoxStyle.OkOnly, "修正行不明")
+            Exit Sub
+        End If
         Dim msg_result As String = "内容不十分"
         Call ValidateVendorInput(msg_button, msg_result)
         Select Case msg_result
