@@ -115,13 +115,15 @@ Partial Public Class OrderSheetForm
         ba = AppState.MemoFolder & "\F19_手配書_納入先.DAT"
 
         FileOpen(w0, ba, OpenMode.Input)
+        Try
         Do Until EOF(w0)
             tx4 = LineInput(w0)
+            If Len(tx4) < 2 Then Continue Do
             ' The line to parse is read back from tx3, not from tx4.
             RegistrationModule.StripEnclosingQuotes(tx4, tx3)
             d0 = VB.Mid(tx3, 1, 1)
             'データー項目の取り出し
-            If d0 = ";" Then
+            If d0 = ";" OrElse Trim(tx3) = "" Then
             Else
                 AppState.Count14 = AppState.Count14 + 1
                 ' Each data line needs at least five comma-separated fields; fewer makes wm(4) out
@@ -140,7 +142,9 @@ Partial Public Class OrderSheetForm
                 CuttingData.Deliveries(AppState.Count14).StandardFlag = d4
             End If
         Loop
-        FileClose(w0)
+        Finally
+            FileClose(w0)
+        End Try
 
         ' Trims the array so its upper bound equals the record count.
         ReDim Preserve CuttingData.Deliveries(AppState.Count14)
@@ -183,6 +187,7 @@ Partial Public Class OrderSheetForm
         ' all the records. Up to 50 comment lines fit in wm.
         Do Until EOF(w0)
             tx4 = LineInput(w0)
+            If Len(tx4) < 2 Then Continue Do
             RegistrationModule.StripEnclosingQuotes(tx4, tx2)
             d0 = VB.Mid(tx2, 1, 1)
             'データー項目の取り出し
@@ -508,7 +513,8 @@ Partial Public Class OrderSheetForm
         Dim vp As Integer
         Dim tahensouyoteki, tahensouyotekiname As String
         Dim tahensouyotekishujytuku, tahensouyotekisetunei As String
-        vp = ThirdGrid.CurrentCell.RowIndex
+        If e.RowIndex < 0 Then Exit Sub
+        vp = e.RowIndex
         Position = vp + 1
         tahensouyoteki = CuttingData.Deliveries(Position).CompanyName
         tahensouyotekishujytuku = CuttingData.Deliveries(Position).ContactName
@@ -528,6 +534,10 @@ Partial Public Class OrderSheetForm
         Dim tx2 As String
         tx1 = "修正ﾎﾞﾀﾝ"
         tx2 = "内容不十分"
+        If Position = 0 Then
+            MsgBox("修正する行を指示して下さい。" & vbCrLf & vbCrLf, MsgBoxStyle.OkOnly, "修正行不明")
+            Exit Sub
+        End If
         ValidateEntry(tx1, tx2)
         If tx2 = "内容不十分" Then
             Exit Sub
