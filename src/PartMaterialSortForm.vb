@@ -215,10 +215,10 @@ Public Class PartMaterialSortForm
             If firstChar = ";" Then
                 ' コメント行
             Else
-                ' A non-comment line without "=", a blank line included, gives −1 here and
-                ' Substring throws.
+                ' A non-comment line without "=" gives −1 here, an empty key and the whole line as
+                ' the value.
                 pos = cleaned.IndexOf("=")
-                key = cleaned.Substring(0, pos)
+                key = cleaned.Substring(0, Math.Max(pos, 0))
                 value = cleaned.Substring(pos + 1)
                 ' Values are taken by position, not by key. The first non-comment line is the sort
                 ' key, the second the direction and the third the paper name. The text before "="
@@ -595,7 +595,9 @@ Public Class PartMaterialSortForm
         ' A deletion is written to the file at once and reread. Moves are only saved by ExitForm.
         Call SavePartOrder()
         Call LoadPartOrder()
+        Dim selected As Int16 = buzai_ban
         Call ShowPartList()
+        buzai_ban = selected
         ' Reselects the row now at the deleted position. If the first row was deleted, the first
         ' row is selected. If the last was deleted, buzai_ban equals the new count + 1 and the new
         ' last row is selected. Otherwise the item that moved up into the gap is selected.
@@ -640,7 +642,9 @@ Public Class PartMaterialSortForm
         m_code_max2 = newCount
         Call SaveMaterialOrder()
         Call LoadMaterialOrder()
+        Dim selected As Int16 = zaishitsu_ban
         Call ShowMaterialList()
+        zaishitsu_ban = selected
         Select Case zaishitsu_ban
             Case 1
                 newIndex = 0
@@ -808,8 +812,8 @@ Public Class PartMaterialSortForm
             Case 1
                 p_kaishi_yi = 1
                 ' A page holds 4 columns of 44 rows, 176 items. Later pages run from the next item
-                ' to start + 176, so with 400 items page 1 prints 1–176, page 2 prints 177–353 and
-                ' page 3 prints 354–400.
+                ' to start + 175, so with 400 items page 1 prints 1–176, page 2 prints 177–352 and
+                ' page 3 prints 353–400.
                 p_owari_yi = 176
                 If p_owari_yi >= print_max Then
                     p_owari_yi = print_max
@@ -824,7 +828,7 @@ Public Class PartMaterialSortForm
                 End If
             Case Else
                 p_kaishi_yi = kesu_kaisu + 1
-                p_owari_yi = p_kaishi_yi + 176
+                p_owari_yi = p_kaishi_yi + 175
                 If p_owari_yi >= print_max Then
                     p_owari_yi = print_max
                 End If
@@ -1023,7 +1027,7 @@ Public Class PartMaterialSortForm
             rowNo = rowInPage
             colCount = colCount + 1
             ' Items fill column by column: 1–44 in the first column, 45–88 in the second, 89–132
-            ' in the third and 133–177 in the fourth.
+            ' in the third and 133–176 in the fourth.
             Select Case colCount
                 Case 1 To 44
                     numX = leftX + cellPad + 2.0
