@@ -124,7 +124,7 @@ Public Class PrintPreviewForm3
         Form14ZoomAdd = 0.55 * Height / Form14Ctl高
 
         Padding06 = Form14ZoomAdd
-        PrintPreviewControl.Zoom = Padding06
+        PrintPreviewControl.Zoom = ZoomScrollBar.Value * (Padding06 / 10)
 
         'ﾌﾟﾚﾋﾞｭｰ倍率をﾌﾚｰﾑの幅に比例して小さくする
 
@@ -290,7 +290,7 @@ Public Class PrintPreviewForm3
         ' base zoom. With LargeChange 5, the user can reach at most 56.
         PrintPreviewControl.Zoom = e.NewValue * (プレビュー倍率 / 10)
         Dim TextBox1設定t座標座標 As Single
-        TextBox1設定t座標座標 = ZoomScrollBar.Value * (プレビュー倍率 * 10)
+        TextBox1設定t座標座標 = e.NewValue * (プレビュー倍率 * 10)
         ZoomTextBox.Text = TextBox1設定t座標座標
         CurrentProjectName = CurrentProjectName
 
