@@ -697,7 +697,7 @@ Partial Module RegistrationModule
             ReDim Preserve CuttingData.PartRecords(bu5)
 
             ''最初のﾌｧｲﾙならそのままﾏｽﾀｰ名をセット
-            If i = 1 And i5 = 1 Then
+            If i = 1 And i5 = 1 And bu5 > 0 Then
                 as1 = as1 + 1
 
                 CuttingData.PartEntries(as1).PartName = Trim(CuttingData.PartRecords(1).Category)
