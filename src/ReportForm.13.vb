@@ -43,6 +43,7 @@ Partial Public Class ReportForm
         End If
         FileOpen(fileNumber, filePath, OpenMode.Output)
         Dim prefixText, suffixText As String
+        Try
         For rowIndex As Integer = 1 To AppState.Count05
             ' Cursor counts every line written with PrintLine. It goes up once per model here,
             ' once per extra match and once per wrapped continuation. The read-back loop relies on
@@ -165,7 +166,9 @@ Partial Public Class ReportForm
                 PrintLine(fileNumber, outputLine)
             End If
         Next
-        FileClose(fileNumber)
+        Finally
+            FileClose(fileNumber)
+        End Try
         Cursor = Cursor
         AppState.CurrentProjectName = AppState.CurrentProjectName
         ReDim CachedRows(Cursor)
@@ -185,8 +188,8 @@ Partial Public Class ReportForm
     ''' Splits a label only at "+" characters. The inner loop shortens the prefix one character at a
     ''' time until it ends in "+" and fits within _endOffset. The piece before the "+" is stored in
     ''' _choiceNames, and the remainder keeps the "+" at its start. For example, if "AB+CD+" fits
-    ''' but "AB+CD+EF" does not, the pieces are "AB+CD" and "+EF". Labels need a "+" inside the
-    ''' fitting width.
+    ''' but "AB+CD+EF" does not, the pieces are "AB+CD" and "+EF". Without a fitting "+", the rest
+    ''' is kept whole as the last piece.
     ''' </summary>
     Private Sub WrapLineToWidth(ByVal surface As Object, ByVal source As Object)
         Dim cutLength, fullLength As Int16
@@ -203,6 +206,12 @@ Partial Public Class ReportForm
         _choiceCount = 0
         Do
             Do
+                ' With no usable "+" left, the remainder is kept whole as the last piece.
+                If cutLength < 2 Then
+                    _choiceCount = _choiceCount + 1
+                    _choiceNames(_choiceCount) = rest
+                    Exit Sub
+                End If
                 piece = CStr(source.Substring(0, cutLength))
                 _measuredWidth = surface.MeasureString(piece, AppState.SmallBodyFont).Width
                 lastChar = piece.Substring(cutLength - 1, 1)

@@ -107,7 +107,8 @@ Public Class PlanPrintTests
     ''' 印刷 in each mode prints to the PDF printer and returns to the plan screen: ﾍﾞｰｽ計画 lists each
     ''' product length with the bars whose longest piece it is (bars, B/手動 marks, stock length,
     ''' count, remnant, cut, yield), ﾏｰｸ付き each bar with the member marks its pieces go to,
-    ''' 両方印刷 both, as two jobs.
+    ''' 両方印刷 both, as two jobs; a label with no "+" that no longer fits once 150 is typed in the
+    ''' box that narrows the label column (WeightTextBox) is printed whole.
     ''' </summary>
     <Fact>
     Public Sub PrintsThePlanInEachMode()
@@ -145,6 +146,15 @@ Public Class PlanPrintTests
         Assert.Equal(before + 4, PdfCount())
         Assert.True(Forms.CuttingPlanForm.Visible)
         Assert.Equal("", String.Join(";", TestData.Messages))
+
+        Forms.CuttingPlanForm.RunButton.PerformClick()
+        TestData.Pump()
+        Forms.ReportForm.WeightTextBox.Text = "150"
+        Forms.ReportForm.SectionRadioThree.Checked = True
+        Forms.ReportForm.ClearButton.PerformClick()
+        WaitForPdfs(before + 5)
+        Assert.Equal(before + 5, PdfCount())
+        Assert.Equal("{(3000x2)}x1", WorkFile(".IO1")(0)(3))
     End Sub
 
     ''' <summary>
