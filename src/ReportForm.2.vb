@@ -450,7 +450,6 @@ dosprint:
                 PrintMode = "ﾍﾞｰｽ計画"
                 ReportDocument.DocumentName = "よろずや2019 " & AppState.CustomerName & " ﾍﾞｰｽ版"
                 ReportDocument.Print()
-                CloseAndReturn()
                 '
                 AppState.InitialIndex = 0 : CurrentPage = 0 : BeginCount = 0
                 PrintSetupDialog.Document = ReportDocument                             ' プリンタークラス選択
