@@ -74,6 +74,7 @@ Partial Public Class ReportForm
         Dim chunkState As String
         Dim hitCount As Int16
         Dim warning1, warning2 As String
+        Try
 
         For lineNo As Integer = 1 To CuttingData.LastLineIndex
             indexText = lineNo.ToString.PadLeft(3, "0"c)
@@ -102,6 +103,7 @@ Partial Public Class ReportForm
                 pieceList = ""
                 ' Reset per copy so allocStart marks the first allocation made for this copy.
                 materialState = "新素材の始まり"
+                allocStart = AllocationCount + 1 : allocEnd = AllocationCount
 
                 For row As Int16 = rangeStart To rangeEnd
                     pieceLength = CuttingData.LinkRecords(row).PieceLength
@@ -184,7 +186,9 @@ Partial Public Class ReportForm
             Next
             AppState.CurrentProjectName = AppState.CurrentProjectName
         Next
-        FileClose(fileNo)
+        Finally
+            FileClose(fileNo)
+        End Try
 
         ReDim Preserve Allocations(AllocationCount)
         ReDim Preserve Lines(LineCount)
@@ -290,6 +294,7 @@ Partial Public Class ReportForm
         AllocationCount = 0
         For i As Integer = 1 To MergedLineCount
             rangeStart = MergedLines(i).Height : rangeEnd = MergedLines(i).Priority
+            newStart = AllocationCount + 1 : newEnd = AllocationCount
             For k As Int16 = rangeStart To rangeEnd
                 AllocationCount = AllocationCount + 1
                 If k = rangeStart Then

@@ -150,12 +150,12 @@ Partial Public Class ReportForm
             End If
 
             ' Draws allocations firstAllocation through lastAllocation, one grid column each,
-            ' with columnIndex starting at 0. The exit test is equality only, so
-            ' lastAllocation must not be below firstAllocation.
+            ' with columnIndex starting at 0. An empty range (lastAllocation below
+            ' firstAllocation) draws nothing.
             allocationIndex = firstAllocation - 1
             columnIndex = -1
 
-            Do
+            Do While allocationIndex < lastAllocation
                 columnIndex = columnIndex + 1
                 allocationIndex = allocationIndex + 1
                 allocationScale = MergedAllocations(allocationIndex).Scale
