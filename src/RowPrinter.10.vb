@@ -33,8 +33,8 @@ Partial Module RowPrinter
     Public Sub BuildSummaryRows()
 
         Dim nb_sakujo_no As Integer
-        ' Slots 1 to 300 hold lines and slot 0 is unused, so no more than 300 distinct keys fit.
-        ReDim CuttingData.gr_tasho_col(300)
+        ' Slots 1 to Limit hold lines and slot 0 is unused; there are never more distinct keys than rows.
+        ReDim CuttingData.gr_tasho_col(AppState.Limit)
         Dim nb_if_ni As Integer = 0
         AppState.Flag02 = 0
         AppState.Flag03 = 0
