@@ -104,14 +104,14 @@ Partial Module RowPrinter
 
 
         ' Setting08 is the first item on this page: 1 on the first page, otherwise the
-        ' previous call's Setting10, which is Counter03 + 1.
+        ' previous call's Setting10, which is one past that page's last item.
         If AppState.Setting02 = 0 Then
             AppState.Setting08 = 1
             AppState.Setting09 = AppState.Counter03
             AppState.Setting10 = AppState.Setting09 + 1
         Else
             AppState.Setting08 = AppState.Setting10
-            AppState.Setting09 = AppState.Counter03
+            AppState.Setting09 = AppState.Setting08 + AppState.Counter03 - 1
             AppState.Setting10 = AppState.Setting09 + 1
         End If
 
