@@ -289,7 +289,7 @@ Partial Module RowPrinter
               Case "No"
                 ADD = ""
               Case Else
-                Stop
+                ADD = ""
             End Select
             帳票.DrawString(ADD, AppState.SmallBodyFont, System.Drawing.Brushes.Black, sngX, 行位置Y)
             sngCol = CuttingData.ブロック(10).ブロック幅
