@@ -4,7 +4,7 @@ Partial Module RowPrinter
         Measure15 = 21 '印刷項目の縦と帯の長さ
         Measure16 = 7
         If Measure16 < Measure05 Then
-            Measure16 = Int(Measure05 + 0.5) * 10
+            Measure16 = Int(Measure05 * 10 + 0.5) / 10
         End If
         Measure17 = Measure07 - Measure15 - Measure16
         CurrentProjectName = CurrentProjectName
