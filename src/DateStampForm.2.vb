@@ -245,7 +245,7 @@ Partial Public Class DateStampForm
                 Case Else
                     pos = lineText.IndexOf("=")
                     'キー
-                    key = lineText.Substring(0, pos)
+                    key = lineText.Substring(0, Math.Max(pos, 0))
                     '値
                     value = lineText.Substring(pos + 1)
                     _rowCount += 1
@@ -285,11 +285,11 @@ Partial Public Class DateStampForm
             Select Case head
                 Case ";"
                 Case Else
-                    ' Every line that does not start with ";", blank lines included, must contain
-                    ' "=". Otherwise IndexOf returns -1 and Substring(0, -1) throws.
+                    ' A line that does not start with ";" and has no "=" gives an empty key and
+                    ' the whole line as the value.
                     pos = lineText.IndexOf("=")
                     'キー
-                    key = lineText.Substring(0, pos)
+                    key = lineText.Substring(0, Math.Max(pos, 0))
                     '値
                     value = lineText.Substring(pos + 1)
                     ' Fields are matched by the order of non-comment lines. Lines after the 15th
@@ -856,9 +856,8 @@ Partial Public Class DateStampForm
             Call SortSelectionIndexes()
 
             resultText = ""
-            ' colIndex and rowIndex keep the last cell enumerated. When that is the top-left cell,
-            ' the collected rows are discarded.
-            If colIndex = 0 And rowIndex = 0 Then
+            ' With no selected cells the collected rows are discarded.
+            If selectedCount = 0 Then
                 AppState.ChangeCount = 0
                 ReDim AppState.PageBreakPositions(AppState.ChangeCount)
                 resultText = resultText
