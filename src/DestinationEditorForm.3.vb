@@ -593,7 +593,8 @@ SkipRow:
 		Dim companyName As String
 		Dim contactName As String
 		
-		rowIndex = HistoryGrid.CurrentCell.RowIndex
+		If e.RowIndex < 0 Then Exit Sub
+		rowIndex = e.RowIndex
 		
 		_pageWidth = rowIndex + 1
 		companyName = CuttingData.Suppliers(_pageWidth).CompanyName
