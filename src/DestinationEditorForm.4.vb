@@ -569,7 +569,8 @@ Partial Public Class DestinationEditorForm
         Dim item1, item2, item3, item4 As String
 
 
-        c0 = LogGrid.CurrentCell.RowIndex
+        If e.RowIndex < 0 Then Exit Sub
+        c0 = e.RowIndex
 
         ' Changes the 0-based grid row into the 1-based list index used by every other handler.
         Me._pageHeight = c0 + 1
