@@ -36,8 +36,8 @@ Partial Public Class CuttingPlanForm
         Dim combinationText As String = ""
         Dim formattedText As String = ""
 
-        ' Holds up to 30 distinct material lengths; slot 0 is unused.
-        ReDim CuttingData.CutItems(30)
+        ' Holds one distinct material length per plan line; slot 0 is unused.
+        ReDim CuttingData.CutItems(CuttingData.LastLineIndex)
 
         Dim savedValue As Single = CuttingData.WorkValue
 
