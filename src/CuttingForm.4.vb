@@ -329,10 +329,10 @@ Partial Class CuttingForm
                 Next
             Next
             ' CombinationRows holds 100 entries from index 1, so one result line may span at most
-            ' 100 cut pieces. LengthSummary allows at most 30 distinct material lengths.
+            ' 100 cut pieces. LengthSummary has room for one distinct material length per line.
             ReDim CuttingData.CombinationRows(100)
             t1 = "" : h状態 = ""
-            ReDim CuttingData.LengthSummary(30)
+            ReDim CuttingData.LengthSummary(CuttingData.LineCount)
             行数 = CuttingData.SavedRatio
             ItemsGrid.RowCount = 1
             ItemsGrid.RowCount = CuttingData.LineCount
