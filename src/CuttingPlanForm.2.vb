@@ -313,10 +313,10 @@ Partial Public Class CuttingPlanForm
             If sLine = ";" Then
                 Continue While
             End If
-            ' Every line that is not a comment must contain "="; with no "=", IndexOf returns -1
-            ' and Substring(0, -1) throws.
+            ' A line that is not a comment and has no "=" gives an empty key and the whole line as
+            ' the value.
             eqPos = w_hiritu.IndexOf("=") '「=」の位置
-            key = w_hiritu.Substring(0, eqPos)
+            key = w_hiritu.Substring(0, Math.Max(eqPos, 0))
             sValue = w_hiritu.Substring(eqPos + 1) '「=」の右から後を格納
 
             ' Only non-comment lines are counted, so a line starting with ";" does not shift the
