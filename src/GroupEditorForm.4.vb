@@ -15,7 +15,7 @@ Partial Public Class GroupEditorForm
         CP1 = Trim(_originalCode)
         Dim str3 As String
         wstr = ""
-        If PrintHeightBox.Text = "" Then
+        If Trim(PrintHeightBox.Text) = "" Then
             Beep()
             wstr = "略号欄を記入して下さい。（半角5文字以内）" & vbCrLf & " " & vbCrLf
             MsgBox(wstr, , "略号未記入")
