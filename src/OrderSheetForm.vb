@@ -141,9 +141,9 @@ Partial Public Class OrderSheetForm
 		phase = "前処理中"
 		headerCount = 0 : footerCount = 0 : recordCount = 0
 		Do Until EOF(fileNo)
-			' The ";" test runs on the unquoted text. An empty line has no first character, so it
-			' counts as a data line.
-			lineText = LineInput(fileNo) : StripEnclosingQuotes(lineText, cleanText) : firstChar = Mid(cleanText, 1, 1)
+			' The ";" test runs on the unquoted text. A line too short to hold its quotes is skipped.
+			lineText = LineInput(fileNo) : If Len(lineText) < 2 Then Continue Do
+			StripEnclosingQuotes(lineText, cleanText) : firstChar = Mid(cleanText, 1, 1)
 			If firstChar = ";" Then
 				Select Case phase
 					Case "前処理中"
