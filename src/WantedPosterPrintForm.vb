@@ -70,7 +70,7 @@ Public Class WantedPosterPrintForm
         'ズーム値の設定
         F_x = Me.Height * 0.54 / 750
         AppState.Padding06 = F_x
-        PrintPreviewControl.Zoom = AppState.Padding06
+        PrintPreviewControl.Zoom = ZoomScrollBar.Value * (AppState.Padding06 / 10)
         'スクロールバーの値の設定
         F_Zoom = ZoomScrollBar.Value * (AppState.Padding06 * 10)
         ' Rounds to one decimal, so scroll value 10 with zoom 0.54 shows 54.
@@ -260,7 +260,7 @@ Public Class WantedPosterPrintForm
     Private Sub ZoomScrollBar_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles ZoomScrollBar.Scroll
         ' Zoom is NewValue tenths of the base, so 20 with base 0.54 gives 1.08, shown as 108.
         PrintPreviewControl.Zoom = e.NewValue * (doubleWk / 10)
-        ZoomTextBox.Text = Int(ZoomScrollBar.Value * (doubleWk * 10) * 10 + 0.5) / 10
+        ZoomTextBox.Text = Int(e.NewValue * (doubleWk * 10) * 10 + 0.5) / 10
     End Sub
 
     Private Sub ShowAllButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowAllButton.Click
