@@ -237,9 +237,9 @@ Partial Public Class CuttingPlanForm
         AppState.Title03 = ""
         RowPrinter.LoadPartSequence()
         RowPrinter.LoadMaterialSequence()
-        ' At most 300 groups fit, in slots 1 to 300. A 301st distinct key overflows.
-        ReDim CuttingData.gr_tasho_col(300)
-        ReDim AppState.Lines(300)
+        ' Groups go in slots 1 to _endIndex; there are never more distinct keys than parts.
+        ReDim CuttingData.gr_tasho_col(Me._endIndex)
+        ReDim AppState.Lines(Me._endIndex)
         Me._groupCount = 0
         AppState.Flag02 = 0
         AppState.Flag03 = 0
