@@ -379,9 +379,10 @@ Partial Public Class DateStampForm
         ' The formulas' sort codes (CalcMethods = gr_ml), which BuildMemberKey puts first in each key.
         My.Forms.PartMaterialSortForm.LoadCalcMethodRecords()
 
-        ' There is room for 300 distinct member keys at indices 1 to 300. Index 0 is never used.
-        ReDim CuttingData.gr_tasho_col(300)
-        ReDim AppState.Lines(300)
+        ' There is room for one member key per selected part at indices 1 to buhinmax. Index 0 is
+        ' never used.
+        ReDim CuttingData.gr_tasho_col(buhinmax)
+        ReDim AppState.Lines(buhinmax)
 
         n = 0
         AppState.Flag02 = 0
