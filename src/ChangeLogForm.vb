@@ -16,7 +16,7 @@ Public Class ChangeLogForm
     Try
       ' Encoding.Default is the system ANSI code page. On failure the message is shown and the box
       ' stays empty.
-      ChangeLogText.Text = App.Devices.MainContext.FileHelper.FileSystem.ReadAllText(hcs, System.Text.Encoding.Default)
+      ChangeLogText.Text = My.Computer.FileSystem.ReadAllText(hcs, System.Text.Encoding.Default)
     Catch ex As Exception
       MessageBox.Show(ex.Message, "エラー")
     End Try
@@ -28,10 +28,10 @@ Public Class ChangeLogForm
   End Sub
 
   Private Sub Form25to23()
-    App.Devices.MainContext.CatalogStore.MainForm.Show()
-    App.Devices.MainContext.CatalogStore.MaterialMasterForm.Show()
-    App.Devices.MainContext.CatalogStore.MaterialForm.Show()
-    App.Devices.MainContext.CatalogStore.MainForm.RadioButton1.Focus()
+    My.Forms.MainForm.Show()
+    My.Forms.MaterialMasterForm.Show()
+    My.Forms.MaterialForm.Show()
+    My.Forms.MainForm.RadioButton1.Focus()
     Me.Dispose()
   End Sub
 End Class

@@ -1,5 +1,4 @@
 Imports System.Text
-Imports App.Devices
 
 ''' <summary>
 ''' Imports tab-separated clipboard rows into CuttingData.DetailRows following user-ordered column
@@ -79,10 +78,10 @@ Public Class ClipboardImportForm
         計算方法_決定()
         終了情報_書き込み()
 
-        MainContext.CatalogStore.MainForm.Show()
-        MainContext.CatalogStore.MaterialMasterForm.Show()
-        MainContext.CatalogStore.MaterialForm.Show()
-        MainContext.CatalogStore.MainForm.TextBox3.Focus()
+        My.Forms.MainForm.Show()
+        My.Forms.MaterialMasterForm.Show()
+        My.Forms.MaterialForm.Show()
+        My.Forms.MainForm.TextBox3.Focus()
 
         Me.Close()
         Me.Dispose()
@@ -190,7 +189,7 @@ Public Class ClipboardImportForm
             ConnectorCharBox.Text = ""
 
             AppState.DetailText15 = Now.ToString()
-            MainContext.CatalogStore.MainForm.CompleteInitialization()
+            My.Forms.MainForm.CompleteInitialization()
 
         End If
 
@@ -1003,7 +1002,7 @@ G120_読み直し:
         Me.Hide()
 
         ファイル名入力 = ""
-        MainContext.CatalogStore.MainForm.PromptFileName(ファイル名入力)
+        My.Forms.MainForm.PromptFileName(ファイル名入力)
 
         If ファイル名入力 = "ﾌｧｲﾙ名入力はｷｬﾝｾﾙ" Then
             CuttingData.DetailRows = 旧明細
@@ -1015,16 +1014,16 @@ G120_読み直し:
 
         AppState.OutputFolderName = "新規物件入力中"
         AppState.NoteText05 = "ｸﾘｯﾌﾟﾎﾞｰﾄﾞよりのﾃﾞｰﾀ読込み"
-        MainContext.CatalogStore.ItemRegistrationForm.CountLabel.BackColor = Color.Yellow
-        MainContext.CatalogStore.ItemRegistrationForm.Show()
+        My.Forms.ItemRegistrationForm.CountLabel.BackColor = Color.Yellow
+        My.Forms.ItemRegistrationForm.Show()
 
         AppState.SaveNotRequired = "ｸﾘｯﾌﾟﾎﾞｰﾄﾞよりの読込みを実施"
 
         AppState.PageCount = 読込み部材数
 
-        MainContext.CatalogStore.MainForm.RefreshRowGrid()
+        My.Forms.MainForm.RefreshRowGrid()
 
-        MainContext.CatalogStore.MainForm.Label10.Text = CStr(AppState.PageCount)
+        My.Forms.MainForm.Label10.Text = CStr(AppState.PageCount)
 
         Select Case _clipboardStatus
             Case Is = "ｴﾗｰ発生ＮＧ"

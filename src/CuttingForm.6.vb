@@ -1,4 +1,4 @@
-Imports App.Devices.MainContext.CatalogStore
+Imports My.Forms
 
 Partial Public Class CuttingForm
     Inherits Form

@@ -377,7 +377,7 @@ Partial Public Class CuttingForm
                 CuttingData.PrintedRows(smm_Kazu).Quantity = CuttingData.LinkRecords(sml_No2).Quantity
             Next
             smm_Kensu = smm_Kazu
-            Global.App.Devices.MainContext.CatalogStore.CuttingPlanForm.BuildCombinationText(smm_Syori_Mei, smm_Kumiawase, smm_Kensu)
+            My.Forms.CuttingPlanForm.BuildCombinationText(smm_Syori_Mei, smm_Kumiawase, smm_Kensu)
             smm_Keisu = CuttingData.Lines(sml_No1).JointCount.ToString
             smm_Kakko = "{" & smm_Kumiawase & "}"
             ' The label is the first length, the combination and the material length. Two lines
@@ -485,7 +485,7 @@ Partial Public Class CuttingForm
     End Sub
 
     Private Sub ClearSession()
-        Global.App.Devices.MainContext.CatalogStore.CuttingPlanForm.SaveDataFiles()
+        My.Forms.CuttingPlanForm.SaveDataFiles()
         Call WriteReport()
     End Sub
 
@@ -626,18 +626,18 @@ Partial Public Class CuttingForm
         ' reloaded. It is then written back, so whatever the reload puts there is replaced. Grid
         ' rows are 0-based, hence the -1.
         For sml_No_I2 = 1 To CuttingData.GridRowCount
-            smm_Wk_siyoukenNo(sml_No_I2) = Global.App.Devices.MainContext.CatalogStore.CuttingPlanForm.MainGrid(5, sml_No_I2 - 1).Value
+            smm_Wk_siyoukenNo(sml_No_I2) = My.Forms.CuttingPlanForm.MainGrid(5, sml_No_I2 - 1).Value
         Next
 
         CuttingData.Results(AppState.Mode01).SummaryCount = AppState.Count08
 
         smm_Siyouken = AppState.ExportFolder & "\" & CuttingData.Results(AppState.Mode01).FolderName
 
-        Global.App.Devices.MainContext.CatalogStore.CuttingPlanForm.WriteSummaryFile(smm_Siyouken)
-        Global.App.Devices.MainContext.CatalogStore.CuttingPlanForm.LoadRecordGrid()
+        My.Forms.CuttingPlanForm.WriteSummaryFile(smm_Siyouken)
+        My.Forms.CuttingPlanForm.LoadRecordGrid()
 
         For sml_No_I2 = 1 To CuttingData.GridRowCount
-            Global.App.Devices.MainContext.CatalogStore.CuttingPlanForm.MainGrid(5, sml_No_I2 - 1).Value = smm_Wk_siyoukenNo(sml_No_I2)
+            My.Forms.CuttingPlanForm.MainGrid(5, sml_No_I2 - 1).Value = smm_Wk_siyoukenNo(sml_No_I2)
         Next
 
         Erase smm_Wk_siyoukenNo

@@ -53,7 +53,7 @@ Partial Public Class CuttingPlanForm
             RefreshTally()    ' <<<<<<<<<<<<あり   フォルダに取合データがあればデータグリッド取り込み>>>>>>>>>>>>
             ' With no saved records, the items form grid is reset so an earlier row's results are
             ' not left on screen.
-            App.Devices.MainContext.CatalogStore.MaterialPlanForm.ResetGrid()
+            My.Forms.MaterialPlanForm.ResetGrid()
 
         End If
 
@@ -204,10 +204,10 @@ Partial Public Class CuttingPlanForm
         '2008/12/24 (サブルーチン名)Button4_Click
         '----------------------------------
         Me.Hide()
-        App.Devices.MainContext.CatalogStore.MaterialPlanForm.Hide()
-        App.Devices.MainContext.CatalogStore.ResultListForm.Hide()
+        My.Forms.MaterialPlanForm.Hide()
+        My.Forms.ResultListForm.Hide()
 
-        App.Devices.MainContext.CatalogStore.MainForm.Show()
+        My.Forms.MainForm.Show()
 
     End Sub
 
@@ -233,7 +233,7 @@ Partial Public Class CuttingPlanForm
         Dim resulttime As TimeSpan
         '----------------------------
 
-        App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Clear()
+        My.Forms.ResultListForm.ResultList.Items.Clear()
         TextBoxFileName.Text = ""
 
         start = System.DateTime.Now      '2014/5/30+
@@ -283,10 +283,10 @@ Partial Public Class CuttingPlanForm
                 '----------------------------
         End Select
         '-----------------------------------------------
-        App.Devices.MainContext.CatalogStore.MaterialPlanForm.ResetGrid()      '取合表示エリアのタイトル文字列を消す
+        My.Forms.MaterialPlanForm.ResetGrid()      '取合表示エリアのタイトル文字列を消す
         '2008/11/11 
 
-        App.Devices.MainContext.CatalogStore.MaterialPlanForm.DetailList.Items.Clear()
+        My.Forms.MaterialPlanForm.DetailList.Items.Clear()
 
         AppState.Path08 = "ベストおまかせ取合い"
         '---
@@ -404,9 +404,9 @@ Partial Public Class CuttingPlanForm
 
         t01 = "No,  総合歩留  歩留基準  切断代"
 
-        App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Clear()
-        App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Add(t01)
-        App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Add(" ")
+        My.Forms.ResultListForm.ResultList.Items.Clear()
+        My.Forms.ResultListForm.ResultList.Items.Add(t01)
+        My.Forms.ResultListForm.ResultList.Items.Add(" ")
 
         Dim tyst1, tyst2, tyst3 As Decimal
         Dim f1, st1, st2, st3, t1 As String
@@ -440,7 +440,7 @@ Partial Public Class CuttingPlanForm
             f1 = lp.ToString.PadLeft(3, "0"c) & "    " & st2 & "      "
 
             t1 = f1 & st1 & " " & st3
-            App.Devices.MainContext.CatalogStore.ResultListForm.ResultList.Items.Add(t1)
+            My.Forms.ResultListForm.ResultList.Items.Add(t1)
         Next
 
         ' The first trial after SortPlansByYield supplies the settings for the final normal

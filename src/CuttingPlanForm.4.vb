@@ -848,10 +848,10 @@ Retry_:
         Dim sxz As Single
         Dim sxc As Integer
         fpn = AppState.MemoFolder & "\" & _candidateFileName 'パス名ファイル名の割り当て
-        exists = App.Devices.MainContext.FileHelper.FileSystem.FileExists(fpn) 'ファイルが存在するかの返り値
+        exists = My.Computer.FileSystem.FileExists(fpn) 'ファイルが存在するかの返り値
 
         If exists = True Then 'ファイル在り
-            App.Devices.MainContext.FileHelper.FileSystem.DeleteFile(fpn) 'ファイルdelete
+            My.Computer.FileSystem.DeleteFile(fpn) 'ファイルdelete
             AppState.CurrentProjectName = AppState.CurrentProjectName
             fno = FreeFile() 'ファイルオブジェクトに使われていない番号
             'パス名にファイル名をアサインして書き込み、ファイルｸﾛｰｽﾞ

@@ -21,7 +21,7 @@ Module DataConverter
         AppState.Approver = ""
         ' When the index is missing, the data file size alone decides old or new. When it exists,
         ' that size is checked only for an old index.
-        Select Case App.Devices.MainContext.FileHelper.FileSystem.FileExists(AppState.DrawingTitle)
+        Select Case My.Computer.FileSystem.FileExists(AppState.DrawingTitle)
             Case True
                 AppState.Approver = "ｲﾝﾃﾞｯｸｽﾌｧｲﾙ有り"
                 CheckIndexVersion()
@@ -59,12 +59,12 @@ Module DataConverter
             '＜読み込まれたファイルのバージョンが旧バージョン＞
             Case "旧ﾊﾞｰｼﾞｮﾝ"
                 '未使用のフィールドの非表示
-                App.Devices.MainContext.CatalogStore.MainForm.Hide()
-                App.Devices.MainContext.CatalogStore.MaterialMasterForm.Hide()
-                App.Devices.MainContext.CatalogStore.MaterialForm.Hide()
+                My.Forms.MainForm.Hide()
+                My.Forms.MaterialMasterForm.Hide()
+                My.Forms.MaterialForm.Hide()
 
                 '使用することになったフィールドの表示
-                App.Devices.MainContext.CatalogStore.MemberConversionForm.Show()
+                My.Forms.MemberConversionForm.Show()
 
         End Select
 
@@ -109,7 +109,7 @@ Module DataConverter
                 ' The old index is copied to the import folder, overwriting any file already
                 ' there, before it is read.
                 copyPath = AppState.ImportFolder & "\" & AppState.Option07 & ".IND"
-                App.Devices.MainContext.FileHelper.FileSystem.CopyFile(AppState.DrawingTitle, copyPath, True)
+                My.Computer.FileSystem.CopyFile(AppState.DrawingTitle, copyPath, True)
                 ReadOldIndex()
 
             '＜読み込まれたファイルのバージョンが新バージョン＞
@@ -165,8 +165,8 @@ Module DataConverter
         Loop
         FileClose(fileNo)
 
-        App.Devices.MainContext.CatalogStore.MainForm.Label2.Text = AppState.Designer
-        App.Devices.MainContext.CatalogStore.MainForm.Label3.Text = AppState.Checker
+        My.Forms.MainForm.Label2.Text = AppState.Designer
+        My.Forms.MainForm.Label3.Text = AppState.Checker
 
     End Sub
 
@@ -217,8 +217,8 @@ Module DataConverter
         Loop
         FileClose(fileNo)
 
-        App.Devices.MainContext.CatalogStore.MainForm.Label2.Text = AppState.Designer
-        App.Devices.MainContext.CatalogStore.MainForm.Label3.Text = AppState.Checker
+        My.Forms.MainForm.Label2.Text = AppState.Designer
+        My.Forms.MainForm.Label3.Text = AppState.Checker
 
     End Sub
 
@@ -293,11 +293,11 @@ Module DataConverter
                 ' On failure the index file is deleted, so a stopped conversion leaves no index
                 ' behind for the next run.
                 AppState.DrawingTitle = AppState.ReportFolder & "\" & AppState.Option07 & ".IND"
-                fileExists = App.Devices.MainContext.FileHelper.FileSystem.FileExists(AppState.DrawingTitle)
+                fileExists = My.Computer.FileSystem.FileExists(AppState.DrawingTitle)
                 Select Case fileExists
                     Case False
                     Case True
-                        App.Devices.MainContext.FileHelper.FileSystem.DeleteFile(AppState.DrawingTitle)
+                        My.Computer.FileSystem.DeleteFile(AppState.DrawingTitle)
                 End Select
 
                 AppState.NoteText04 = "データの変換作業は中止"

@@ -86,7 +86,7 @@ Module DecimalRounder
         tailLength = Len(Replace(Mid(valueText, position + 1), ".", ""))
         If tailLength >= 1 Then
             fractionText = Replace(Mid(valueText, position + 1), ".", "")
-            App.Devices.MainContext.CatalogStore.MainForm.FractionTextBox.Text = fractionText
+            My.Forms.MainForm.FractionTextBox.Text = fractionText
         End If
 
         Select Case AppState.LabelText04

@@ -130,25 +130,25 @@ Partial Public Class DestinationEditorForm
             ' Field widths 32, 16, 16 and 14 equal the Shift_JIS byte limits enforced in
             ' ValidateInputs. Changing one without the other lets stored text exceed its column.
             znr = 32
-            App.Devices.MainContext.CatalogStore.OrderSheetForm.PadToByteWidth(trimed, znr, fdt)
+            My.Forms.OrderSheetForm.PadToByteWidth(trimed, znr, fdt)
             bye = bye & fdt & ","
 
             '担当名称
             trimed = yobi
             znr = 16
-            App.Devices.MainContext.CatalogStore.OrderSheetForm.PadToByteWidth(trimed, znr, fdt)
+            My.Forms.OrderSheetForm.PadToByteWidth(trimed, znr, fdt)
             bye = bye & fdt & ","
 
             '住所
             trimed = data
             znr = 16
-            App.Devices.MainContext.CatalogStore.OrderSheetForm.PadToByteWidth(trimed, znr, fdt)
+            My.Forms.OrderSheetForm.PadToByteWidth(trimed, znr, fdt)
             bye = bye & fdt & ","
 
             '電話番号
             trimed = komoku
             znr = 14
-            App.Devices.MainContext.CatalogStore.OrderSheetForm.PadToByteWidth(trimed, znr, fdt)
+            My.Forms.OrderSheetForm.PadToByteWidth(trimed, znr, fdt)
             bye = bye & fdt & ","
 
             '標準／選択
@@ -670,8 +670,8 @@ Partial Public Class DestinationEditorForm
                 End Select
             Case Is = "ﾌﾟﾚﾋﾞｭｰ"
                 AppState.Path01 = "Form31"
-                App.Devices.MainContext.CatalogStore.PrintPreviewForm.PreviewControl.Document = Document
-                App.Devices.MainContext.CatalogStore.PrintPreviewForm.Show()
+                My.Forms.PrintPreviewForm.PreviewControl.Document = Document
+                My.Forms.PrintPreviewForm.Show()
                 Me.Hide()
         End Select
 

@@ -116,12 +116,12 @@ Partial Public Class GroupEditorForm
         Me.Dispose()
         ' After Dispose only the main screens are touched. The section combo is reset to its first
         ' entry before the screens are shown, and focus goes to the code box last.
-        App.Devices.MainContext.CatalogStore.MainForm.LoadMaterialMaster()
-        App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.SelectedIndex = 0
-        App.Devices.MainContext.CatalogStore.MainForm.Show()
-        App.Devices.MainContext.CatalogStore.MaterialMasterForm.Show()
-        App.Devices.MainContext.CatalogStore.MaterialForm.Show()
-        App.Devices.MainContext.CatalogStore.MainForm.TextBox3.Focus()
+        My.Forms.MainForm.LoadMaterialMaster()
+        My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = 0
+        My.Forms.MainForm.Show()
+        My.Forms.MaterialMasterForm.Show()
+        My.Forms.MaterialForm.Show()
+        My.Forms.MainForm.TextBox3.Focus()
 
     End Sub
 
@@ -231,7 +231,7 @@ Partial Public Class GroupEditorForm
             PrintSetup.SavedPrinterName = "Canon98765"
             Call PrintSetup.InitPrinters()
             AppState.DetailText14 = Date.Now.ToString
-            Call App.Devices.MainContext.CatalogStore.MainForm.SaveInitData()
+            Call My.Forms.MainForm.SaveInitData()
 
         End If
     End Sub

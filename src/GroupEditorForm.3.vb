@@ -1,4 +1,3 @@
-Imports App.Devices
 
 Partial Public Class GroupEditorForm
     Inherits Form
@@ -223,7 +222,7 @@ Partial Public Class GroupEditorForm
         End If
         Dim rawKey As String
         rawKey = combined
-        MainContext.CatalogStore.MainForm.FormatDimensionKey(rawKey, formatted)
+        My.Forms.MainForm.FormatDimensionKey(rawKey, formatted)
         result = formatted
 
     End Sub
@@ -480,7 +479,7 @@ Partial Public Class GroupEditorForm
         ' The file is deleted and rebuilt, not overwritten, because FilePut in Random mode never
         ' shortens a file. After a delete, the old last record would otherwise stay on disk and be
         ' read back as a part.
-        MainContext.FileHelper.FileSystem.DeleteFile(CuttingData.GroupFilePath)
+        My.Computer.FileSystem.DeleteFile(CuttingData.GroupFilePath)
         fileNo = CShort(FreeFile())
         FileOpen(fileNo, CuttingData.GroupFilePath, OpenMode.Random, , , Len(CuttingData.PartBuffer))
         For index = 1 To CuttingData.PartCount

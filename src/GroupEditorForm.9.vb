@@ -66,7 +66,7 @@ Partial Public Class GroupEditorForm
         Dim oldFilePath As String = AppState.TemplateFolder + oldFileName
         ' The old file is looked up in TemplateFolder, the same folder the rename works in. When
         ' it is missing the handler stops before any rename.
-        Dim fileFound As Boolean = Global.App.Devices.MainContext.FileHelper.FileSystem.FileExists(oldFilePath)
+        Dim fileFound As Boolean = My.Computer.FileSystem.FileExists(oldFilePath)
         If fileFound = False Then
         Else
             GoTo NextStep
@@ -104,7 +104,7 @@ NextStep:
         ' Only the file name is passed as the new name, without the folder or the leading
         ' backslash used in the old path.
         newFileName = Trim(CuttingData.Groups(PageWidth).FileCode) + ".DAT"
-        Global.App.Devices.MainContext.FileHelper.FileSystem.RenameFile(oldFilePath, newFileName)
+        My.Computer.FileSystem.RenameFile(oldFilePath, newFileName)
         DispatchCommand()
     End Sub
     Private Sub BeginBulkCodeChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelButton.Click

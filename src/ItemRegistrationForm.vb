@@ -1,4 +1,3 @@
-Imports App.Devices
 
 Public Class ItemRegistrationForm
 
@@ -158,8 +157,8 @@ Public Class ItemRegistrationForm
         AppState.Designer = Trim(ItemNameBox.Text)              '物件名称更新
         AppState.Checker = Trim(CategoryNameBox.Text)              '区分名称更新
 
-        MainContext.CatalogStore.MainForm.Label2.Text = AppState.Designer
-        MainContext.CatalogStore.MainForm.Label3.Text = AppState.Checker
+        My.Forms.MainForm.Label2.Text = AppState.Designer
+        My.Forms.MainForm.Label3.Text = AppState.Checker
 
         ' Any other mode writes no index file.
         Select Case AppState.NoteText05
@@ -179,13 +178,13 @@ Public Class ItemRegistrationForm
 
         Select Case AppState.NoteText05
             Case "ﾌｧｲﾙの新規作成"       '新規ﾌｧｲﾙ作成
-                MainContext.CatalogStore.MainForm.ShowInputForm()
+                My.Forms.MainForm.ShowInputForm()
                 Me.Close()
             Case "ｲﾝﾃﾞｯｸｽだけの新規作成", "ﾌｧｲﾙの名称など変更"          'インデックスだけ新規作成
-                MainContext.CatalogStore.MainForm.Show()
+                My.Forms.MainForm.Show()
                 Me.Close()
             Case "ｸﾘｯﾌﾟﾎﾞｰﾄﾞよりのﾃﾞｰﾀ読込み"
-                MainContext.CatalogStore.ClipboardImportForm.Show()
+                My.Forms.ClipboardImportForm.Show()
                 Me.Close()
             Case Else
                 System.Diagnostics.Debugger.Break()

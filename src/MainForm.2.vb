@@ -45,8 +45,8 @@ Partial Public Class MainForm
         SaveInitData()
         ' The two list windows are closed explicitly before End, because End stops the process at
         ' once without running the normal close sequence of forms still open.
-        App.Devices.MainContext.CatalogStore.MaterialMasterForm.Close()
-        App.Devices.MainContext.CatalogStore.MaterialForm.Close()
+        My.Forms.MaterialMasterForm.Close()
+        My.Forms.MaterialForm.Close()
         End
     End Sub
 End Class

@@ -116,7 +116,7 @@ Partial Public Class MainForm
                 'ヘルプ呼び出し
                 e.KeyChar = Chr(0)  '入力された文字
                 gao.Text = ""    '表示クリア
-                App.Devices.MainContext.CatalogStore.HistoryTextForm.Show()
+                My.Forms.HistoryTextForm.Show()
         End Select
     End Sub
 

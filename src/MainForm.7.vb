@@ -40,7 +40,7 @@ Partial Public Class MainForm
     End Sub
     Private Sub ShowRenameForm(sender As System.Object, e As System.EventArgs) Handles ToolbarButtonOne.Click
         AppState.NoteText05 = "ﾌｧｲﾙの名称など変更"
-        App.Devices.MainContext.CatalogStore.ItemRegistrationForm.Show()
+        My.Forms.ItemRegistrationForm.Show()
     End Sub
 
 
@@ -81,8 +81,8 @@ Partial Public Class MainForm
             AppState.CurrentProjectName = AppState.CurrentProjectName
             ' Random mode does not truncate an existing file. Deleting it first stops records
             ' beyond the new PageCount from surviving from an earlier, longer save.
-            If App.Devices.MainContext.FileHelper.FileSystem.FileExists(AppState.Option06) = True Then
-                App.Devices.MainContext.FileHelper.FileSystem.DeleteFile(AppState.Option06)
+            If My.Computer.FileSystem.FileExists(AppState.Option06) = True Then
+                My.Computer.FileSystem.DeleteFile(AppState.Option06)
             End If
             m1 = FreeFile()
             FileOpen(m1, AppState.Option06, OpenMode.Random, , , Len(CuttingData.DetailRecord))
@@ -118,7 +118,7 @@ Partial Public Class MainForm
         rfname = sp1(0) + ".IND"
         fnh = filePath.replace(ex_, rfname)
         AppState.CurrentProjectName = AppState.CurrentProjectName
-        If App.Devices.MainContext.FileHelper.FileSystem.FileExists(fnh) = True Then
+        If My.Computer.FileSystem.FileExists(fnh) = True Then
             Exit Sub
         End If
         AppState.CurrentProjectName = AppState.CurrentProjectName
@@ -449,8 +449,8 @@ Partial Public Class MainForm
 
         ev0 = "見つからない"
         ' The section list is matched against the ProductName text before the first space.
-        For ex0 = 0 To App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.Items.Count - 1
-            gj = Trim$(App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.Items(ex0))
+        For ex0 = 0 To My.Forms.MaterialMasterForm.GroupListBox.Items.Count - 1
+            gj = Trim$(My.Forms.MaterialMasterForm.GroupListBox.Items(ex0))
             If kfn = gj Then
                 mz = ex0
                 ev0 = "見つかった"
@@ -458,7 +458,7 @@ Partial Public Class MainForm
             End If
         Next ex0
         If ev0 = "見つかった" Then
-            App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.SelectedIndex = mz
+            My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = mz
         End If
 
         t2u = Trim$(CuttingData.DetailRows(ln + 1).UnitType)
@@ -497,7 +497,7 @@ Partial Public Class MainForm
         Next i
         If eg1y = "見つかった" Then
             ' Parts is 1-based and PartList is 0-based, so the selected index is i - 1.
-            App.Devices.MainContext.CatalogStore.MaterialMasterForm.MaterialListBox.SelectedIndex = m1 - 1
+            My.Forms.MaterialMasterForm.MaterialListBox.SelectedIndex = m1 - 1
         Else
             Dim kk As String
             kk = "入力された製品ﾏｰｸと同じ部材を探しましたが" & vbCrLf & vbCrLf
@@ -515,8 +515,8 @@ Partial Public Class MainForm
         Dim zvv0 As String
 
         zvv0 = "見つからない"
-        For ex0 = 0 To App.Devices.MainContext.CatalogStore.MaterialForm.MaterialList.Items.Count - 1
-            t2ss = Trim$(App.Devices.MainContext.CatalogStore.MaterialForm.MaterialList.Items(ex0))
+        For ex0 = 0 To My.Forms.MaterialForm.MaterialList.Items.Count - 1
+            t2ss = Trim$(My.Forms.MaterialForm.MaterialList.Items(ex0))
             t2xx = Len(t2ss)
             For m1 = 1 To t2xx
                 w1 = Mid(t2ss, m1, 1)
@@ -534,7 +534,7 @@ Partial Public Class MainForm
             zxv0 = "" : zxv0 = zxv0
         Next ex0
         If zvv0 = "見つかった" Then
-            App.Devices.MainContext.CatalogStore.MaterialForm.MaterialList.SelectedIndex = mz
+            My.Forms.MaterialForm.MaterialList.SelectedIndex = mz
         End If
         ' EditCurrentRow parses the row again and resets OffsetX and OffsetY before filling them.
         EditCurrentRow()

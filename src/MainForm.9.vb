@@ -15,10 +15,10 @@ Partial Public Class MainForm
         ' This form and both list screens are hidden before the main panel opens, leaving only one
         ' screen visible.
         Me.Hide()
-        App.Devices.MainContext.CatalogStore.MaterialMasterForm.Hide()
-        App.Devices.MainContext.CatalogStore.MaterialForm.Hide()
+        My.Forms.MaterialMasterForm.Hide()
+        My.Forms.MaterialForm.Hide()
 
-        App.Devices.MainContext.CatalogStore.DataCopyForm.Show()
+        My.Forms.DataCopyForm.Show()
 
     End Sub
 
@@ -30,9 +30,9 @@ Partial Public Class MainForm
         ' message is shown instead.
         If AppState.PageCount >= 1 Then
             Me.Hide()
-            App.Devices.MainContext.CatalogStore.MaterialMasterForm.Hide()
-            App.Devices.MainContext.CatalogStore.MaterialForm.Hide()
-            App.Devices.MainContext.CatalogStore.DestinationEditorForm.Show()
+            My.Forms.MaterialMasterForm.Hide()
+            My.Forms.MaterialForm.Hide()
+            My.Forms.DestinationEditorForm.Show()
 
 
         Else

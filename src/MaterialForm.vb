@@ -13,14 +13,14 @@ Public Class MaterialForm
                 AppState.PathPart04 = Trim(CuttingData.selectedzai)
         End Select
 
-        App.Devices.MainContext.CatalogStore.MainForm.TextBox9.Text = CuttingData.selectedzai
+        My.Forms.MainForm.TextBox9.Text = CuttingData.selectedzai
         AppState.CurrentProjectName = AppState.CurrentProjectName
 
     End Sub
 
     Private Sub NoMaterialButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NoMaterialButton.Click
         CuttingData.selectedzai = "材質指定無し"
-        App.Devices.MainContext.CatalogStore.MainForm.TextBox9.Text = CuttingData.selectedzai
+        My.Forms.MainForm.TextBox9.Text = CuttingData.selectedzai
     End Sub
 
     Private Sub UpButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpButton.Click

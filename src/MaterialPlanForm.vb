@@ -68,16 +68,16 @@ Public Class MaterialPlanForm
         If AppState.DetailText10 = "未実施" Then
 
             ' The form goes 2 px below the main form's bottom edge, aligned to its left edge.
-            Me.Top = (App.Devices.MainContext.CatalogStore.CuttingPlanForm.Top _
-                           + App.Devices.MainContext.CatalogStore.CuttingPlanForm.Height + 2)
+            Me.Top = (My.Forms.CuttingPlanForm.Top _
+                           + My.Forms.CuttingPlanForm.Height + 2)
             Me.Height = 320
-            Me.Left = App.Devices.MainContext.CatalogStore.CuttingPlanForm.Left
+            Me.Left = My.Forms.CuttingPlanForm.Left
             Me.ShowFirstRowRadio.Checked = True
 
             AppState.DetailText10 = System.DateTime.Now.ToString
 
             '----- 製品名文字列を取得 -----
-            App.Devices.MainContext.CatalogStore.MainForm.SaveInitData()
+            My.Forms.MainForm.SaveInitData()
         End If
     End Sub
     Private Sub MaterialGrid_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles MaterialGrid.CellClick
@@ -134,7 +134,7 @@ Public Class MaterialPlanForm
             作業製品長 = CuttingData.LinkRecords(i).f製品長さ
             製品行位置 = 7
             歩留計算単位数 = 作業製品長
-            App.Devices.MainContext.CatalogStore.CuttingPlanForm.FormatOneDecimal(歩留計算単位数, 製品行位置, 計画内容)
+            My.Forms.CuttingPlanForm.FormatOneDecimal(歩留計算単位数, 製品行位置, 計画内容)
             作業描画情報 = 計画内容
 
             ﾎﾟｲﾝﾄ単位数 = CuttingData.LinkRecords(i).f最大ポイント
@@ -210,22 +210,22 @@ Public Class MaterialPlanForm
                 Case "開いた状態"
                     ' Top, Left and Height are saved before Hide so the "閉じた状態" branch can restore
                     ' them.
-                    AppState.Count18 = App.Devices.MainContext.CatalogStore.ResultListForm.Top
-                    AppState.Count17 = App.Devices.MainContext.CatalogStore.ResultListForm.Left
-                    AppState.Count19 = App.Devices.MainContext.CatalogStore.ResultListForm.Height
-                    App.Devices.MainContext.CatalogStore.ResultListForm.Hide()
+                    AppState.Count18 = My.Forms.ResultListForm.Top
+                    AppState.Count17 = My.Forms.ResultListForm.Left
+                    AppState.Count19 = My.Forms.ResultListForm.Height
+                    My.Forms.ResultListForm.Hide()
                     AppState.Text46 = "閉じた状態"
                     AppState.CurrentProjectName = AppState.CurrentProjectName
 
                 Case "閉じた状態"
-                    App.Devices.MainContext.CatalogStore.ResultListForm.Show()
+                    My.Forms.ResultListForm.Show()
                     ' Location is set after Show. X comes from Count17 (Left) and Y from Count18
                     ' (Top).
-                    App.Devices.MainContext.CatalogStore.ResultListForm.Location = New System.Drawing.Point(AppState.Count17, _
+                    My.Forms.ResultListForm.Location = New System.Drawing.Point(AppState.Count17, _
                                                             AppState.Count18)
-                    App.Devices.MainContext.CatalogStore.ResultListForm.Height = AppState.Count19
+                    My.Forms.ResultListForm.Height = AppState.Count19
 
-                    App.Devices.MainContext.CatalogStore.ResultListForm.LayoutControls()
+                    My.Forms.ResultListForm.LayoutControls()
                     AppState.Text46 = "開いた状態"
                     AppState.CurrentProjectName = AppState.CurrentProjectName
             End Select

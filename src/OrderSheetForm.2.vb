@@ -154,7 +154,7 @@ Partial Public Class OrderSheetForm
             ' Written only after all defaults are set, so a failure above leaves the defaults to
             ' apply again next time.
             AppState.DetailText16 = Date.Now.ToString
-            Global.App.Devices.MainContext.CatalogStore.MainForm.SaveInitData()
+            My.Forms.MainForm.SaveInitData()
         End If
 
         AppState.CurrentProjectName = AppState.CurrentProjectName

@@ -41,7 +41,7 @@ Partial Public Class OrderSheetForm
 
     ' ﾊﾟｽ確認
     Dim fileExists As Boolean    ' ﾌｧｲﾙは存在しているか
-    fileExists = App.Devices.MainContext.FileHelper.FileSystem.FileExists(filPathRate)
+    fileExists = My.Computer.FileSystem.FileExists(filPathRate)
     If fileExists Then
     Else
       valRet = "無し"

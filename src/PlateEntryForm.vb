@@ -8,11 +8,11 @@ Public Class PlateEntryForm
         AppState.Caption01 = "ﾌｫｰﾑ表示中"
         ' The main screen stays disabled while this form is open. ControlBox is off, so only the
         ' two buttons close it, and both must enable it again.
-        App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.Enabled = False
+        My.Forms.MaterialMasterForm.GroupListBox.Enabled = False
         AppState.Caption02 = "重量計算前"
 
-        App.Devices.MainContext.CatalogStore.MainForm.Enabled = False
-        App.Devices.MainContext.CatalogStore.MaterialForm.Enabled = False
+        My.Forms.MainForm.Enabled = False
+        My.Forms.MaterialForm.Enabled = False
         Me.CenterToScreen()
 
         PartNameLabel.Text = CuttingData.PartName
@@ -48,11 +48,11 @@ Public Class PlateEntryForm
         Dim targetName As String = "PL"
         Dim searchResult As String = "見つからない"
 
-        For i = 0 To App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.Items.Count - 1
+        For i = 0 To My.Forms.MaterialMasterForm.GroupListBox.Items.Count - 1
             Dim itemName As String  ' 品名
 
             ' Trim lets padded list entries match "PL".
-            itemName = Trim(App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.Items.Item(i))
+            itemName = Trim(My.Forms.MaterialMasterForm.GroupListBox.Items.Item(i))
             If targetName = itemName Then
                 foundIndex = i
                 searchResult = "見つかった"
@@ -61,7 +61,7 @@ Public Class PlateEntryForm
         Next
 
         If searchResult = "見つかった" Then
-            App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.SelectedIndex = foundIndex
+            My.Forms.MaterialMasterForm.GroupListBox.SelectedIndex = foundIndex
         End If
     End Sub
 
@@ -162,9 +162,9 @@ Public Class PlateEntryForm
 
         Me.TopMost = False
         AppState.Caption01 = "ﾌｫｰﾑ非表示中"
-        App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.Enabled = True
-        App.Devices.MainContext.CatalogStore.MainForm.Enabled = True
-        App.Devices.MainContext.CatalogStore.MaterialForm.Enabled = True
+        My.Forms.MaterialMasterForm.GroupListBox.Enabled = True
+        My.Forms.MainForm.Enabled = True
+        My.Forms.MaterialForm.Enabled = True
 
         ' Size and weight go back only in these entry modes. In "ﾌｫｰﾑﾛｰﾄﾞ状態" the form closes
         ' without copying them, and any other mode reaches Stop before Close.
@@ -173,11 +173,11 @@ Public Class PlateEntryForm
 
                 ' sizeText is set only by CalculateWeight, so confirming before height Enter
                 ' passes no size.
-                App.Devices.MainContext.CatalogStore.MainForm.TextBox4.Text = sizeText
-                App.Devices.MainContext.CatalogStore.MainForm.TextBox7.Text = CuttingData.PieceWeight
-                App.Devices.MainContext.CatalogStore.MainForm.TextBox4.BackColor = AppState.BackgroundColor
-                App.Devices.MainContext.CatalogStore.MainForm.TextBox6.BackColor = AppState.WarningColor
-                App.Devices.MainContext.CatalogStore.MainForm.TextBox6.Focus()
+                My.Forms.MainForm.TextBox4.Text = sizeText
+                My.Forms.MainForm.TextBox7.Text = CuttingData.PieceWeight
+                My.Forms.MainForm.TextBox4.BackColor = AppState.BackgroundColor
+                My.Forms.MainForm.TextBox6.BackColor = AppState.WarningColor
+                My.Forms.MainForm.TextBox6.Focus()
 
             Case "ﾌｫｰﾑﾛｰﾄﾞ状態"
 
@@ -195,9 +195,9 @@ Public Class PlateEntryForm
         AppState.Caption01 = "ﾌｫｰﾑ非表示中"
 
 
-        App.Devices.MainContext.CatalogStore.MaterialMasterForm.GroupListBox.Enabled = True
-        App.Devices.MainContext.CatalogStore.MainForm.Enabled = True
-        App.Devices.MainContext.CatalogStore.MaterialForm.Enabled = True
+        My.Forms.MaterialMasterForm.GroupListBox.Enabled = True
+        My.Forms.MainForm.Enabled = True
+        My.Forms.MaterialForm.Enabled = True
 
 
         Close()

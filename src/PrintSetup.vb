@@ -1,6 +1,5 @@
 Imports System.Drawing.Printing
 Imports System.Text
-Imports App.Devices
 
 Module PrintSetup
 
@@ -325,10 +324,10 @@ Module PrintSetup
         csv = ","
 
         dataFile = AppState.MemoFolder & "\" & SettingsFileName
-        fileExists = MainContext.FileHelper.FileSystem.FileExists(dataFile)
+        fileExists = My.Computer.FileSystem.FileExists(dataFile)
 
         ' The file is always rebuilt from scratch; any earlier data lines are lost.
-        If fileExists Then MainContext.FileHelper.FileSystem.DeleteFile(dataFile)
+        If fileExists Then My.Computer.FileSystem.DeleteFile(dataFile)
         fileNo = CShort(FreeFile())
 
         FileOpen(fileNo, dataFile, OpenMode.Output)

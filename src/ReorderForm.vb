@@ -108,13 +108,13 @@ Public Class ReorderForm
     Dim ix As Integer = AppState.Count11 - 1
     ' Selecting the middle entry first makes the next assignment a change, so SelectedIndexChanged
     ' fires for ix unless ix is that middle index.
-    App.Devices.MainContext.CatalogStore.GroupEditorForm.ItemsList.SelectedIndex = Int(App.Devices.MainContext.CatalogStore.GroupEditorForm.ItemsList.Items.Count / 2)
-    App.Devices.MainContext.CatalogStore.GroupEditorForm.ItemsList.SelectedIndex = ix
+    My.Forms.GroupEditorForm.ItemsList.SelectedIndex = Int(My.Forms.GroupEditorForm.ItemsList.Items.Count / 2)
+    My.Forms.GroupEditorForm.ItemsList.SelectedIndex = ix
     AppState.CurrentProjectName = AppState.CurrentProjectName
     ReDim CuttingData.noksa(1)
 
-    App.Devices.MainContext.CatalogStore.GroupEditorForm.Show()
-    App.Devices.MainContext.CatalogStore.GroupEditorForm.TopPrintRadio.Focus()
+    My.Forms.GroupEditorForm.Show()
+    My.Forms.GroupEditorForm.TopPrintRadio.Focus()
     Me.Dispose()
   End Sub
 

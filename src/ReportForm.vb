@@ -139,7 +139,7 @@ Partial Public Class ReportForm
 
             ' サイズ is not reset for each row, so the key below uses whatever value it holds after
             ' this call.
-            Call App.Devices.MainContext.CatalogStore.MainForm.FormatDimensionKey(切り文字, サイズ)
+            Call My.Forms.MainForm.FormatDimensionKey(切り文字, サイズ)
             Call RowPrinter.RegisterCodes(該当部材名, 単位)
 
             ' The key order follows Text07; with part A, size 100 and grade B, the first order

@@ -154,7 +154,7 @@ Module WeightCalculator
                     weight = TotalOverride
                 End If
                 ' The text box shows the value before rounding.
-                App.Devices.MainContext.CatalogStore.MainForm.TextBox8.Text = weight
+                My.Forms.MainForm.TextBox8.Text = weight
                 Select Case weight
                     ' Any total under 1, including 0, becomes 1 kg. Otherwise it rounds
                     ' half-up: 12.5 gives 13.
