@@ -371,9 +371,9 @@ Partial Public Class CuttingPlanForm
         selectText = AppState.Text09
         ' Any other Text09 value leaves the groups in the order they were first met.
         If selectText = "大きい順" Then
-            RowPrinter.SortPartsByCode()
-        ElseIf selectText = "小さい順" Then
             RowPrinter.SortPartsByCodeDescending()
+        ElseIf selectText = "小さい順" Then
+            RowPrinter.SortPartsByCode()
         End If
 
         Erase markParts

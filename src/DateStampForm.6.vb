@@ -485,9 +485,9 @@ Partial Public Class DateStampForm
         ' Any other value keeps the rows in order of first appearance.
         Select Case AppState.Text09
             Case "大きい順"
-                Call RowPrinter.SortPartsByCode()
-            Case "小さい順"
                 Call RowPrinter.SortPartsByCodeDescending()
+            Case "小さい順"
+                Call RowPrinter.SortPartsByCode()
         End Select
 
         AppState.CurrentProjectName = AppState.CurrentProjectName

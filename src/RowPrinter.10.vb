@@ -126,9 +126,9 @@ Partial Module RowPrinter
 
         Select Case AppState.Text09
             Case "大きい順"
-                Call SortPartsByCode()
-            Case "小さい順"
                 Call SortPartsByCodeDescending()
+            Case "小さい順"
+                Call SortPartsByCode()
         End Select
 
         AppState.CurrentProjectName = AppState.CurrentProjectName

@@ -173,7 +173,7 @@ Partial Module RowPrinter
     ''' <summary>
     ''' Same sort over the first Flag01 summaries, ordered by Code in descending order.
     ''' </summary>
-    Public Sub SortPartsByCode()
+    Public Sub SortPartsByCodeDescending()
 
         'ソート処理
         Dim ix, s1, s2, xi, k, ke, y, nt As Single
@@ -202,7 +202,7 @@ Partial Module RowPrinter
             k = k \ 2
         Loop
     End Sub
-    Public Sub SortPartsByCodeDescending()
+    Public Sub SortPartsByCode()
 
         '****************************************************************************
         '機能 : コードの昇順並べ替え
