@@ -15,7 +15,6 @@ Partial Module RowPrinter
         Dim groupName As String                         '　区分名称
         Dim rowKey, itemName, unitType As String
         Dim weight As Single
-        Dim rowNo As String                             '　行番号
         Dim source As String                            '　品名
         Dim formatted As String                         '　品名
         Dim offset As Single
@@ -26,7 +25,6 @@ Partial Module RowPrinter
             Case "中間の行"
                 rowKey = rowIndex.ToString()
 
-                rowNo = Trim(CuttingData.gr_tasho_col(rowKey).RowNumber)        '行番号
                 itemName = Trim(CuttingData.gr_tasho_col(rowKey).ItemName)      '品名
 
                 '--------------------------------------------------------------
@@ -66,7 +64,7 @@ Partial Module RowPrinter
                         Stop
                 End Select
 
-                ' The row key itself is printed here, not rowNo.
+                ' The row key itself is printed here.
                 text = rowKey                           '行
                 textWidth = graphics.MeasureString(text, AppState.SmallBodyFont).Width
                 ' Right-aligns the row number so it ends half a unit before column 1. Example:
