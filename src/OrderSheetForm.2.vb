@@ -1,7 +1,7 @@
 Partial Public Class OrderSheetForm
     Inherits System.Windows.Forms.Form
 
-    Public CompanyAddress, CompanyName, CompanyPhone, CompanyEmail, TargetSelection, PrintPosition As String
+    Public CompanyAddress, CompanyName, CompanyPhone, CompanyEmail, InitialTab, PrintPosition As String
     Public FormStyle, SortOrder, Remarks, ItemInfoOption, PreviousAddress, PreviousCompanyName, PreviousPhone, PreviousEmail As String
     Public Quantity As Integer
 
@@ -41,7 +41,7 @@ Partial Public Class OrderSheetForm
         AppState.SheetNames(3) = CompanyPhone
         AppState.SheetNames(4) = CompanyEmail
         AppState.SheetNames(5) = AppState.Text36
-        AppState.SheetNames(6) = TargetSelection
+        AppState.SheetNames(6) = InitialTab
         AppState.SheetNames(7) = PrintPosition
         AppState.SheetNames(8) = FormStyle
         AppState.SheetNames(9) = SortOrder
@@ -68,7 +68,7 @@ Partial Public Class OrderSheetForm
     Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         _lastAction = "終了No"
         'ファンクションキーの表示
-        TargetCountLabel.Text = "F19"
+        FunctionKeyLabel.Text = "F19"
         Me.CenterToScreen()
 
         Call LoadBasicSettings()
@@ -131,7 +131,7 @@ Partial Public Class OrderSheetForm
 
             AppState.Text36 = "そのままの画面"
             TwelfthRadioButton.Checked = True
-            TargetSelection = "手配明細"
+            InitialTab = "手配明細"
             ModeRadioFirst.Checked = True
             PrintPosition = "左に印刷"
             EighthRadioButton.Checked = True
@@ -142,7 +142,7 @@ Partial Public Class OrderSheetForm
             ItemInfoOption = "物件情報を書く"
             ThirteenthRadioButton.Checked = True
             CreateOption = "作成しない"
-            StatusRadioClosed.Checked = True
+            NoOrderFileRadio.Checked = True
 
             Call ConfigurePrinterSettings()
 
@@ -355,7 +355,7 @@ Partial Public Class OrderSheetForm
                     Case 5
                         AppState.Text36 = データ
                     Case 6
-                        TargetSelection = データ
+                        InitialTab = データ
                     Case 7
                         PrintPosition = データ
                     Case 8
@@ -380,7 +380,7 @@ Partial Public Class OrderSheetForm
         ThirteenthTextBox.Text = CompanyEmail
 
         '納品書記述　発注者（発行元）
-        NameInput.Text = Remarks
+        PaperSizeInput.Text = Remarks
         ' A value that matches no case leaves the radio buttons as they were.
         Select Case AppState.Text36
             Case "そのままの画面"
@@ -390,7 +390,7 @@ Partial Public Class OrderSheetForm
         End Select
 
         ' The target choice also selects the matching tab.
-        Select Case TargetSelection
+        Select Case InitialTab
             Case "手配先"
                 TenthRadioButton.Checked = True
                 MainTabControl.SelectedTab = FirstTabPage
@@ -432,9 +432,9 @@ Partial Public Class OrderSheetForm
 
         Select Case CreateOption
             Case "作成する"
-                StatusRadioOpen.Checked = True
+                CreateOrderFileRadio.Checked = True
             Case "作成しない"
-                StatusRadioClosed.Checked = True
+                NoOrderFileRadio.Checked = True
         End Select
 
     End Sub
@@ -451,15 +451,15 @@ Partial Public Class OrderSheetForm
         AppState.Text36 = "直ちに戻る"
     End Sub
 
-    Private Sub OnVendorTargetChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles TenthRadioButton.CheckedChanged
-        TargetSelection = "手配先"
+    Private Sub OnVendorTabChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles TenthRadioButton.CheckedChanged
+        InitialTab = "手配先"
     End Sub
 
-    Private Sub OnDeliveryTargetChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles NinthRadioButton.CheckedChanged
-        TargetSelection = "納入先"
+    Private Sub OnDeliveryTabChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles NinthRadioButton.CheckedChanged
+        InitialTab = "納入先"
     End Sub
-    Private Sub OnDetailTargetChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModeRadioFirst.CheckedChanged
-        TargetSelection = "手配明細"
+    Private Sub OnDetailTabChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModeRadioFirst.CheckedChanged
+        InitialTab = "手配明細"
     End Sub
 
     Private Sub OnPrintLeftChecked(ByVal sender As Object, ByVal e As System.EventArgs) Handles EighthRadioButton.CheckedChanged

@@ -451,7 +451,7 @@ Partial Public Class OrderSheetForm
     length = 0
     posNo = 0
 
-    TargetList.Items.Clear()
+    MemberList.Items.Clear()
 
     For i As Integer = 1 To AppState.Count15
       gyo = i - 1
@@ -482,12 +482,12 @@ Partial Public Class OrderSheetForm
 
       CuttingData.Statuses(i).DisplayText = siyou
       ' List index i - 1 is record i; UpdateSelection relies on this.
-      TargetList.Items.Add(siyou)                          ' 有効
+      MemberList.Items.Add(siyou)                          ' 有効
 
       Select Case sentaku
         Case "選択"
           選択数 = 選択数 + 1
-          TargetList.SetItemChecked(gyo, True)     ' チェックボックス
+          MemberList.SetItemChecked(gyo, True)     ' チェックボックス
       End Select
 
     Next
@@ -503,7 +503,7 @@ Partial Public Class OrderSheetForm
   '    進捗・・・　リストボックスの項目をクリック
   ' **************************************************************************
   Private Sub OnSortOrderChanged(ByVal sender As System.Object,
-                                 ByVal e As System.EventArgs) Handles TargetList.Click
+                                 ByVal e As System.EventArgs) Handles MemberList.Click
 
     Call UpdateSelection()
 
@@ -513,7 +513,7 @@ Partial Public Class OrderSheetForm
   '    進捗・・・　リストボックスの項目をダブルクリック
   ' **************************************************************************
   Private Sub OnCountChanged(ByVal sender As System.Object,
-                             ByVal e As System.EventArgs) Handles TargetList.DoubleClick
+                             ByVal e As System.EventArgs) Handles MemberList.DoubleClick
     Call UpdateSelection()
   End Sub
 
@@ -521,7 +521,7 @@ Partial Public Class OrderSheetForm
   '    進捗・・・　リストボックスの項目選択
   ' **************************************************************************
   Private Sub OnFilterChanged(ByVal sender As System.Object,
-                              ByVal e As System.EventArgs) Handles TargetList.SelectedIndexChanged
+                              ByVal e As System.EventArgs) Handles MemberList.SelectedIndexChanged
 
     Call UpdateSelection()
 
@@ -549,12 +549,12 @@ Partial Public Class OrderSheetForm
 
     ' 20190822 START
     ' 番号取得設定
-    selIdx1 = TargetList.SelectedIndex + 1
+    selIdx1 = MemberList.SelectedIndex + 1
     ' 20190822 END
 
     For i As Integer = 1 To AppState.Count15
 
-      Dim tf As Boolean = TargetList.GetItemChecked(i - 1)
+      Dim tf As Boolean = MemberList.GetItemChecked(i - 1)
       Select Case tf
         Case False
           Continue For
@@ -582,7 +582,7 @@ Partial Public Class OrderSheetForm
 
     For i As Integer = 1 To AppState.Count15
 
-      Dim tf As Boolean = TargetList.GetItemChecked(i - 1)
+      Dim tf As Boolean = MemberList.GetItemChecked(i - 1)
       ' SetRowStatus matches OrderItems by SourceRecord, which LoadDataFile sets to the record
       ' index, so this needs RecordNo to equal that index.
       selIdx = CuttingData.Statuses(i).EntryIndex
@@ -656,18 +656,18 @@ Partial Public Class OrderSheetForm
     PrintSetup.SettingsFileName = "F19_手配書_ﾌﾟﾘﾝﾀｰ情報.DAT"
 
     PrintSetup.PrinterList = ItemList
-    PrintSetup.PrintDoc = PosterPrinter
-    PrintSetup.PrinterNameBox = AgeInput
+    PrintSetup.PrintDoc = OrderSheetDocument
+    PrintSetup.PrinterNameBox = PrinterNameInput
     PrintSetup.PaperOrientation = "用紙縦使い"
 
-    PrintSetup.LabelReportLeft = DateCaption
-    PrintSetup.LabelReportTop = HeightCaption
-    PrintSetup.LabelReportRight = RewardCaption
-    PrintSetup.LabelReportBottom = NameCaption
-    PrintSetup.LabelPageWidth = StatusCaption
-    PrintSetup.LabelPageHeight = AddressCaption
-    PrintSetup.LabelLeftMargin = ReferenceCaption
-    PrintSetup.LabelTopMargin = HairCaption
+    PrintSetup.LabelReportLeft = LeftMarginValueLabel
+    PrintSetup.LabelReportTop = RightMarginValueLabel
+    PrintSetup.LabelReportRight = TopMarginValueLabel
+    PrintSetup.LabelReportBottom = BottomMarginValueLabel
+    PrintSetup.LabelPageWidth = PaperWidthValueLabel
+    PrintSetup.LabelPageHeight = PaperHeightValueLabel
+    PrintSetup.LabelLeftMargin = PrintWidthValueLabel
+    PrintSetup.LabelTopMargin = PrintHeightValueLabel
 
     PrintSetup.ReportHeaderText = """;         F19_手配書_ﾌﾟﾘﾝﾀｰ情報.DAT         """
 

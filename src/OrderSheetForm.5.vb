@@ -62,7 +62,7 @@ Partial Public Class OrderSheetForm
     End Sub
 
     ''' <summary>
-    ''' Adds one to com for each checked entry among the first Count15 entries of TargetList; com is
+    ''' Adds one to com for each checked entry among the first Count15 entries of MemberList; com is
     ''' not reset here, so the caller must pass 0. ban is set to the grid's row count.
     ''' </summary>
     Private Sub CountCheckedRows(ByRef com As Object, ByRef ban As Object)
@@ -76,7 +76,7 @@ Partial Public Class OrderSheetForm
         For kes = 1 To AppState.Count15
 
             ' CheckedListBox indexes start at 0 while kes starts at 1.
-            i = TargetList.GetItemChecked(kes - 1)
+            i = MemberList.GetItemChecked(kes - 1)
             Select Case i
                 Case False
                 Case k
@@ -124,10 +124,10 @@ Partial Public Class OrderSheetForm
         End Select
         set_ng = "設定NG"
         Dim unpa1 As Boolean = False
-        With PosterPrinter.PrinterSettings
+        With OrderSheetDocument.PrinterSettings
             For Each unpa2 As System.Drawing.Printing.PaperSize In .PaperSizes
                 If unpa2.Kind = psk Then
-                    PosterPrinter.DefaultPageSettings.PaperSize = unpa2
+                    OrderSheetDocument.DefaultPageSettings.PaperSize = unpa2
                     unpa1 = True
                     set_ng = "設定OK"
                     Exit For
@@ -139,8 +139,8 @@ Partial Public Class OrderSheetForm
         '<<===================== 印刷の向き
 
         Select Case hko
-            Case "横置き" : PosterPrinter.DefaultPageSettings.Landscape = True
-            Case "縦置き" : PosterPrinter.DefaultPageSettings.Landscape = False
+            Case "横置き" : OrderSheetDocument.DefaultPageSettings.Landscape = True
+            Case "縦置き" : OrderSheetDocument.DefaultPageSettings.Landscape = False
         End Select
 
     End Sub
@@ -196,13 +196,13 @@ Partial Public Class OrderSheetForm
         '手配数
         Call AccumulateTotals()
 
-        PrintOptionsDialog.Document = PosterPrinter
+        PrintOptionsDialog.Document = OrderSheetDocument
 
         PrintOptionsDialog.AllowPrintToFile = False
 
         '【予備】
-        PosterPrinter.OriginAtMargins = False
-        PosterPrinter.DocumentName = "よろずや2019 " + AppState.CustomerName + " 手配書"
+        OrderSheetDocument.OriginAtMargins = False
+        OrderSheetDocument.DocumentName = "よろずや2019 " + AppState.CustomerName + " 手配書"
 
         Dim mya As String = AppState.PreviewLabel
 
@@ -211,8 +211,8 @@ Partial Public Class OrderSheetForm
             '印刷の時はプリンターに設定する
             Case "印刷"
                 ' A preview shown before (here under mono) leaves its own controller on the document.
-                PosterPrinter.PrintController = New System.Drawing.Printing.PrintDocument().PrintController
-                PosterPrinter.Print()
+                OrderSheetDocument.PrintController = New System.Drawing.Printing.PrintDocument().PrintController
+                OrderSheetDocument.Print()
 
                 Dim mes As String = AppState.Text36
 
@@ -226,7 +226,7 @@ Partial Public Class OrderSheetForm
 
             'プレビューの時はプレビュー画面へ
             Case "ﾌﾟﾚﾋﾞｭｰ"
-                My.Forms.WantedPosterPrintForm.PrintPreviewControl.Document = PosterPrinter
+                My.Forms.WantedPosterPrintForm.PrintPreviewControl.Document = OrderSheetDocument
                 AppState.Text44 = "Form19"
                 My.Forms.WantedPosterPrintForm.Show()
                 ' The form is hidden, not closed, so it stays available while the preview is
@@ -509,7 +509,7 @@ Partial Public Class OrderSheetForm
         mess = "納入先電話　：" + Trim(SixthTextBox.Text)
         PrintLine(fil_no, mess)
 
-        mess = "希望納期：" + Trim(ReferenceInput.Text)
+        mess = "希望納期：" + Trim(DueDateInput.Text)
         PrintLine(fil_no, mess)
 
         mess = "物件名称：" + Trim(SeventhTextBox.Text)
@@ -633,7 +633,7 @@ Partial Public Class OrderSheetForm
 
     End Sub
 
-    Private Sub OnPrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PosterPrinter.PrintPage
+    Private Sub OnPrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles OrderSheetDocument.PrintPage
 
         Dim gra As Object = MillimeterGraphics.Wrap(e.Graphics)
         ' The offsets are subtracted, so positive Measure01 and Measure02 move the drawing left

@@ -568,7 +568,7 @@ Partial Public Class OrderSheetForm
         End If
 
         lineY = _measure13 - 10.5
-        If ReferenceInput.Text = "" Then
+        If DueDateInput.Text = "" Then
             ' The spaces leave room to write the month and day by hand. The underline matches
             ' the width of whichever text is drawn.
             _stringValue2 = "希望納期：　　月　　日"
@@ -576,7 +576,7 @@ Partial Public Class OrderSheetForm
             kk9 = lineY - 4.5
             g.DrawString(_stringValue2, SmallBodyFont, Brushes.Black, kk3, kk9)
         Else
-            _stringValue2 = "希望納期：" & Trim(ReferenceInput.Text)
+            _stringValue2 = "希望納期：" & Trim(DueDateInput.Text)
             kk3 = _measure11
             kk9 = lineY - 4.5
             g.DrawString(_stringValue2, SmallBodyFont, Brushes.Black, kk3, kk9)

@@ -139,17 +139,17 @@ Partial Public Class OrderSheetForm
         iix = AppState.Measure01 + PrintSetup.LeftMargin
         If iiz > iix Then
             AdjustedWidth = LeftWidth - (iiz - iix)
-            Me.HairInput.BackColor = Color.Pink
+            Me.BasePositionXInput.BackColor = Color.Pink
             Me.SearchResultInput.BackColor = Color.Yellow
         Else
             AdjustedWidth = LeftWidth
-            Me.HairInput.BackColor = SystemColors.Control
+            Me.BasePositionXInput.BackColor = SystemColors.Control
             Me.SearchResultInput.BackColor = SystemColors.Control
         End If
-        Me.HairInput.Text = Format(Me.LeftWidth, "F1") '　表記変換　小数点一位まで　左余白
+        Me.BasePositionXInput.Text = Format(Me.LeftWidth, "F1") '　表記変換　小数点一位まで　左余白
 
-        Me.WeightInput.Text = Format(Me.ContentWidth, "F1") '　表記変換　小数点一位まで　幅
-        Me.HeightInput.Text = Format(ic_kres, "F1") '　表記変換　小数点一位まで　右余白
+        Me.FrameWidthInput.Text = Format(Me.ContentWidth, "F1") '　表記変換　小数点一位まで　幅
+        Me.AllowanceXInput.Text = Format(ic_kres, "F1") '　表記変換　小数点一位まで　右余白
         Me.SearchResultInput.Text = Format(Me.AdjustedWidth, "F1") '　表記変換　小数点一位まで　拘束幅
         'ページ合わせ済み
         ColumnCount = 2
@@ -159,22 +159,22 @@ Partial Public Class OrderSheetForm
         If iiy > by_kres Then
             ' The overrun comes off the top height only; row count and line height stay fixed.
             AdjustedHeight = ContentHeight - (iiy - by_kres)
-            Me.RewardInput.BackColor = Color.Pink
-            Me.EyesInput.BackColor = Color.Yellow
+            Me.BasePositionYInput.BackColor = Color.Pink
+            Me.AdjustedPositionYInput.BackColor = Color.Yellow
         Else
             AdjustedHeight = ContentHeight
-            Me.RewardInput.BackColor = SystemColors.Control
-            Me.EyesInput.BackColor = SystemColors.Control
+            Me.BasePositionYInput.BackColor = SystemColors.Control
+            Me.AdjustedPositionYInput.BackColor = SystemColors.Control
         End If
         AppState.CurrentProjectName = AppState.CurrentProjectName
 
-        Me.RewardInput.Text = Format(ContentHeight, "F1") '　表記変換　小数点一位まで　上余白
+        Me.BasePositionYInput.Text = Format(ContentHeight, "F1") '　表記変換　小数点一位まで　上余白
         ' RowCount is whole, so it is shown with a 行 suffix instead of F1.
-        Me.IssuerInput.Text = RowCount.ToString & "行" '　表記変換　小数点一位まで
-        Me.NoteInput.Text = Format(LineHeight, "F1") '　表記変換　小数点一位まで
-        Me.CrimeInput.Text = Format(add_kres, "F1") '　表記変換　小数点一位まで　行間
-        Me.AddressInput.Text = Format(id_kres, "F1") '　表記変換　小数点一位まで　下余白
-        Me.EyesInput.Text = Format(AdjustedHeight, "F1") '　表記変換　小数点一位まで　上余白
+        Me.RowCountInput.Text = RowCount.ToString & "行" '　表記変換　小数点一位まで
+        Me.LinePitchInput.Text = Format(LineHeight, "F1") '　表記変換　小数点一位まで
+        Me.FrameHeightInput.Text = Format(add_kres, "F1") '　表記変換　小数点一位まで　行間
+        Me.AllowanceYInput.Text = Format(id_kres, "F1") '　表記変換　小数点一位まで　下余白
+        Me.AdjustedPositionYInput.Text = Format(AdjustedHeight, "F1") '　表記変換　小数点一位まで　上余白
         AppState.CurrentProjectName = AppState.CurrentProjectName
     End Sub
 
@@ -189,11 +189,11 @@ Partial Public Class OrderSheetForm
 
         Dim dt As DateTime
         dt = DateTime.Now
-        ReferenceInput.Text = SelectedDate.ToString("ggyy年MM月dd日", ct)
+        DueDateInput.Text = SelectedDate.ToString("ggyy年MM月dd日", ct)
     End Sub
 
     Private Sub ClearDateLabel(sender As Object, e As EventArgs) _
    Handles ClearButton.Click
-        ReferenceInput.Text = ""
+        DueDateInput.Text = ""
     End Sub
 End Class

@@ -3,10 +3,10 @@ Partial Public Class OrderSheetForm
 
     ''' <summary>
     ''' Only the registered title may choose to create; for any other title the choice is forced
-    ''' back to StatusRadioClosed.
+    ''' back to NoOrderFileRadio.
     ''' </summary>
-    Private Sub HandleCreateChecked(sender As Object, e As EventArgs) Handles StatusRadioOpen.CheckedChanged
-        If StatusRadioOpen.Checked = True Then
+    Private Sub HandleCreateChecked(sender As Object, e As EventArgs) Handles CreateOrderFileRadio.CheckedChanged
+        If CreateOrderFileRadio.Checked = True Then
             If AppState.TitleText = "登録ﾕｰｻﾞｰ" Then
                 CreateOption = "作成する"                '2009/05/22
                 AppState.CurrentProjectName = AppState.CurrentProjectName
@@ -16,12 +16,12 @@ Partial Public Class OrderSheetForm
                 MsgBox(msg, , "登録ﾕｰｻﾞｰのみのﾒﾆｭｰ")
                 ' This raises HandleNoCreateChecked, which leaves CreateOption unchanged
                 ' because the same title check fails there too.
-                StatusRadioClosed.Checked = True
+                NoOrderFileRadio.Checked = True
             End If
         End If
     End Sub
-    Private Sub HandleNoCreateChecked(sender As Object, e As EventArgs) Handles StatusRadioClosed.CheckedChanged
-        If StatusRadioClosed.Checked = True Then
+    Private Sub HandleNoCreateChecked(sender As Object, e As EventArgs) Handles NoOrderFileRadio.CheckedChanged
+        If NoOrderFileRadio.Checked = True Then
             If AppState.TitleText = "登録ﾕｰｻﾞｰ" Then
                 CreateOption = "作成しない"              '2009/05/22
                 AppState.CurrentProjectName = AppState.CurrentProjectName

@@ -54,10 +54,10 @@ Partial Class OrderSheetForm
         Me.ThirdGrid = New System.Windows.Forms.DataGridView()
         Me.ColumnNumber = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ColumnName = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnAddress = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnCrime = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnReward = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnNote = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DeliveryContactColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DeliveryAddressColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DeliveryPhoneColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DeliveryStandardColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.SecondTabPage = New System.Windows.Forms.TabPage()
         Me.SaveHint = New System.Windows.Forms.Label()
         Me.SaveStatus = New System.Windows.Forms.Label()
@@ -66,23 +66,23 @@ Partial Class OrderSheetForm
         Me.SearchInput = New System.Windows.Forms.TextBox()
         Me.SaveButton = New System.Windows.Forms.Button()
         Me.FirstGrid = New System.Windows.Forms.DataGridView()
-        Me.ColumnTargetName = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetAge = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetHeight = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetWeight = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetHair = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetEyes = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetAddress = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetCrime = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetReward = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetNote = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetIssuer = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.ColumnTargetReference = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ItemNumberColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.MemberSizeColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.MaterialColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.LengthColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.QuantityColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.AdjustmentColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.TotalQuantityColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PieceWeightColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.OrderWeightColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CutWeightColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.WeightPerMeterColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ItemIndexColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ThirdTabPage = New System.Windows.Forms.TabPage()
         Me.ResetButton = New System.Windows.Forms.Button()
-        Me.TargetGroup = New System.Windows.Forms.GroupBox()
-        Me.StatusRadioOpen = New System.Windows.Forms.RadioButton()
-        Me.StatusRadioClosed = New System.Windows.Forms.RadioButton()
+        Me.OrderFileGroup = New System.Windows.Forms.GroupBox()
+        Me.CreateOrderFileRadio = New System.Windows.Forms.RadioButton()
+        Me.NoOrderFileRadio = New System.Windows.Forms.RadioButton()
         Me.ThirteenthButton = New System.Windows.Forms.Button()
         Me.ThirteenthTextBox = New System.Windows.Forms.TextBox()
         Me.EleventhLabel = New System.Windows.Forms.Label()
@@ -117,44 +117,44 @@ Partial Class OrderSheetForm
         Me.EleventhRadioButton = New System.Windows.Forms.RadioButton()
         Me.TwelfthRadioButton = New System.Windows.Forms.RadioButton()
         Me.DetailsTab = New System.Windows.Forms.TabPage()
-        Me.NoteInput = New System.Windows.Forms.TextBox()
-        Me.NoteHint = New System.Windows.Forms.Label()
-        Me.IssuerInput = New System.Windows.Forms.TextBox()
-        Me.IssuerHint = New System.Windows.Forms.Label()
-        Me.EyesInput = New System.Windows.Forms.TextBox()
-        Me.EyesHint = New System.Windows.Forms.Label()
-        Me.AddressInput = New System.Windows.Forms.TextBox()
-        Me.AddressHint = New System.Windows.Forms.Label()
-        Me.CrimeInput = New System.Windows.Forms.TextBox()
-        Me.CrimeHint = New System.Windows.Forms.Label()
-        Me.RewardInput = New System.Windows.Forms.TextBox()
-        Me.RewardHint = New System.Windows.Forms.Label()
+        Me.LinePitchInput = New System.Windows.Forms.TextBox()
+        Me.LinePitchCaption = New System.Windows.Forms.Label()
+        Me.RowCountInput = New System.Windows.Forms.TextBox()
+        Me.RowCountCaption = New System.Windows.Forms.Label()
+        Me.AdjustedPositionYInput = New System.Windows.Forms.TextBox()
+        Me.AdjustedPositionYCaption = New System.Windows.Forms.Label()
+        Me.AllowanceYInput = New System.Windows.Forms.TextBox()
+        Me.AllowanceYCaption = New System.Windows.Forms.Label()
+        Me.FrameHeightInput = New System.Windows.Forms.TextBox()
+        Me.FrameHeightCaption = New System.Windows.Forms.Label()
+        Me.BasePositionYInput = New System.Windows.Forms.TextBox()
+        Me.BasePositionYCaption = New System.Windows.Forms.Label()
         Me.SearchResultInput = New System.Windows.Forms.TextBox()
         Me.SearchCaption = New System.Windows.Forms.Label()
-        Me.HeightInput = New System.Windows.Forms.TextBox()
-        Me.HeightHint = New System.Windows.Forms.Label()
-        Me.WeightInput = New System.Windows.Forms.TextBox()
-        Me.WeightHint = New System.Windows.Forms.Label()
-        Me.HairInput = New System.Windows.Forms.TextBox()
-        Me.HairHint = New System.Windows.Forms.Label()
-        Me.NameCaption = New System.Windows.Forms.Label()
-        Me.AgeCaption = New System.Windows.Forms.Label()
-        Me.HeightCaption = New System.Windows.Forms.Label()
-        Me.WeightCaption = New System.Windows.Forms.Label()
-        Me.HairCaption = New System.Windows.Forms.Label()
-        Me.EyesCaption = New System.Windows.Forms.Label()
-        Me.AddressCaption = New System.Windows.Forms.Label()
-        Me.CrimeCaption = New System.Windows.Forms.Label()
-        Me.RewardCaption = New System.Windows.Forms.Label()
-        Me.NoteCaption = New System.Windows.Forms.Label()
-        Me.DateCaption = New System.Windows.Forms.Label()
-        Me.IssuerCaption = New System.Windows.Forms.Label()
-        Me.ReferenceCaption = New System.Windows.Forms.Label()
-        Me.SerialCaption = New System.Windows.Forms.Label()
-        Me.StatusCaption = New System.Windows.Forms.Label()
-        Me.CodeCaption = New System.Windows.Forms.Label()
-        Me.NameInput = New System.Windows.Forms.TextBox()
-        Me.NameHint = New System.Windows.Forms.Label()
+        Me.AllowanceXInput = New System.Windows.Forms.TextBox()
+        Me.AllowanceXCaption = New System.Windows.Forms.Label()
+        Me.FrameWidthInput = New System.Windows.Forms.TextBox()
+        Me.FrameWidthCaption = New System.Windows.Forms.Label()
+        Me.BasePositionXInput = New System.Windows.Forms.TextBox()
+        Me.BasePositionXCaption = New System.Windows.Forms.Label()
+        Me.BottomMarginValueLabel = New System.Windows.Forms.Label()
+        Me.BottomMarginCaption = New System.Windows.Forms.Label()
+        Me.RightMarginValueLabel = New System.Windows.Forms.Label()
+        Me.RightMarginCaption = New System.Windows.Forms.Label()
+        Me.PrintHeightValueLabel = New System.Windows.Forms.Label()
+        Me.PrintHeightCaption = New System.Windows.Forms.Label()
+        Me.PaperHeightValueLabel = New System.Windows.Forms.Label()
+        Me.PaperHeightCaption = New System.Windows.Forms.Label()
+        Me.TopMarginValueLabel = New System.Windows.Forms.Label()
+        Me.TopMarginCaption = New System.Windows.Forms.Label()
+        Me.LeftMarginValueLabel = New System.Windows.Forms.Label()
+        Me.LeftMarginCaption = New System.Windows.Forms.Label()
+        Me.PrintWidthValueLabel = New System.Windows.Forms.Label()
+        Me.PrintWidthCaption = New System.Windows.Forms.Label()
+        Me.PaperWidthValueLabel = New System.Windows.Forms.Label()
+        Me.PaperWidthCaption = New System.Windows.Forms.Label()
+        Me.PaperSizeInput = New System.Windows.Forms.TextBox()
+        Me.PaperSizeCaption = New System.Windows.Forms.Label()
         Me.FirstLabel = New System.Windows.Forms.Label()
         Me.FirstTextBox = New System.Windows.Forms.TextBox()
         Me.SecondTextBox = New System.Windows.Forms.TextBox()
@@ -182,18 +182,18 @@ Partial Class OrderSheetForm
         Me.FrameShapes = New Microsoft.VisualBasic.PowerPacks.ShapeContainer()
         Me.DetailShape = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
         Me.BannerShape = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
-        Me.TargetList = New System.Windows.Forms.CheckedListBox()
-        Me.PosterPrinter = New System.Drawing.Printing.PrintDocument()
-        Me.AgeInput = New System.Windows.Forms.TextBox()
-        Me.AgeHint = New System.Windows.Forms.Label()
+        Me.MemberList = New System.Windows.Forms.CheckedListBox()
+        Me.OrderSheetDocument = New System.Drawing.Printing.PrintDocument()
+        Me.PrinterNameInput = New System.Windows.Forms.TextBox()
+        Me.PrinterCaption = New System.Windows.Forms.Label()
         Me.PrintButton = New System.Windows.Forms.Button()
         Me.PageLayoutDialog = New System.Windows.Forms.PageSetupDialog()
         Me.PrintOptionsDialog = New System.Windows.Forms.PrintDialog()
-        Me.ReferenceInput = New System.Windows.Forms.TextBox()
-        Me.ReferenceHint = New System.Windows.Forms.Label()
+        Me.DueDateInput = New System.Windows.Forms.TextBox()
+        Me.DueDateCaption = New System.Windows.Forms.Label()
         Me.DateSelector = New System.Windows.Forms.DateTimePicker()
         Me.ClearButton = New System.Windows.Forms.Button()
-        Me.TargetCountLabel = New System.Windows.Forms.Label()
+        Me.FunctionKeyLabel = New System.Windows.Forms.Label()
         Me.MainTabControl.SuspendLayout()
         Me.FirstTabPage.SuspendLayout()
         CType(Me.SecondGrid, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -202,7 +202,7 @@ Partial Class OrderSheetForm
         Me.SecondTabPage.SuspendLayout()
         CType(Me.FirstGrid, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ThirdTabPage.SuspendLayout()
-        Me.TargetGroup.SuspendLayout()
+        Me.OrderFileGroup.SuspendLayout()
         Me.SixthGroupBox.SuspendLayout()
         Me.FirstGroupBox.SuspendLayout()
         Me.SecondGroupBox.SuspendLayout()
@@ -484,7 +484,7 @@ Partial Class OrderSheetForm
         Me.ThirdGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle4
         Me.ThirdGrid.ColumnHeadersHeight = 30
         Me.ThirdGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.ThirdGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ColumnNumber, Me.ColumnName, Me.ColumnAddress, Me.ColumnCrime, Me.ColumnReward, Me.ColumnNote})
+        Me.ThirdGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ColumnNumber, Me.ColumnName, Me.DeliveryContactColumn, Me.DeliveryAddressColumn, Me.DeliveryPhoneColumn, Me.DeliveryStandardColumn})
         Me.ThirdGrid.Location = New System.Drawing.Point(8, 12)
         Me.ThirdGrid.Name = "DataGridView4"
         Me.ThirdGrid.ReadOnly = True
@@ -511,35 +511,35 @@ Partial Class OrderSheetForm
         Me.ColumnName.ReadOnly = True
         Me.ColumnName.Width = 190
         '
-        'ColumnAddress
+        'DeliveryContactColumn
         '
-        Me.ColumnAddress.HeaderText = "担 当 者"
-        Me.ColumnAddress.Name = "Column23"
-        Me.ColumnAddress.ReadOnly = True
-        Me.ColumnAddress.Width = 110
+        Me.DeliveryContactColumn.HeaderText = "担 当 者"
+        Me.DeliveryContactColumn.Name = "Column23"
+        Me.DeliveryContactColumn.ReadOnly = True
+        Me.DeliveryContactColumn.Width = 110
         '
-        'ColumnCrime
+        'DeliveryAddressColumn
         '
-        Me.ColumnCrime.HeaderText = "住所（概要）"
-        Me.ColumnCrime.Name = "Column24"
-        Me.ColumnCrime.ReadOnly = True
-        Me.ColumnCrime.Width = 110
+        Me.DeliveryAddressColumn.HeaderText = "住所（概要）"
+        Me.DeliveryAddressColumn.Name = "Column24"
+        Me.DeliveryAddressColumn.ReadOnly = True
+        Me.DeliveryAddressColumn.Width = 110
         '
-        'ColumnReward
+        'DeliveryPhoneColumn
         '
-        Me.ColumnReward.HeaderText = "電話番号"
-        Me.ColumnReward.Name = "Column25"
-        Me.ColumnReward.ReadOnly = True
-        Me.ColumnReward.Width = 90
+        Me.DeliveryPhoneColumn.HeaderText = "電話番号"
+        Me.DeliveryPhoneColumn.Name = "Column25"
+        Me.DeliveryPhoneColumn.ReadOnly = True
+        Me.DeliveryPhoneColumn.Width = 90
         '
-        'ColumnNote
+        'DeliveryStandardColumn
         '
         DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.ColumnNote.DefaultCellStyle = DataGridViewCellStyle6
-        Me.ColumnNote.HeaderText = "標準"
-        Me.ColumnNote.Name = "Column26"
-        Me.ColumnNote.ReadOnly = True
-        Me.ColumnNote.Width = 40
+        Me.DeliveryStandardColumn.DefaultCellStyle = DataGridViewCellStyle6
+        Me.DeliveryStandardColumn.HeaderText = "標準"
+        Me.DeliveryStandardColumn.Name = "Column26"
+        Me.DeliveryStandardColumn.ReadOnly = True
+        Me.DeliveryStandardColumn.Width = 40
         '
         'SecondTabPage
         '
@@ -626,7 +626,7 @@ Partial Class OrderSheetForm
         Me.FirstGrid.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle7
         Me.FirstGrid.ColumnHeadersHeight = 30
         Me.FirstGrid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.FirstGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ColumnTargetName, Me.ColumnTargetAge, Me.ColumnTargetHeight, Me.ColumnTargetWeight, Me.ColumnTargetHair, Me.ColumnTargetEyes, Me.ColumnTargetAddress, Me.ColumnTargetCrime, Me.ColumnTargetReward, Me.ColumnTargetNote, Me.ColumnTargetIssuer, Me.ColumnTargetReference})
+        Me.FirstGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.ItemNumberColumn, Me.MemberSizeColumn, Me.MaterialColumn, Me.LengthColumn, Me.QuantityColumn, Me.AdjustmentColumn, Me.TotalQuantityColumn, Me.PieceWeightColumn, Me.OrderWeightColumn, Me.CutWeightColumn, Me.WeightPerMeterColumn, Me.ItemIndexColumn})
         Me.FirstGrid.Location = New System.Drawing.Point(8, 32)
         Me.FirstGrid.Name = "DataGridView1"
         Me.FirstGrid.RowHeadersVisible = False
@@ -636,124 +636,124 @@ Partial Class OrderSheetForm
         Me.FirstGrid.Size = New System.Drawing.Size(703, 222)
         Me.FirstGrid.TabIndex = 0
         '
-        'ColumnTargetName
+        'ItemNumberColumn
         '
         DataGridViewCellStyle8.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.ColumnTargetName.DefaultCellStyle = DataGridViewCellStyle8
-        Me.ColumnTargetName.HeaderText = "No"
-        Me.ColumnTargetName.Name = "Column1"
-        Me.ColumnTargetName.ReadOnly = True
-        Me.ColumnTargetName.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetName.Width = 20
+        Me.ItemNumberColumn.DefaultCellStyle = DataGridViewCellStyle8
+        Me.ItemNumberColumn.HeaderText = "No"
+        Me.ItemNumberColumn.Name = "Column1"
+        Me.ItemNumberColumn.ReadOnly = True
+        Me.ItemNumberColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.ItemNumberColumn.Width = 20
         '
-        'ColumnTargetAge
+        'MemberSizeColumn
         '
-        Me.ColumnTargetAge.HeaderText = "部　材　サ　イ　ズ"
-        Me.ColumnTargetAge.Name = "Column2"
-        Me.ColumnTargetAge.ReadOnly = True
-        Me.ColumnTargetAge.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetAge.Width = 140
+        Me.MemberSizeColumn.HeaderText = "部　材　サ　イ　ズ"
+        Me.MemberSizeColumn.Name = "Column2"
+        Me.MemberSizeColumn.ReadOnly = True
+        Me.MemberSizeColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.MemberSizeColumn.Width = 140
         '
-        'ColumnTargetHeight
+        'MaterialColumn
         '
         DataGridViewCellStyle9.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.ColumnTargetHeight.DefaultCellStyle = DataGridViewCellStyle9
-        Me.ColumnTargetHeight.HeaderText = "材　質"
-        Me.ColumnTargetHeight.Name = "Column3"
-        Me.ColumnTargetHeight.ReadOnly = True
-        Me.ColumnTargetHeight.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetHeight.Width = 80
+        Me.MaterialColumn.DefaultCellStyle = DataGridViewCellStyle9
+        Me.MaterialColumn.HeaderText = "材　質"
+        Me.MaterialColumn.Name = "Column3"
+        Me.MaterialColumn.ReadOnly = True
+        Me.MaterialColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.MaterialColumn.Width = 80
         '
-        'ColumnTargetWeight
+        'LengthColumn
         '
         DataGridViewCellStyle10.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        Me.ColumnTargetWeight.DefaultCellStyle = DataGridViewCellStyle10
-        Me.ColumnTargetWeight.HeaderText = "長　さ"
-        Me.ColumnTargetWeight.Name = "Column4"
-        Me.ColumnTargetWeight.ReadOnly = True
-        Me.ColumnTargetWeight.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetWeight.Width = 60
+        Me.LengthColumn.DefaultCellStyle = DataGridViewCellStyle10
+        Me.LengthColumn.HeaderText = "長　さ"
+        Me.LengthColumn.Name = "Column4"
+        Me.LengthColumn.ReadOnly = True
+        Me.LengthColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.LengthColumn.Width = 60
         '
-        'ColumnTargetHair
+        'QuantityColumn
         '
         DataGridViewCellStyle11.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.ColumnTargetHair.DefaultCellStyle = DataGridViewCellStyle11
-        Me.ColumnTargetHair.HeaderText = "本数"
-        Me.ColumnTargetHair.Name = "Column5"
-        Me.ColumnTargetHair.ReadOnly = True
-        Me.ColumnTargetHair.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetHair.Width = 40
+        Me.QuantityColumn.DefaultCellStyle = DataGridViewCellStyle11
+        Me.QuantityColumn.HeaderText = "本数"
+        Me.QuantityColumn.Name = "Column5"
+        Me.QuantityColumn.ReadOnly = True
+        Me.QuantityColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.QuantityColumn.Width = 40
         '
-        'ColumnTargetEyes
+        'AdjustmentColumn
         '
         DataGridViewCellStyle12.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.ColumnTargetEyes.DefaultCellStyle = DataGridViewCellStyle12
-        Me.ColumnTargetEyes.HeaderText = "調整"
-        Me.ColumnTargetEyes.Name = "Column6"
-        Me.ColumnTargetEyes.ReadOnly = True
-        Me.ColumnTargetEyes.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetEyes.Width = 40
+        Me.AdjustmentColumn.DefaultCellStyle = DataGridViewCellStyle12
+        Me.AdjustmentColumn.HeaderText = "調整"
+        Me.AdjustmentColumn.Name = "Column6"
+        Me.AdjustmentColumn.ReadOnly = True
+        Me.AdjustmentColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.AdjustmentColumn.Width = 40
         '
-        'ColumnTargetAddress
+        'TotalQuantityColumn
         '
         DataGridViewCellStyle13.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.ColumnTargetAddress.DefaultCellStyle = DataGridViewCellStyle13
-        Me.ColumnTargetAddress.HeaderText = "合計本"
-        Me.ColumnTargetAddress.Name = "Column7"
-        Me.ColumnTargetAddress.ReadOnly = True
-        Me.ColumnTargetAddress.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetAddress.Width = 48
+        Me.TotalQuantityColumn.DefaultCellStyle = DataGridViewCellStyle13
+        Me.TotalQuantityColumn.HeaderText = "合計本"
+        Me.TotalQuantityColumn.Name = "Column7"
+        Me.TotalQuantityColumn.ReadOnly = True
+        Me.TotalQuantityColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.TotalQuantityColumn.Width = 48
         '
-        'ColumnTargetCrime
+        'PieceWeightColumn
         '
         DataGridViewCellStyle14.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        Me.ColumnTargetCrime.DefaultCellStyle = DataGridViewCellStyle14
-        Me.ColumnTargetCrime.HeaderText = "Kg/本"
-        Me.ColumnTargetCrime.Name = "Column8"
-        Me.ColumnTargetCrime.ReadOnly = True
-        Me.ColumnTargetCrime.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetCrime.Width = 48
+        Me.PieceWeightColumn.DefaultCellStyle = DataGridViewCellStyle14
+        Me.PieceWeightColumn.HeaderText = "Kg/本"
+        Me.PieceWeightColumn.Name = "Column8"
+        Me.PieceWeightColumn.ReadOnly = True
+        Me.PieceWeightColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.PieceWeightColumn.Width = 48
         '
-        'ColumnTargetReward
+        'OrderWeightColumn
         '
         DataGridViewCellStyle15.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        Me.ColumnTargetReward.DefaultCellStyle = DataGridViewCellStyle15
-        Me.ColumnTargetReward.HeaderText = "手配重量"
-        Me.ColumnTargetReward.Name = "Column9"
-        Me.ColumnTargetReward.ReadOnly = True
-        Me.ColumnTargetReward.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetReward.Width = 60
+        Me.OrderWeightColumn.DefaultCellStyle = DataGridViewCellStyle15
+        Me.OrderWeightColumn.HeaderText = "手配重量"
+        Me.OrderWeightColumn.Name = "Column9"
+        Me.OrderWeightColumn.ReadOnly = True
+        Me.OrderWeightColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.OrderWeightColumn.Width = 60
         '
-        'ColumnTargetNote
+        'CutWeightColumn
         '
         DataGridViewCellStyle16.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        Me.ColumnTargetNote.DefaultCellStyle = DataGridViewCellStyle16
-        Me.ColumnTargetNote.HeaderText = "取合重量"
-        Me.ColumnTargetNote.Name = "Column10"
-        Me.ColumnTargetNote.ReadOnly = True
-        Me.ColumnTargetNote.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetNote.Width = 60
+        Me.CutWeightColumn.DefaultCellStyle = DataGridViewCellStyle16
+        Me.CutWeightColumn.HeaderText = "取合重量"
+        Me.CutWeightColumn.Name = "Column10"
+        Me.CutWeightColumn.ReadOnly = True
+        Me.CutWeightColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.CutWeightColumn.Width = 60
         '
-        'ColumnTargetIssuer
+        'WeightPerMeterColumn
         '
         DataGridViewCellStyle17.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleRight
-        Me.ColumnTargetIssuer.DefaultCellStyle = DataGridViewCellStyle17
-        Me.ColumnTargetIssuer.HeaderText = "Kg/m"
-        Me.ColumnTargetIssuer.Name = "Column14"
-        Me.ColumnTargetIssuer.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.ColumnTargetIssuer.Width = 40
+        Me.WeightPerMeterColumn.DefaultCellStyle = DataGridViewCellStyle17
+        Me.WeightPerMeterColumn.HeaderText = "Kg/m"
+        Me.WeightPerMeterColumn.Name = "Column14"
+        Me.WeightPerMeterColumn.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.WeightPerMeterColumn.Width = 40
         '
-        'ColumnTargetReference
+        'ItemIndexColumn
         '
         DataGridViewCellStyle18.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        Me.ColumnTargetReference.DefaultCellStyle = DataGridViewCellStyle18
-        Me.ColumnTargetReference.HeaderText = "配番"
-        Me.ColumnTargetReference.Name = "Column15"
-        Me.ColumnTargetReference.Width = 40
+        Me.ItemIndexColumn.DefaultCellStyle = DataGridViewCellStyle18
+        Me.ItemIndexColumn.HeaderText = "配番"
+        Me.ItemIndexColumn.Name = "Column15"
+        Me.ItemIndexColumn.Width = 40
         '
         'ThirdTabPage
         '
-        Me.ThirdTabPage.Controls.Add(Me.TargetGroup)
+        Me.ThirdTabPage.Controls.Add(Me.OrderFileGroup)
         Me.ThirdTabPage.Controls.Add(Me.ThirteenthButton)
         Me.ThirdTabPage.Controls.Add(Me.ThirteenthTextBox)
         Me.ThirdTabPage.Controls.Add(Me.EleventhLabel)
@@ -788,38 +788,38 @@ Partial Class OrderSheetForm
         Me.ResetButton.Text = "今の手配ﾃﾞｰﾀ" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "を記録"
         Me.ResetButton.UseVisualStyleBackColor = True
         '
-        'TargetGroup
+        'OrderFileGroup
         '
-        Me.TargetGroup.Controls.Add(Me.StatusRadioOpen)
-        Me.TargetGroup.Controls.Add(Me.StatusRadioClosed)
-        Me.TargetGroup.Location = New System.Drawing.Point(496, 115)
-        Me.TargetGroup.Name = "GroupBox1"
-        Me.TargetGroup.Size = New System.Drawing.Size(109, 66)
-        Me.TargetGroup.TabIndex = 24
-        Me.TargetGroup.TabStop = False
-        Me.TargetGroup.Text = "手配書ﾃﾞｰﾀ作成"
+        Me.OrderFileGroup.Controls.Add(Me.CreateOrderFileRadio)
+        Me.OrderFileGroup.Controls.Add(Me.NoOrderFileRadio)
+        Me.OrderFileGroup.Location = New System.Drawing.Point(496, 115)
+        Me.OrderFileGroup.Name = "GroupBox1"
+        Me.OrderFileGroup.Size = New System.Drawing.Size(109, 66)
+        Me.OrderFileGroup.TabIndex = 24
+        Me.OrderFileGroup.TabStop = False
+        Me.OrderFileGroup.Text = "手配書ﾃﾞｰﾀ作成"
         '
-        'StatusRadioOpen
+        'CreateOrderFileRadio
         '
-        Me.StatusRadioOpen.AutoSize = True
-        Me.StatusRadioOpen.Location = New System.Drawing.Point(9, 21)
-        Me.StatusRadioOpen.Name = "RadioButton2"
-        Me.StatusRadioOpen.Size = New System.Drawing.Size(66, 16)
-        Me.StatusRadioOpen.TabIndex = 1
-        Me.StatusRadioOpen.TabStop = True
-        Me.StatusRadioOpen.Text = "作成する"
-        Me.StatusRadioOpen.UseVisualStyleBackColor = True
+        Me.CreateOrderFileRadio.AutoSize = True
+        Me.CreateOrderFileRadio.Location = New System.Drawing.Point(9, 21)
+        Me.CreateOrderFileRadio.Name = "RadioButton2"
+        Me.CreateOrderFileRadio.Size = New System.Drawing.Size(66, 16)
+        Me.CreateOrderFileRadio.TabIndex = 1
+        Me.CreateOrderFileRadio.TabStop = True
+        Me.CreateOrderFileRadio.Text = "作成する"
+        Me.CreateOrderFileRadio.UseVisualStyleBackColor = True
         '
-        'StatusRadioClosed
+        'NoOrderFileRadio
         '
-        Me.StatusRadioClosed.AutoSize = True
-        Me.StatusRadioClosed.Location = New System.Drawing.Point(9, 41)
-        Me.StatusRadioClosed.Name = "RadioButton17"
-        Me.StatusRadioClosed.Size = New System.Drawing.Size(76, 16)
-        Me.StatusRadioClosed.TabIndex = 0
-        Me.StatusRadioClosed.TabStop = True
-        Me.StatusRadioClosed.Text = "作成しない"
-        Me.StatusRadioClosed.UseVisualStyleBackColor = True
+        Me.NoOrderFileRadio.AutoSize = True
+        Me.NoOrderFileRadio.Location = New System.Drawing.Point(9, 41)
+        Me.NoOrderFileRadio.Name = "RadioButton17"
+        Me.NoOrderFileRadio.Size = New System.Drawing.Size(76, 16)
+        Me.NoOrderFileRadio.TabIndex = 0
+        Me.NoOrderFileRadio.TabStop = True
+        Me.NoOrderFileRadio.Text = "作成しない"
+        Me.NoOrderFileRadio.UseVisualStyleBackColor = True
         '
         'ThirteenthButton
         '
@@ -1161,44 +1161,44 @@ Partial Class OrderSheetForm
         '
         'DetailsTab
         '
-        Me.DetailsTab.Controls.Add(Me.NoteInput)
-        Me.DetailsTab.Controls.Add(Me.NoteHint)
-        Me.DetailsTab.Controls.Add(Me.IssuerInput)
-        Me.DetailsTab.Controls.Add(Me.IssuerHint)
-        Me.DetailsTab.Controls.Add(Me.EyesInput)
-        Me.DetailsTab.Controls.Add(Me.EyesHint)
-        Me.DetailsTab.Controls.Add(Me.AddressInput)
-        Me.DetailsTab.Controls.Add(Me.AddressHint)
-        Me.DetailsTab.Controls.Add(Me.CrimeInput)
-        Me.DetailsTab.Controls.Add(Me.CrimeHint)
-        Me.DetailsTab.Controls.Add(Me.RewardInput)
-        Me.DetailsTab.Controls.Add(Me.RewardHint)
+        Me.DetailsTab.Controls.Add(Me.LinePitchInput)
+        Me.DetailsTab.Controls.Add(Me.LinePitchCaption)
+        Me.DetailsTab.Controls.Add(Me.RowCountInput)
+        Me.DetailsTab.Controls.Add(Me.RowCountCaption)
+        Me.DetailsTab.Controls.Add(Me.AdjustedPositionYInput)
+        Me.DetailsTab.Controls.Add(Me.AdjustedPositionYCaption)
+        Me.DetailsTab.Controls.Add(Me.AllowanceYInput)
+        Me.DetailsTab.Controls.Add(Me.AllowanceYCaption)
+        Me.DetailsTab.Controls.Add(Me.FrameHeightInput)
+        Me.DetailsTab.Controls.Add(Me.FrameHeightCaption)
+        Me.DetailsTab.Controls.Add(Me.BasePositionYInput)
+        Me.DetailsTab.Controls.Add(Me.BasePositionYCaption)
         Me.DetailsTab.Controls.Add(Me.SearchResultInput)
         Me.DetailsTab.Controls.Add(Me.SearchCaption)
-        Me.DetailsTab.Controls.Add(Me.HeightInput)
-        Me.DetailsTab.Controls.Add(Me.HeightHint)
-        Me.DetailsTab.Controls.Add(Me.WeightInput)
-        Me.DetailsTab.Controls.Add(Me.WeightHint)
-        Me.DetailsTab.Controls.Add(Me.HairInput)
-        Me.DetailsTab.Controls.Add(Me.HairHint)
-        Me.DetailsTab.Controls.Add(Me.NameCaption)
-        Me.DetailsTab.Controls.Add(Me.AgeCaption)
-        Me.DetailsTab.Controls.Add(Me.HeightCaption)
-        Me.DetailsTab.Controls.Add(Me.WeightCaption)
-        Me.DetailsTab.Controls.Add(Me.HairCaption)
-        Me.DetailsTab.Controls.Add(Me.EyesCaption)
-        Me.DetailsTab.Controls.Add(Me.AddressCaption)
-        Me.DetailsTab.Controls.Add(Me.CrimeCaption)
-        Me.DetailsTab.Controls.Add(Me.RewardCaption)
-        Me.DetailsTab.Controls.Add(Me.NoteCaption)
-        Me.DetailsTab.Controls.Add(Me.DateCaption)
-        Me.DetailsTab.Controls.Add(Me.IssuerCaption)
-        Me.DetailsTab.Controls.Add(Me.ReferenceCaption)
-        Me.DetailsTab.Controls.Add(Me.SerialCaption)
-        Me.DetailsTab.Controls.Add(Me.StatusCaption)
-        Me.DetailsTab.Controls.Add(Me.CodeCaption)
-        Me.DetailsTab.Controls.Add(Me.NameInput)
-        Me.DetailsTab.Controls.Add(Me.NameHint)
+        Me.DetailsTab.Controls.Add(Me.AllowanceXInput)
+        Me.DetailsTab.Controls.Add(Me.AllowanceXCaption)
+        Me.DetailsTab.Controls.Add(Me.FrameWidthInput)
+        Me.DetailsTab.Controls.Add(Me.FrameWidthCaption)
+        Me.DetailsTab.Controls.Add(Me.BasePositionXInput)
+        Me.DetailsTab.Controls.Add(Me.BasePositionXCaption)
+        Me.DetailsTab.Controls.Add(Me.BottomMarginValueLabel)
+        Me.DetailsTab.Controls.Add(Me.BottomMarginCaption)
+        Me.DetailsTab.Controls.Add(Me.RightMarginValueLabel)
+        Me.DetailsTab.Controls.Add(Me.RightMarginCaption)
+        Me.DetailsTab.Controls.Add(Me.PrintHeightValueLabel)
+        Me.DetailsTab.Controls.Add(Me.PrintHeightCaption)
+        Me.DetailsTab.Controls.Add(Me.PaperHeightValueLabel)
+        Me.DetailsTab.Controls.Add(Me.PaperHeightCaption)
+        Me.DetailsTab.Controls.Add(Me.TopMarginValueLabel)
+        Me.DetailsTab.Controls.Add(Me.TopMarginCaption)
+        Me.DetailsTab.Controls.Add(Me.LeftMarginValueLabel)
+        Me.DetailsTab.Controls.Add(Me.LeftMarginCaption)
+        Me.DetailsTab.Controls.Add(Me.PrintWidthValueLabel)
+        Me.DetailsTab.Controls.Add(Me.PrintWidthCaption)
+        Me.DetailsTab.Controls.Add(Me.PaperWidthValueLabel)
+        Me.DetailsTab.Controls.Add(Me.PaperWidthCaption)
+        Me.DetailsTab.Controls.Add(Me.PaperSizeInput)
+        Me.DetailsTab.Controls.Add(Me.PaperSizeCaption)
         Me.DetailsTab.Location = New System.Drawing.Point(4, 22)
         Me.DetailsTab.Name = "TabPage4"
         Me.DetailsTab.Padding = New System.Windows.Forms.Padding(3)
@@ -1207,119 +1207,119 @@ Partial Class OrderSheetForm
         Me.DetailsTab.Text = "印刷情報"
         Me.DetailsTab.UseVisualStyleBackColor = True
         '
-        'NoteInput
+        'LinePitchInput
         '
-        Me.NoteInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.NoteInput.Location = New System.Drawing.Point(277, 166)
-        Me.NoteInput.Name = "TextBox27"
-        Me.NoteInput.ReadOnly = True
-        Me.NoteInput.Size = New System.Drawing.Size(38, 19)
-        Me.NoteInput.TabIndex = 138
-        Me.NoteInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.LinePitchInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LinePitchInput.Location = New System.Drawing.Point(277, 166)
+        Me.LinePitchInput.Name = "TextBox27"
+        Me.LinePitchInput.ReadOnly = True
+        Me.LinePitchInput.Size = New System.Drawing.Size(38, 19)
+        Me.LinePitchInput.TabIndex = 138
+        Me.LinePitchInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'NoteHint
+        'LinePitchCaption
         '
-        Me.NoteHint.Location = New System.Drawing.Point(155, 168)
-        Me.NoteHint.Name = "Label46"
-        Me.NoteHint.Size = New System.Drawing.Size(116, 17)
-        Me.NoteHint.TabIndex = 137
-        Me.NoteHint.Text = "行のﾋﾟｯﾁ (mm/行) ="
-        Me.NoteHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.LinePitchCaption.Location = New System.Drawing.Point(155, 168)
+        Me.LinePitchCaption.Name = "Label46"
+        Me.LinePitchCaption.Size = New System.Drawing.Size(116, 17)
+        Me.LinePitchCaption.TabIndex = 137
+        Me.LinePitchCaption.Text = "行のﾋﾟｯﾁ (mm/行) ="
+        Me.LinePitchCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'IssuerInput
+        'RowCountInput
         '
-        Me.IssuerInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.IssuerInput.Location = New System.Drawing.Point(277, 143)
-        Me.IssuerInput.Name = "TextBox26"
-        Me.IssuerInput.ReadOnly = True
-        Me.IssuerInput.Size = New System.Drawing.Size(38, 19)
-        Me.IssuerInput.TabIndex = 136
-        Me.IssuerInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.RowCountInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RowCountInput.Location = New System.Drawing.Point(277, 143)
+        Me.RowCountInput.Name = "TextBox26"
+        Me.RowCountInput.ReadOnly = True
+        Me.RowCountInput.Size = New System.Drawing.Size(38, 19)
+        Me.RowCountInput.TabIndex = 136
+        Me.RowCountInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'IssuerHint
+        'RowCountCaption
         '
-        Me.IssuerHint.Location = New System.Drawing.Point(166, 145)
-        Me.IssuerHint.Name = "Label45"
-        Me.IssuerHint.Size = New System.Drawing.Size(105, 17)
-        Me.IssuerHint.TabIndex = 135
-        Me.IssuerHint.Text = "総行数 ="
-        Me.IssuerHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.RowCountCaption.Location = New System.Drawing.Point(166, 145)
+        Me.RowCountCaption.Name = "Label45"
+        Me.RowCountCaption.Size = New System.Drawing.Size(105, 17)
+        Me.RowCountCaption.TabIndex = 135
+        Me.RowCountCaption.Text = "総行数 ="
+        Me.RowCountCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'EyesInput
+        'AdjustedPositionYInput
         '
-        Me.EyesInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.EyesInput.Location = New System.Drawing.Point(277, 236)
-        Me.EyesInput.Name = "TextBox25"
-        Me.EyesInput.ReadOnly = True
-        Me.EyesInput.Size = New System.Drawing.Size(38, 19)
-        Me.EyesInput.TabIndex = 134
-        Me.EyesInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.AdjustedPositionYInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.AdjustedPositionYInput.Location = New System.Drawing.Point(277, 236)
+        Me.AdjustedPositionYInput.Name = "TextBox25"
+        Me.AdjustedPositionYInput.ReadOnly = True
+        Me.AdjustedPositionYInput.Size = New System.Drawing.Size(38, 19)
+        Me.AdjustedPositionYInput.TabIndex = 134
+        Me.AdjustedPositionYInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'EyesHint
+        'AdjustedPositionYCaption
         '
-        Me.EyesHint.Location = New System.Drawing.Point(139, 238)
-        Me.EyesHint.Name = "Label44"
-        Me.EyesHint.Size = New System.Drawing.Size(132, 17)
-        Me.EyesHint.TabIndex = 133
-        Me.EyesHint.Text = "実際の基本印刷位置y ="
-        Me.EyesHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.AdjustedPositionYCaption.Location = New System.Drawing.Point(139, 238)
+        Me.AdjustedPositionYCaption.Name = "Label44"
+        Me.AdjustedPositionYCaption.Size = New System.Drawing.Size(132, 17)
+        Me.AdjustedPositionYCaption.TabIndex = 133
+        Me.AdjustedPositionYCaption.Text = "実際の基本印刷位置y ="
+        Me.AdjustedPositionYCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'AddressInput
+        'AllowanceYInput
         '
-        Me.AddressInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.AddressInput.Location = New System.Drawing.Point(277, 213)
-        Me.AddressInput.Name = "TextBox24"
-        Me.AddressInput.ReadOnly = True
-        Me.AddressInput.Size = New System.Drawing.Size(38, 19)
-        Me.AddressInput.TabIndex = 132
-        Me.AddressInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.AllowanceYInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.AllowanceYInput.Location = New System.Drawing.Point(277, 213)
+        Me.AllowanceYInput.Name = "TextBox24"
+        Me.AllowanceYInput.ReadOnly = True
+        Me.AllowanceYInput.Size = New System.Drawing.Size(38, 19)
+        Me.AllowanceYInput.TabIndex = 132
+        Me.AllowanceYInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'AddressHint
+        'AllowanceYCaption
         '
-        Me.AddressHint.Location = New System.Drawing.Point(166, 215)
-        Me.AddressHint.Name = "Label43"
-        Me.AddressHint.Size = New System.Drawing.Size(105, 17)
-        Me.AddressHint.TabIndex = 131
-        Me.AddressHint.Text = "印刷余裕寸法y ="
-        Me.AddressHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.AllowanceYCaption.Location = New System.Drawing.Point(166, 215)
+        Me.AllowanceYCaption.Name = "Label43"
+        Me.AllowanceYCaption.Size = New System.Drawing.Size(105, 17)
+        Me.AllowanceYCaption.TabIndex = 131
+        Me.AllowanceYCaption.Text = "印刷余裕寸法y ="
+        Me.AllowanceYCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'CrimeInput
+        'FrameHeightInput
         '
-        Me.CrimeInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.CrimeInput.Location = New System.Drawing.Point(277, 189)
-        Me.CrimeInput.Name = "TextBox23"
-        Me.CrimeInput.ReadOnly = True
-        Me.CrimeInput.Size = New System.Drawing.Size(38, 19)
-        Me.CrimeInput.TabIndex = 130
-        Me.CrimeInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.FrameHeightInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.FrameHeightInput.Location = New System.Drawing.Point(277, 189)
+        Me.FrameHeightInput.Name = "TextBox23"
+        Me.FrameHeightInput.ReadOnly = True
+        Me.FrameHeightInput.Size = New System.Drawing.Size(38, 19)
+        Me.FrameHeightInput.TabIndex = 130
+        Me.FrameHeightInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'CrimeHint
+        'FrameHeightCaption
         '
-        Me.CrimeHint.Location = New System.Drawing.Point(166, 191)
-        Me.CrimeHint.Name = "Label42"
-        Me.CrimeHint.Size = New System.Drawing.Size(105, 17)
-        Me.CrimeHint.TabIndex = 129
-        Me.CrimeHint.Text = "印刷枠の必要高さ ="
-        Me.CrimeHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.FrameHeightCaption.Location = New System.Drawing.Point(166, 191)
+        Me.FrameHeightCaption.Name = "Label42"
+        Me.FrameHeightCaption.Size = New System.Drawing.Size(105, 17)
+        Me.FrameHeightCaption.TabIndex = 129
+        Me.FrameHeightCaption.Text = "印刷枠の必要高さ ="
+        Me.FrameHeightCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'RewardInput
+        'BasePositionYInput
         '
-        Me.RewardInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.RewardInput.Location = New System.Drawing.Point(277, 120)
-        Me.RewardInput.Name = "TextBox22"
-        Me.RewardInput.ReadOnly = True
-        Me.RewardInput.Size = New System.Drawing.Size(38, 19)
-        Me.RewardInput.TabIndex = 128
-        Me.RewardInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.BasePositionYInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.BasePositionYInput.Location = New System.Drawing.Point(277, 120)
+        Me.BasePositionYInput.Name = "TextBox22"
+        Me.BasePositionYInput.ReadOnly = True
+        Me.BasePositionYInput.Size = New System.Drawing.Size(38, 19)
+        Me.BasePositionYInput.TabIndex = 128
+        Me.BasePositionYInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'RewardHint
+        'BasePositionYCaption
         '
-        Me.RewardHint.Location = New System.Drawing.Point(166, 122)
-        Me.RewardHint.Name = "Label41"
-        Me.RewardHint.Size = New System.Drawing.Size(105, 17)
-        Me.RewardHint.TabIndex = 127
-        Me.RewardHint.Text = "基本印刷位置y ="
-        Me.RewardHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.BasePositionYCaption.Location = New System.Drawing.Point(166, 122)
+        Me.BasePositionYCaption.Name = "Label41"
+        Me.BasePositionYCaption.Size = New System.Drawing.Size(105, 17)
+        Me.BasePositionYCaption.TabIndex = 127
+        Me.BasePositionYCaption.Text = "基本印刷位置y ="
+        Me.BasePositionYCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'SearchResultInput
         '
@@ -1340,224 +1340,224 @@ Partial Class OrderSheetForm
         Me.SearchCaption.Text = "実際の基本印刷位置x ="
         Me.SearchCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'HeightInput
+        'AllowanceXInput
         '
-        Me.HeightInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.HeightInput.Location = New System.Drawing.Point(277, 62)
-        Me.HeightInput.Name = "TextBox20"
-        Me.HeightInput.ReadOnly = True
-        Me.HeightInput.Size = New System.Drawing.Size(38, 19)
-        Me.HeightInput.TabIndex = 124
-        Me.HeightInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.AllowanceXInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.AllowanceXInput.Location = New System.Drawing.Point(277, 62)
+        Me.AllowanceXInput.Name = "TextBox20"
+        Me.AllowanceXInput.ReadOnly = True
+        Me.AllowanceXInput.Size = New System.Drawing.Size(38, 19)
+        Me.AllowanceXInput.TabIndex = 124
+        Me.AllowanceXInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'HeightHint
+        'AllowanceXCaption
         '
-        Me.HeightHint.Location = New System.Drawing.Point(166, 64)
-        Me.HeightHint.Name = "Label39"
-        Me.HeightHint.Size = New System.Drawing.Size(105, 16)
-        Me.HeightHint.TabIndex = 123
-        Me.HeightHint.Text = "印刷余裕寸法x ="
-        Me.HeightHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.AllowanceXCaption.Location = New System.Drawing.Point(166, 64)
+        Me.AllowanceXCaption.Name = "Label39"
+        Me.AllowanceXCaption.Size = New System.Drawing.Size(105, 16)
+        Me.AllowanceXCaption.TabIndex = 123
+        Me.AllowanceXCaption.Text = "印刷余裕寸法x ="
+        Me.AllowanceXCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'WeightInput
+        'FrameWidthInput
         '
-        Me.WeightInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.WeightInput.Location = New System.Drawing.Point(277, 37)
-        Me.WeightInput.Name = "TextBox19"
-        Me.WeightInput.ReadOnly = True
-        Me.WeightInput.Size = New System.Drawing.Size(38, 19)
-        Me.WeightInput.TabIndex = 122
-        Me.WeightInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.FrameWidthInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.FrameWidthInput.Location = New System.Drawing.Point(277, 37)
+        Me.FrameWidthInput.Name = "TextBox19"
+        Me.FrameWidthInput.ReadOnly = True
+        Me.FrameWidthInput.Size = New System.Drawing.Size(38, 19)
+        Me.FrameWidthInput.TabIndex = 122
+        Me.FrameWidthInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'WeightHint
+        'FrameWidthCaption
         '
-        Me.WeightHint.Location = New System.Drawing.Point(166, 39)
-        Me.WeightHint.Name = "Label38"
-        Me.WeightHint.Size = New System.Drawing.Size(105, 16)
-        Me.WeightHint.TabIndex = 121
-        Me.WeightHint.Text = "印刷枠の必要幅 ="
-        Me.WeightHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.FrameWidthCaption.Location = New System.Drawing.Point(166, 39)
+        Me.FrameWidthCaption.Name = "Label38"
+        Me.FrameWidthCaption.Size = New System.Drawing.Size(105, 16)
+        Me.FrameWidthCaption.TabIndex = 121
+        Me.FrameWidthCaption.Text = "印刷枠の必要幅 ="
+        Me.FrameWidthCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'HairInput
+        'BasePositionXInput
         '
-        Me.HairInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.HairInput.Location = New System.Drawing.Point(277, 14)
-        Me.HairInput.Name = "TextBox18"
-        Me.HairInput.ReadOnly = True
-        Me.HairInput.Size = New System.Drawing.Size(38, 19)
-        Me.HairInput.TabIndex = 120
-        Me.HairInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.BasePositionXInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.BasePositionXInput.Location = New System.Drawing.Point(277, 14)
+        Me.BasePositionXInput.Name = "TextBox18"
+        Me.BasePositionXInput.ReadOnly = True
+        Me.BasePositionXInput.Size = New System.Drawing.Size(38, 19)
+        Me.BasePositionXInput.TabIndex = 120
+        Me.BasePositionXInput.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'HairHint
+        'BasePositionXCaption
         '
-        Me.HairHint.Location = New System.Drawing.Point(166, 16)
-        Me.HairHint.Name = "Label37"
-        Me.HairHint.Size = New System.Drawing.Size(105, 17)
-        Me.HairHint.TabIndex = 119
-        Me.HairHint.Text = "基本印刷位置x ="
-        Me.HairHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.BasePositionXCaption.Location = New System.Drawing.Point(166, 16)
+        Me.BasePositionXCaption.Name = "Label37"
+        Me.BasePositionXCaption.Size = New System.Drawing.Size(105, 17)
+        Me.BasePositionXCaption.TabIndex = 119
+        Me.BasePositionXCaption.Text = "基本印刷位置x ="
+        Me.BasePositionXCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'NameCaption
+        'BottomMarginValueLabel
         '
-        Me.NameCaption.Location = New System.Drawing.Point(77, 162)
-        Me.NameCaption.Name = "Label19"
-        Me.NameCaption.Size = New System.Drawing.Size(30, 14)
-        Me.NameCaption.TabIndex = 118
-        Me.NameCaption.Text = "label19"
-        Me.NameCaption.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BottomMarginValueLabel.Location = New System.Drawing.Point(77, 162)
+        Me.BottomMarginValueLabel.Name = "Label19"
+        Me.BottomMarginValueLabel.Size = New System.Drawing.Size(30, 14)
+        Me.BottomMarginValueLabel.TabIndex = 118
+        Me.BottomMarginValueLabel.Text = "label19"
+        Me.BottomMarginValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'AgeCaption
+        'BottomMarginCaption
         '
-        Me.AgeCaption.Location = New System.Drawing.Point(16, 162)
-        Me.AgeCaption.Name = "Label18"
-        Me.AgeCaption.Size = New System.Drawing.Size(60, 14)
-        Me.AgeCaption.TabIndex = 117
-        Me.AgeCaption.Text = "下ﾏｰｼﾞﾝ ="
-        Me.AgeCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.BottomMarginCaption.Location = New System.Drawing.Point(16, 162)
+        Me.BottomMarginCaption.Name = "Label18"
+        Me.BottomMarginCaption.Size = New System.Drawing.Size(60, 14)
+        Me.BottomMarginCaption.TabIndex = 117
+        Me.BottomMarginCaption.Text = "下ﾏｰｼﾞﾝ ="
+        Me.BottomMarginCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'HeightCaption
+        'RightMarginValueLabel
         '
-        Me.HeightCaption.Location = New System.Drawing.Point(77, 132)
-        Me.HeightCaption.Name = "Label10"
-        Me.HeightCaption.Size = New System.Drawing.Size(30, 14)
-        Me.HeightCaption.TabIndex = 116
-        Me.HeightCaption.Text = "label10"
-        Me.HeightCaption.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.RightMarginValueLabel.Location = New System.Drawing.Point(77, 132)
+        Me.RightMarginValueLabel.Name = "Label10"
+        Me.RightMarginValueLabel.Size = New System.Drawing.Size(30, 14)
+        Me.RightMarginValueLabel.TabIndex = 116
+        Me.RightMarginValueLabel.Text = "label10"
+        Me.RightMarginValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'WeightCaption
+        'RightMarginCaption
         '
-        Me.WeightCaption.Location = New System.Drawing.Point(16, 132)
-        Me.WeightCaption.Name = "Label11"
-        Me.WeightCaption.Size = New System.Drawing.Size(60, 14)
-        Me.WeightCaption.TabIndex = 115
-        Me.WeightCaption.Text = "右ﾏｰｼﾞﾝ ="
-        Me.WeightCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.RightMarginCaption.Location = New System.Drawing.Point(16, 132)
+        Me.RightMarginCaption.Name = "Label11"
+        Me.RightMarginCaption.Size = New System.Drawing.Size(60, 14)
+        Me.RightMarginCaption.TabIndex = 115
+        Me.RightMarginCaption.Text = "右ﾏｰｼﾞﾝ ="
+        Me.RightMarginCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'HairCaption
+        'PrintHeightValueLabel
         '
-        Me.HairCaption.Location = New System.Drawing.Point(74, 96)
-        Me.HairCaption.Name = "Label20"
-        Me.HairCaption.Size = New System.Drawing.Size(45, 14)
-        Me.HairCaption.TabIndex = 114
-        Me.HairCaption.Text = "label20"
-        Me.HairCaption.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.PrintHeightValueLabel.Location = New System.Drawing.Point(74, 96)
+        Me.PrintHeightValueLabel.Name = "Label20"
+        Me.PrintHeightValueLabel.Size = New System.Drawing.Size(45, 14)
+        Me.PrintHeightValueLabel.TabIndex = 114
+        Me.PrintHeightValueLabel.Text = "label20"
+        Me.PrintHeightValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'EyesCaption
+        'PrintHeightCaption
         '
-        Me.EyesCaption.Location = New System.Drawing.Point(14, 96)
-        Me.EyesCaption.Name = "Label21"
-        Me.EyesCaption.Size = New System.Drawing.Size(55, 14)
-        Me.EyesCaption.TabIndex = 113
-        Me.EyesCaption.Text = "印刷高 ="
-        Me.EyesCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.PrintHeightCaption.Location = New System.Drawing.Point(14, 96)
+        Me.PrintHeightCaption.Name = "Label21"
+        Me.PrintHeightCaption.Size = New System.Drawing.Size(55, 14)
+        Me.PrintHeightCaption.TabIndex = 113
+        Me.PrintHeightCaption.Text = "印刷高 ="
+        Me.PrintHeightCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'AddressCaption
+        'PaperHeightValueLabel
         '
-        Me.AddressCaption.Location = New System.Drawing.Point(75, 61)
-        Me.AddressCaption.Name = "Label22"
-        Me.AddressCaption.Size = New System.Drawing.Size(45, 14)
-        Me.AddressCaption.TabIndex = 112
-        Me.AddressCaption.Text = "label22"
-        Me.AddressCaption.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.PaperHeightValueLabel.Location = New System.Drawing.Point(75, 61)
+        Me.PaperHeightValueLabel.Name = "Label22"
+        Me.PaperHeightValueLabel.Size = New System.Drawing.Size(45, 14)
+        Me.PaperHeightValueLabel.TabIndex = 112
+        Me.PaperHeightValueLabel.Text = "label22"
+        Me.PaperHeightValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'CrimeCaption
+        'PaperHeightCaption
         '
-        Me.CrimeCaption.Location = New System.Drawing.Point(14, 61)
-        Me.CrimeCaption.Name = "Label23"
-        Me.CrimeCaption.Size = New System.Drawing.Size(55, 14)
-        Me.CrimeCaption.TabIndex = 111
-        Me.CrimeCaption.Text = "用紙高 ="
-        Me.CrimeCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.PaperHeightCaption.Location = New System.Drawing.Point(14, 61)
+        Me.PaperHeightCaption.Name = "Label23"
+        Me.PaperHeightCaption.Size = New System.Drawing.Size(55, 14)
+        Me.PaperHeightCaption.TabIndex = 111
+        Me.PaperHeightCaption.Text = "用紙高 ="
+        Me.PaperHeightCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'RewardCaption
+        'TopMarginValueLabel
         '
-        Me.RewardCaption.Location = New System.Drawing.Point(77, 148)
-        Me.RewardCaption.Name = "Label24"
-        Me.RewardCaption.Size = New System.Drawing.Size(30, 14)
-        Me.RewardCaption.TabIndex = 110
-        Me.RewardCaption.Text = "label24"
-        Me.RewardCaption.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.TopMarginValueLabel.Location = New System.Drawing.Point(77, 148)
+        Me.TopMarginValueLabel.Name = "Label24"
+        Me.TopMarginValueLabel.Size = New System.Drawing.Size(30, 14)
+        Me.TopMarginValueLabel.TabIndex = 110
+        Me.TopMarginValueLabel.Text = "label24"
+        Me.TopMarginValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'NoteCaption
+        'TopMarginCaption
         '
-        Me.NoteCaption.Location = New System.Drawing.Point(16, 148)
-        Me.NoteCaption.Name = "Label25"
-        Me.NoteCaption.Size = New System.Drawing.Size(60, 14)
-        Me.NoteCaption.TabIndex = 109
-        Me.NoteCaption.Text = "上ﾏｰｼﾞﾝ ="
-        Me.NoteCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.TopMarginCaption.Location = New System.Drawing.Point(16, 148)
+        Me.TopMarginCaption.Name = "Label25"
+        Me.TopMarginCaption.Size = New System.Drawing.Size(60, 14)
+        Me.TopMarginCaption.TabIndex = 109
+        Me.TopMarginCaption.Text = "上ﾏｰｼﾞﾝ ="
+        Me.TopMarginCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'DateCaption
+        'LeftMarginValueLabel
         '
-        Me.DateCaption.Location = New System.Drawing.Point(77, 116)
-        Me.DateCaption.Name = "Label26"
-        Me.DateCaption.Size = New System.Drawing.Size(30, 14)
-        Me.DateCaption.TabIndex = 108
-        Me.DateCaption.Text = "label26"
-        Me.DateCaption.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.LeftMarginValueLabel.Location = New System.Drawing.Point(77, 116)
+        Me.LeftMarginValueLabel.Name = "Label26"
+        Me.LeftMarginValueLabel.Size = New System.Drawing.Size(30, 14)
+        Me.LeftMarginValueLabel.TabIndex = 108
+        Me.LeftMarginValueLabel.Text = "label26"
+        Me.LeftMarginValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'IssuerCaption
+        'LeftMarginCaption
         '
-        Me.IssuerCaption.Location = New System.Drawing.Point(16, 116)
-        Me.IssuerCaption.Name = "Label27"
-        Me.IssuerCaption.Size = New System.Drawing.Size(60, 14)
-        Me.IssuerCaption.TabIndex = 107
-        Me.IssuerCaption.Text = "左ﾏｰｼﾞﾝ ="
-        Me.IssuerCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.LeftMarginCaption.Location = New System.Drawing.Point(16, 116)
+        Me.LeftMarginCaption.Name = "Label27"
+        Me.LeftMarginCaption.Size = New System.Drawing.Size(60, 14)
+        Me.LeftMarginCaption.TabIndex = 107
+        Me.LeftMarginCaption.Text = "左ﾏｰｼﾞﾝ ="
+        Me.LeftMarginCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'ReferenceCaption
+        'PrintWidthValueLabel
         '
-        Me.ReferenceCaption.Location = New System.Drawing.Point(74, 79)
-        Me.ReferenceCaption.Name = "Label28"
-        Me.ReferenceCaption.Size = New System.Drawing.Size(45, 14)
-        Me.ReferenceCaption.TabIndex = 106
-        Me.ReferenceCaption.Text = "label28"
-        Me.ReferenceCaption.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.PrintWidthValueLabel.Location = New System.Drawing.Point(74, 79)
+        Me.PrintWidthValueLabel.Name = "Label28"
+        Me.PrintWidthValueLabel.Size = New System.Drawing.Size(45, 14)
+        Me.PrintWidthValueLabel.TabIndex = 106
+        Me.PrintWidthValueLabel.Text = "label28"
+        Me.PrintWidthValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'SerialCaption
+        'PrintWidthCaption
         '
-        Me.SerialCaption.Location = New System.Drawing.Point(14, 79)
-        Me.SerialCaption.Name = "Label29"
-        Me.SerialCaption.Size = New System.Drawing.Size(55, 14)
-        Me.SerialCaption.TabIndex = 105
-        Me.SerialCaption.Text = "印刷幅 ="
-        Me.SerialCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.PrintWidthCaption.Location = New System.Drawing.Point(14, 79)
+        Me.PrintWidthCaption.Name = "Label29"
+        Me.PrintWidthCaption.Size = New System.Drawing.Size(55, 14)
+        Me.PrintWidthCaption.TabIndex = 105
+        Me.PrintWidthCaption.Text = "印刷幅 ="
+        Me.PrintWidthCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'StatusCaption
+        'PaperWidthValueLabel
         '
-        Me.StatusCaption.Location = New System.Drawing.Point(75, 42)
-        Me.StatusCaption.Name = "Label30"
-        Me.StatusCaption.Size = New System.Drawing.Size(45, 14)
-        Me.StatusCaption.TabIndex = 104
-        Me.StatusCaption.Text = "label30"
-        Me.StatusCaption.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.PaperWidthValueLabel.Location = New System.Drawing.Point(75, 42)
+        Me.PaperWidthValueLabel.Name = "Label30"
+        Me.PaperWidthValueLabel.Size = New System.Drawing.Size(45, 14)
+        Me.PaperWidthValueLabel.TabIndex = 104
+        Me.PaperWidthValueLabel.Text = "label30"
+        Me.PaperWidthValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'CodeCaption
+        'PaperWidthCaption
         '
-        Me.CodeCaption.Location = New System.Drawing.Point(14, 42)
-        Me.CodeCaption.Name = "Label31"
-        Me.CodeCaption.Size = New System.Drawing.Size(55, 14)
-        Me.CodeCaption.TabIndex = 103
-        Me.CodeCaption.Text = "用紙幅 ="
-        Me.CodeCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.PaperWidthCaption.Location = New System.Drawing.Point(14, 42)
+        Me.PaperWidthCaption.Name = "Label31"
+        Me.PaperWidthCaption.Size = New System.Drawing.Size(55, 14)
+        Me.PaperWidthCaption.TabIndex = 103
+        Me.PaperWidthCaption.Text = "用紙幅 ="
+        Me.PaperWidthCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
-        'NameInput
+        'PaperSizeInput
         '
-        Me.NameInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.NameInput.Location = New System.Drawing.Point(94, 14)
-        Me.NameInput.Name = "TextBox10"
-        Me.NameInput.ReadOnly = True
-        Me.NameInput.Size = New System.Drawing.Size(34, 19)
-        Me.NameInput.TabIndex = 102
+        Me.PaperSizeInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.PaperSizeInput.Location = New System.Drawing.Point(94, 14)
+        Me.PaperSizeInput.Name = "TextBox10"
+        Me.PaperSizeInput.ReadOnly = True
+        Me.PaperSizeInput.Size = New System.Drawing.Size(34, 19)
+        Me.PaperSizeInput.TabIndex = 102
         '
-        'NameHint
+        'PaperSizeCaption
         '
-        Me.NameHint.Location = New System.Drawing.Point(18, 16)
-        Me.NameHint.Name = "Label32"
-        Me.NameHint.Size = New System.Drawing.Size(68, 16)
-        Me.NameHint.TabIndex = 101
-        Me.NameHint.Text = "印刷用紙 ="
-        Me.NameHint.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.PaperSizeCaption.Location = New System.Drawing.Point(18, 16)
+        Me.PaperSizeCaption.Name = "Label32"
+        Me.PaperSizeCaption.Size = New System.Drawing.Size(68, 16)
+        Me.PaperSizeCaption.TabIndex = 101
+        Me.PaperSizeCaption.Text = "印刷用紙 ="
+        Me.PaperSizeCaption.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'FirstLabel
         '
@@ -1790,32 +1790,32 @@ Partial Class OrderSheetForm
         Me.BannerShape.Name = "RectangleShape1"
         Me.BannerShape.Size = New System.Drawing.Size(365, 51)
         '
-        'TargetList
+        'MemberList
         '
-        Me.TargetList.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TargetList.FormattingEnabled = True
-        Me.TargetList.Location = New System.Drawing.Point(394, 137)
-        Me.TargetList.Name = "CheckedListBox2"
-        Me.TargetList.Size = New System.Drawing.Size(245, 102)
-        Me.TargetList.TabIndex = 29
+        Me.MemberList.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.MemberList.FormattingEnabled = True
+        Me.MemberList.Location = New System.Drawing.Point(394, 137)
+        Me.MemberList.Name = "CheckedListBox2"
+        Me.MemberList.Size = New System.Drawing.Size(245, 102)
+        Me.MemberList.TabIndex = 29
         '
-        'AgeInput
+        'PrinterNameInput
         '
-        Me.AgeInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.AgeInput.Location = New System.Drawing.Point(444, 6)
-        Me.AgeInput.Name = "TextBox15"
-        Me.AgeInput.ReadOnly = True
-        Me.AgeInput.Size = New System.Drawing.Size(195, 19)
-        Me.AgeInput.TabIndex = 110
+        Me.PrinterNameInput.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.PrinterNameInput.Location = New System.Drawing.Point(444, 6)
+        Me.PrinterNameInput.Name = "TextBox15"
+        Me.PrinterNameInput.ReadOnly = True
+        Me.PrinterNameInput.Size = New System.Drawing.Size(195, 19)
+        Me.PrinterNameInput.TabIndex = 110
         '
-        'AgeHint
+        'PrinterCaption
         '
-        Me.AgeHint.Location = New System.Drawing.Point(357, 7)
-        Me.AgeHint.Name = "Label33"
-        Me.AgeHint.Size = New System.Drawing.Size(97, 17)
-        Me.AgeHint.TabIndex = 109
-        Me.AgeHint.Text = "使用するﾌﾟﾘﾝﾀｰ"
-        Me.AgeHint.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.PrinterCaption.Location = New System.Drawing.Point(357, 7)
+        Me.PrinterCaption.Name = "Label33"
+        Me.PrinterCaption.Size = New System.Drawing.Size(97, 17)
+        Me.PrinterCaption.TabIndex = 109
+        Me.PrinterCaption.Text = "使用するﾌﾟﾘﾝﾀｰ"
+        Me.PrinterCaption.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'PrintButton
         '
@@ -1828,28 +1828,28 @@ Partial Class OrderSheetForm
         '
         'PageLayoutDialog
         '
-        Me.PageLayoutDialog.Document = Me.PosterPrinter
+        Me.PageLayoutDialog.Document = Me.OrderSheetDocument
         '
         'PrintOptionsDialog
         '
-        Me.PrintOptionsDialog.Document = Me.PosterPrinter
+        Me.PrintOptionsDialog.Document = Me.OrderSheetDocument
         Me.PrintOptionsDialog.UseEXDialog = True
         '
-        'ReferenceInput
+        'DueDateInput
         '
-        Me.ReferenceInput.Location = New System.Drawing.Point(80, 82)
-        Me.ReferenceInput.Name = "TextBox28"
-        Me.ReferenceInput.Size = New System.Drawing.Size(112, 19)
-        Me.ReferenceInput.TabIndex = 113
+        Me.DueDateInput.Location = New System.Drawing.Point(80, 82)
+        Me.DueDateInput.Name = "TextBox28"
+        Me.DueDateInput.Size = New System.Drawing.Size(112, 19)
+        Me.DueDateInput.TabIndex = 113
         '
-        'ReferenceHint
+        'DueDateCaption
         '
-        Me.ReferenceHint.AutoSize = True
-        Me.ReferenceHint.Location = New System.Drawing.Point(15, 85)
-        Me.ReferenceHint.Name = "Label47"
-        Me.ReferenceHint.Size = New System.Drawing.Size(59, 12)
-        Me.ReferenceHint.TabIndex = 112
-        Me.ReferenceHint.Text = "希望納期："
+        Me.DueDateCaption.AutoSize = True
+        Me.DueDateCaption.Location = New System.Drawing.Point(15, 85)
+        Me.DueDateCaption.Name = "Label47"
+        Me.DueDateCaption.Size = New System.Drawing.Size(59, 12)
+        Me.DueDateCaption.TabIndex = 112
+        Me.DueDateCaption.Text = "希望納期："
         '
         'DateSelector
         '
@@ -1867,14 +1867,14 @@ Partial Class OrderSheetForm
         Me.ClearButton.Text = "納期ｸﾘｱ"
         Me.ClearButton.UseVisualStyleBackColor = True
         '
-        'TargetCountLabel
+        'FunctionKeyLabel
         '
-        Me.TargetCountLabel.AutoSize = True
-        Me.TargetCountLabel.Location = New System.Drawing.Point(723, 1)
-        Me.TargetCountLabel.Name = "Label48"
-        Me.TargetCountLabel.Size = New System.Drawing.Size(24, 12)
-        Me.TargetCountLabel.TabIndex = 116
-        Me.TargetCountLabel.Text = "F19"
+        Me.FunctionKeyLabel.AutoSize = True
+        Me.FunctionKeyLabel.Location = New System.Drawing.Point(723, 1)
+        Me.FunctionKeyLabel.Name = "Label48"
+        Me.FunctionKeyLabel.Size = New System.Drawing.Size(24, 12)
+        Me.FunctionKeyLabel.TabIndex = 116
+        Me.FunctionKeyLabel.Text = "F19"
         '
         'OrderSheetForm
         '
@@ -1882,15 +1882,15 @@ Partial Class OrderSheetForm
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(757, 548)
         Me.Controls.Add(Me.ResetButton)
-        Me.Controls.Add(Me.TargetCountLabel)
+        Me.Controls.Add(Me.FunctionKeyLabel)
         Me.Controls.Add(Me.ClearButton)
         Me.Controls.Add(Me.DateSelector)
-        Me.Controls.Add(Me.ReferenceInput)
-        Me.Controls.Add(Me.ReferenceHint)
+        Me.Controls.Add(Me.DueDateInput)
+        Me.Controls.Add(Me.DueDateCaption)
         Me.Controls.Add(Me.PrintButton)
-        Me.Controls.Add(Me.AgeInput)
-        Me.Controls.Add(Me.AgeHint)
-        Me.Controls.Add(Me.TargetList)
+        Me.Controls.Add(Me.PrinterNameInput)
+        Me.Controls.Add(Me.PrinterCaption)
+        Me.Controls.Add(Me.MemberList)
         Me.Controls.Add(Me.FifteenthLabel)
         Me.Controls.Add(Me.FourteenthLabel)
         Me.Controls.Add(Me.ThirteenthLabel)
@@ -1932,8 +1932,8 @@ Partial Class OrderSheetForm
         CType(Me.FirstGrid, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ThirdTabPage.ResumeLayout(False)
         Me.ThirdTabPage.PerformLayout()
-        Me.TargetGroup.ResumeLayout(False)
-        Me.TargetGroup.PerformLayout()
+        Me.OrderFileGroup.ResumeLayout(False)
+        Me.OrderFileGroup.PerformLayout()
         Me.SixthGroupBox.ResumeLayout(False)
         Me.SixthGroupBox.PerformLayout()
         Me.FirstGroupBox.ResumeLayout(False)

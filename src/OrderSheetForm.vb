@@ -10,36 +10,36 @@ Partial Public Class OrderSheetForm
 	Friend WithEvents ModeRadioFirst As System.Windows.Forms.RadioButton
 	Friend WithEvents ColumnNumber As System.Windows.Forms.DataGridViewTextBoxColumn
 	Friend WithEvents ColumnName As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnAddress As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnCrime As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnReward As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnNote As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents DeliveryContactColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents DeliveryAddressColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents DeliveryPhoneColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents DeliveryStandardColumn As System.Windows.Forms.DataGridViewTextBoxColumn
 	Friend WithEvents FrameShapes As Microsoft.VisualBasic.PowerPacks.ShapeContainer
 	Friend WithEvents BannerShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
 	Friend WithEvents DetailShape As Microsoft.VisualBasic.PowerPacks.RectangleShape
-	Friend WithEvents TargetList As System.Windows.Forms.CheckedListBox
-	Friend WithEvents PosterPrinter As System.Drawing.Printing.PrintDocument
+	Friend WithEvents MemberList As System.Windows.Forms.CheckedListBox
+	Friend WithEvents OrderSheetDocument As System.Drawing.Printing.PrintDocument
 	Friend WithEvents DetailsTab As System.Windows.Forms.TabPage
-	Friend WithEvents NameCaption As System.Windows.Forms.Label
-	Friend WithEvents AgeCaption As System.Windows.Forms.Label
-	Friend WithEvents HeightCaption As System.Windows.Forms.Label
-	Friend WithEvents WeightCaption As System.Windows.Forms.Label
-	Friend WithEvents HairCaption As System.Windows.Forms.Label
-	Friend WithEvents EyesCaption As System.Windows.Forms.Label
-	Friend WithEvents AddressCaption As System.Windows.Forms.Label
-	Friend WithEvents CrimeCaption As System.Windows.Forms.Label
-	Friend WithEvents RewardCaption As System.Windows.Forms.Label
-	Friend WithEvents NoteCaption As System.Windows.Forms.Label
-	Friend WithEvents DateCaption As System.Windows.Forms.Label
-	Friend WithEvents IssuerCaption As System.Windows.Forms.Label
-	Friend WithEvents ReferenceCaption As System.Windows.Forms.Label
-	Friend WithEvents SerialCaption As System.Windows.Forms.Label
-	Friend WithEvents StatusCaption As System.Windows.Forms.Label
-	Friend WithEvents CodeCaption As System.Windows.Forms.Label
-	Friend WithEvents NameInput As System.Windows.Forms.TextBox
-	Friend WithEvents NameHint As System.Windows.Forms.Label
-	Friend WithEvents AgeInput As System.Windows.Forms.TextBox
-	Friend WithEvents AgeHint As System.Windows.Forms.Label
+	Friend WithEvents BottomMarginValueLabel As System.Windows.Forms.Label
+	Friend WithEvents BottomMarginCaption As System.Windows.Forms.Label
+	Friend WithEvents RightMarginValueLabel As System.Windows.Forms.Label
+	Friend WithEvents RightMarginCaption As System.Windows.Forms.Label
+	Friend WithEvents PrintHeightValueLabel As System.Windows.Forms.Label
+	Friend WithEvents PrintHeightCaption As System.Windows.Forms.Label
+	Friend WithEvents PaperHeightValueLabel As System.Windows.Forms.Label
+	Friend WithEvents PaperHeightCaption As System.Windows.Forms.Label
+	Friend WithEvents TopMarginValueLabel As System.Windows.Forms.Label
+	Friend WithEvents TopMarginCaption As System.Windows.Forms.Label
+	Friend WithEvents LeftMarginValueLabel As System.Windows.Forms.Label
+	Friend WithEvents LeftMarginCaption As System.Windows.Forms.Label
+	Friend WithEvents PrintWidthValueLabel As System.Windows.Forms.Label
+	Friend WithEvents PrintWidthCaption As System.Windows.Forms.Label
+	Friend WithEvents PaperWidthValueLabel As System.Windows.Forms.Label
+	Friend WithEvents PaperWidthCaption As System.Windows.Forms.Label
+	Friend WithEvents PaperSizeInput As System.Windows.Forms.TextBox
+	Friend WithEvents PaperSizeCaption As System.Windows.Forms.Label
+	Friend WithEvents PrinterNameInput As System.Windows.Forms.TextBox
+	Friend WithEvents PrinterCaption As System.Windows.Forms.Label
 	Friend WithEvents PrintButton As System.Windows.Forms.Button
     Friend WithEvents PageLayoutDialog As System.Windows.Forms.PageSetupDialog
     Friend WithEvents PrintOptionsDialog As System.Windows.Forms.PrintDialog
@@ -51,44 +51,44 @@ Partial Public Class OrderSheetForm
 	Friend WithEvents SearchInput As System.Windows.Forms.TextBox
 	Friend WithEvents SearchResultInput As System.Windows.Forms.TextBox
 	Friend WithEvents SearchCaption As System.Windows.Forms.Label
-	Friend WithEvents HeightInput As System.Windows.Forms.TextBox
-	Friend WithEvents HeightHint As System.Windows.Forms.Label
-	Friend WithEvents WeightInput As System.Windows.Forms.TextBox
-	Friend WithEvents WeightHint As System.Windows.Forms.Label
-	Friend WithEvents HairInput As System.Windows.Forms.TextBox
-	Friend WithEvents HairHint As System.Windows.Forms.Label
-	Friend WithEvents EyesInput As System.Windows.Forms.TextBox
-	Friend WithEvents EyesHint As System.Windows.Forms.Label
-	Friend WithEvents AddressInput As System.Windows.Forms.TextBox
-	Friend WithEvents AddressHint As System.Windows.Forms.Label
-	Friend WithEvents CrimeInput As System.Windows.Forms.TextBox
-	Friend WithEvents CrimeHint As System.Windows.Forms.Label
-	Friend WithEvents RewardInput As System.Windows.Forms.TextBox
-	Friend WithEvents RewardHint As System.Windows.Forms.Label
-    Friend WithEvents NoteInput As System.Windows.Forms.TextBox
-    Friend WithEvents NoteHint As System.Windows.Forms.Label
-	Friend WithEvents IssuerInput As System.Windows.Forms.TextBox
-	Friend WithEvents IssuerHint As System.Windows.Forms.Label
-	Friend WithEvents ReferenceInput As System.Windows.Forms.TextBox
-	Friend WithEvents ReferenceHint As System.Windows.Forms.Label
+	Friend WithEvents AllowanceXInput As System.Windows.Forms.TextBox
+	Friend WithEvents AllowanceXCaption As System.Windows.Forms.Label
+	Friend WithEvents FrameWidthInput As System.Windows.Forms.TextBox
+	Friend WithEvents FrameWidthCaption As System.Windows.Forms.Label
+	Friend WithEvents BasePositionXInput As System.Windows.Forms.TextBox
+	Friend WithEvents BasePositionXCaption As System.Windows.Forms.Label
+	Friend WithEvents AdjustedPositionYInput As System.Windows.Forms.TextBox
+	Friend WithEvents AdjustedPositionYCaption As System.Windows.Forms.Label
+	Friend WithEvents AllowanceYInput As System.Windows.Forms.TextBox
+	Friend WithEvents AllowanceYCaption As System.Windows.Forms.Label
+	Friend WithEvents FrameHeightInput As System.Windows.Forms.TextBox
+	Friend WithEvents FrameHeightCaption As System.Windows.Forms.Label
+	Friend WithEvents BasePositionYInput As System.Windows.Forms.TextBox
+	Friend WithEvents BasePositionYCaption As System.Windows.Forms.Label
+    Friend WithEvents LinePitchInput As System.Windows.Forms.TextBox
+    Friend WithEvents LinePitchCaption As System.Windows.Forms.Label
+	Friend WithEvents RowCountInput As System.Windows.Forms.TextBox
+	Friend WithEvents RowCountCaption As System.Windows.Forms.Label
+	Friend WithEvents DueDateInput As System.Windows.Forms.TextBox
+	Friend WithEvents DueDateCaption As System.Windows.Forms.Label
 	Friend WithEvents DateSelector As System.Windows.Forms.DateTimePicker
 	Friend WithEvents ClearButton As System.Windows.Forms.Button
-	Friend WithEvents ColumnTargetName As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnTargetAge As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnTargetHeight As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnTargetWeight As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnTargetHair As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnTargetEyes As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnTargetAddress As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents ColumnTargetCrime As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents ColumnTargetReward As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents ColumnTargetNote As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents ColumnTargetIssuer As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents ColumnTargetReference As System.Windows.Forms.DataGridViewTextBoxColumn
-	Friend WithEvents TargetCountLabel As System.Windows.Forms.Label
-	Friend WithEvents TargetGroup As System.Windows.Forms.GroupBox
-	Friend WithEvents StatusRadioOpen As System.Windows.Forms.RadioButton
-	Friend WithEvents StatusRadioClosed As System.Windows.Forms.RadioButton
+	Friend WithEvents ItemNumberColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents MemberSizeColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents MaterialColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents LengthColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents QuantityColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents AdjustmentColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents TotalQuantityColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PieceWeightColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents OrderWeightColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CutWeightColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents WeightPerMeterColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents ItemIndexColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+	Friend WithEvents FunctionKeyLabel As System.Windows.Forms.Label
+	Friend WithEvents OrderFileGroup As System.Windows.Forms.GroupBox
+	Friend WithEvents CreateOrderFileRadio As System.Windows.Forms.RadioButton
+	Friend WithEvents NoOrderFileRadio As System.Windows.Forms.RadioButton
 	Friend WithEvents ResetButton As System.Windows.Forms.Button
 #End Region
 	Private Sub OnExitClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThirdButton.Click
@@ -101,7 +101,7 @@ Partial Public Class OrderSheetForm
     Private Sub CloseForm()
         _lastAction = "終了OK"
         SaveBasicSettings()
-        RewriteTargetFile()
+        RewriteVendorFile()
         SaveDeliveryFile()
         ' The other windows are shown before this one hides, so focus has somewhere to go.
         My.Forms.CuttingPlanForm.Show()
@@ -119,7 +119,7 @@ Partial Public Class OrderSheetForm
 	''' are the header. Those after it are the footer. Every old data line is dropped and replaced
 	''' from CuttingData.F22_手配先.
 	''' </summary>
-	Private Sub RewriteTargetFile()
+	Private Sub RewriteVendorFile()
 		Dim recordCount As Object
 		Dim headerCount, footerCount As Integer
 		Dim firstChar As String

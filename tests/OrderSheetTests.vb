@@ -81,7 +81,7 @@ Public Class OrderSheetTests
 
     ''' <summary>The sheet's members (its record list), in the plan screen's group order.</summary>
     Private Shared Function Members(sheet As App.Printing.OrderSheetForm) As String()
-        Return sheet.TargetList.Items.Cast(Of String).Select(Function(t) t.Split(","c)(0).Trim()).ToArray()
+        Return sheet.MemberList.Items.Cast(Of String).Select(Function(t) t.Split(","c)(0).Trim()).ToArray()
     End Function
 
     Private Shared Function RowOf(grid As DataGridView, size As String, length As String) As Integer
@@ -100,7 +100,7 @@ Public Class OrderSheetTests
         Assert.True(sheet.Visible)
         Assert.False(Forms.CuttingPlanForm.Visible)
         Assert.Equal(3, CuttingData.ResultCount)
-        Assert.Equal(3, sheet.TargetList.CheckedItems.Count)
+        Assert.Equal(3, sheet.MemberList.CheckedItems.Count)
         ' member by member in the sheet's record order, each member's bars longest first, numbered
         Dim bars As New Dictionary(Of String, String()) From {
             {"H 200x100x5.5x8", {"9000|3|0|3|188|564|564", "6000|2|0|2|125|250|250"}},
@@ -110,12 +110,12 @@ Public Class OrderSheetTests
         Assert.Equal(expected, Enumerable.Range(0, grid.RowCount).Select(Function(r) GridRow(grid, r, 10)))
 
         Dim l = Array.IndexOf(Members(sheet), "L 65x65x6")
-        sheet.TargetList.SetItemChecked(l, False)
-        Raise(sheet.TargetList, "OnClick", EventArgs.Empty)
+        sheet.MemberList.SetItemChecked(l, False)
+        Raise(sheet.MemberList, "OnClick", EventArgs.Empty)
         Assert.Equal(4, grid.RowCount)
         Assert.DoesNotContain("L 65x65x6", Enumerable.Range(0, 4).Select(Function(r) CStr(grid(1, r).Value)))
-        sheet.TargetList.SetItemChecked(l, True)
-        Raise(sheet.TargetList, "OnClick", EventArgs.Empty)
+        sheet.MemberList.SetItemChecked(l, True)
+        Raise(sheet.MemberList, "OnClick", EventArgs.Empty)
         Assert.Equal(5, grid.RowCount)
 
         Dim h = RowOf(grid, "H 200x100x5.5x8", "9000")
@@ -200,9 +200,9 @@ Public Class OrderSheetTests
         sheet.FourteenthRadioButton.Checked = True      ' 物件情報 書かない
         sheet.TenthRadioButton.Checked = True           ' 手配先 tab first
         sheet.DateSelector.Value = New Date(2027, 1, 20)
-        Assert.Equal("令和09年01月20日", sheet.ReferenceInput.Text)
+        Assert.Equal("令和09年01月20日", sheet.DueDateInput.Text)
         Click(sheet.ClearButton)                        ' 納期ｸﾘｱ
-        Assert.Equal("", sheet.ReferenceInput.Text)
+        Assert.Equal("", sheet.DueDateInput.Text)
         Click(sheet.ThirdButton)                        ' 終　了
         Assert.True(Forms.CuttingPlanForm.Visible)
 
@@ -232,7 +232,7 @@ Public Class OrderSheetTests
         Click(sheet.PrintButton)                        ' プレビュー
         Assert.False(sheet.Visible)
         Assert.True(Forms.WantedPosterPrintForm.Visible)
-        Assert.Same(sheet.PosterPrinter, Forms.WantedPosterPrintForm.PrintPreviewControl.Document)
+        Assert.Same(sheet.OrderSheetDocument, Forms.WantedPosterPrintForm.PrintPreviewControl.Document)
         Click(Forms.WantedPosterPrintForm.PrintButton)  ' 印　刷
         Assert.True(sheet.Visible)
 
@@ -260,7 +260,7 @@ Public Class OrderSheetTests
     <Fact>
     Public Sub TooManyRowsForTheStyleAreRefused()
         Dim sheet = OpenSheet(Enumerable.Range(1, 19).Select(Function(i) 3000 + i * 100).ToArray())
-        Assert.Equal(4 + 24, sheet.TargetList.CheckedItems.Count + sheet.FirstGrid.RowCount)
+        Assert.Equal(4 + 24, sheet.MemberList.CheckedItems.Count + sheet.FirstGrid.RowCount)
 
         Click(sheet.PrintButton)                        ' プレビュー, 基本様式: 28 rows fit
         Assert.True(Forms.WantedPosterPrintForm.Visible)
@@ -309,8 +309,8 @@ Public Class OrderSheetTests
     <Fact>
     Public Sub CopiesTheListToTheClipboardAndRecordsNothingUnregistered()
         Dim sheet = OpenSheet()
-        sheet.TargetList.SetItemChecked(Array.IndexOf(Members(sheet), "L 65x65x6"), False)
-        Raise(sheet.TargetList, "OnClick", EventArgs.Empty)
+        sheet.MemberList.SetItemChecked(Array.IndexOf(Members(sheet), "L 65x65x6"), False)
+        Raise(sheet.MemberList, "OnClick", EventArgs.Empty)
 
         Click(sheet.FirstButton)                        ' クリップ複写
         Dim lines = Clipboard.GetText().Split({vbCrLf}, StringSplitOptions.None)
@@ -323,9 +323,9 @@ Public Class OrderSheetTests
                         lines(7 + RowOf(sheet.FirstGrid, "H 200x100x5.5x8", "9000")))
 
         TestData.Answer(DialogResult.OK)
-        sheet.StatusRadioOpen.Checked = True            ' 作成する
+        sheet.CreateOrderFileRadio.Checked = True            ' 作成する
         Assert.Equal({"登録ﾕｰｻﾞｰのみのﾒﾆｭｰ"}, TestData.Messages.Select(Function(m) m.Split(":"c)(0)))
-        Assert.True(sheet.StatusRadioClosed.Checked)
+        Assert.True(sheet.NoOrderFileRadio.Checked)
         Click(sheet.ResetButton)                        ' 今の手配ﾃﾞｰﾀを記録
         Assert.Empty(Directory.GetFiles(AppState.BackupFolder.Replace("\", "/"), "見本.H*"))
     End Sub
