@@ -9,7 +9,7 @@ Public Class CuttingPlanTests
     Private Shared ReadOnly Forms As App.Printing.My.MyProject.MyForms = App.Printing.My.MyProject.Forms
 
     ''' <summary>
-    ''' One member row, stored as the main window's row entry stores it (MainForm.6: mark, size,
+    ''' One member row, stored as the main window's row entry stores it (MainForm.RowEntry: mark, size,
     ''' length, count, piece weight, row weight, material, serial, kg/m, TN/KM/No, formula).
     ''' </summary>
     Private Shared Function Row(mark As String, size As String, length As Single, count As Integer,

@@ -11,7 +11,7 @@ Public Class CuttingTests
     Private Shared ReadOnly Forms As App.Printing.My.MyProject.MyForms = App.Printing.My.MyProject.Forms
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
-    ''' <summary>The member list as the main window's row entry stores it (MainForm.6).</summary>
+    ''' <summary>The member list as the main window's row entry stores it (MainForm.RowEntry).</summary>
     Private Shared Sub LoadMembers()
         Dim rows(,) As Object = {{"G1-1", 2000, 3, 60}, {"G1-2", 1500, 2, 30}}
         ReDim CuttingData.DetailRows(2)
