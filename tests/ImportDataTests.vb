@@ -18,6 +18,17 @@ Public Class ImportDataTests
         TestData.Pump()
         Dim f = Forms.ClipboardImportForm
 
+        ' one row without a line feed, and rows of 7, 7 and 6 fields (7 on average), are refused
+        Dim sheet As String = Clipboard.GetText()
+        Dim zz As String = "A2" & vbTab & "ZZ 50x50" & vbTab & "3000" & vbTab & "1" & vbTab & "SS400" & vbTab & "3.5"
+        For Each pasted As String In {zz & vbTab & "●", zz & vbTab & "●" & vbCrLf & zz & vbTab & "●" & vbCrLf & zz & vbCrLf}
+            Clipboard.SetText(pasted)
+            TestData.Answer(DialogResult.OK)
+            f.LoadDataButton.PerformClick()
+        Next
+        Assert.Equal(2, TestData.Messages.Where(Function(m) m.StartsWith("ﾃﾞｰﾀの数量に矛盾がある")).Count())
+        Clipboard.SetText(sheet)
+
         f.LoadDataButton.PerformClick()
         Assert.Equal(2, f.UnknownCodeList.Items.Count)
         Assert.Contains("ZZ", CStr(f.UnknownCodeList.Items(0)))
@@ -54,6 +65,20 @@ Public Class ImportDataTests
         f.ExitButton.PerformClick()
         TestData.Pump()
         Assert.True(main.Visible)
+
+        ' 材質 moved to the last column: a CRLF row's material keeps no CR
+        main.ToolStripButton11.PerformClick()
+        TestData.Pump()
+        f = Forms.ClipboardImportForm
+        f.ColumnCheckList.SelectedIndex = 4
+        f.MoveDownButton.PerformClick()
+        f.MoveDownButton.PerformClick()
+        Clipboard.SetText("B1" & vbTab & "H-200x100" & vbTab & "6000" & vbTab & "2" & vbTab & "20.9" & vbTab & "○" & vbTab & "SS400" & vbCrLf)
+        AnswerFileDialog(main.SaveFileDialog1, Path.Combine(Path.GetFullPath(AppState.ReportFolder), "取込C.MEI"))
+        TestData.Answer(DialogResult.Yes)
+        f.LoadDataButton.PerformClick()
+        TestData.Pump()
+        Assert.Equal("SS400", CuttingData.DetailRows(1).Material)
     End Sub
 
     ' ---- job 2: data folder ----
@@ -67,6 +92,7 @@ Public Class ImportDataTests
             File.SetLastWriteTime(Path.Combine(folder, "A01" & ext), New Date(2024, 12, 1))
             File.SetLastWriteTime(Path.Combine(folder, "B02" & ext), New Date(2024, 12, 2))
         Next
+        File.WriteAllText(Path.Combine(folder, "README"), "")   ' a file without any "." is passed over
         main.ToolbarButtonFive.PerformClick()
         TestData.Pump()
         Dim f = Forms.DataFolderForm
@@ -74,6 +100,14 @@ Public Class ImportDataTests
         Assert.False(main.Visible)
         Assert.Equal({"A01", "B02"}, ListedFiles(f))
         Assert.Equal({"1", "A01", "2024/12/01", "試験物件", "1階", "2"}, Enumerable.Range(0, 6).Select(Function(c) CStr(f.FileGrid(c, 0).Value)).ToArray())
+
+        ' the blank last row selected: 削除 asks nothing and 開く opens nothing
+        SelectFileRow(f, 2)
+        f.DeleteSelectedButton.PerformClick()
+        f.OpenRowButton.PerformClick()
+        Assert.Empty(TestData.Messages)
+        Assert.True(f.Visible)
+        Assert.Equal({"A01", "B02"}, ListedFiles(f))
 
         f.NewestFirstRadio.Checked = True
         Assert.Equal({"B02", "A01"}, ListedFiles(f))

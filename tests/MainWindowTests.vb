@@ -279,6 +279,14 @@ Public Class MainWindowTests
         Assert.Contains("指定行の削除", TestData.Messages.Last())
         Assert.Equal(3, AppState.PageCount)
         Assert.Equal({"G1", "G2", "C1", ""}, {Cell(main, 1, 0), Cell(main, 1, 1), Cell(main, 1, 2), Cell(main, 1, 3)})
+
+        ' その行削除 with the top-left cell (column 0 of row 1) selected: that row goes.
+        main.DataGridView1.ClearSelection()
+        main.DataGridView1.CurrentCell = main.DataGridView1(0, 0)
+        GetType(DataGridView).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main.DataGridView1, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+        Answer(Box(DialogResult.Yes))
+        main.Button3.PerformClick()
+        Assert.Equal("G2 C1", Marks(main))
     End Sub
     <Fact>
     Public Sub RowToolsCopyCutPasteAndChangeSelectedRowsTogether()
@@ -339,6 +347,16 @@ Public Class MainWindowTests
         main.ToolMenuItemThree.PerformClick()        ' 組立品に一括変更
         Assert.Equal("●", Cell(main, 8, 4))
         Assert.Equal("non", Cell(main, 7, 2))
+
+        ' ﾏｰｸの重複確認 with 33 rows of one mark: all 528 pairs are listed.
+        main.Button1.PerformClick()
+        PickPart("H", 0)
+        For i As Integer = 1 To 32
+            EnterRow(main, "G1", "1000", "1", "/"c)
+        Next
+        Answer(Box(DialogResult.OK))
+        main.HelpMenuAbout.PerformClick()
+        Assert.Contains("528  No,036 と  No,037  G1", TestData.Messages.Last())
     End Sub
     <Fact>
     Public Sub MemberFilesAreSavedOpenedAddedAndRenamed()
@@ -383,6 +401,14 @@ Public Class MainWindowTests
         Dim index = File.ReadAllText(Path.Combine(folder, "T05.IND"))
         Assert.Contains("物件名            =改名物件", index)
         Assert.Contains("区分名称 2010_1201=2階", index)
+
+        ' 保存 cancelled writes nothing, so 新規 still asks where to save the six rows (T06) before it
+        ' clears them; its new name is cancelled.
+        Answer(Box(DialogResult.Cancel))
+        main.ToolStripButton3.PerformClick()
+        Answer(FileName(main.SaveFileDialog1, Path.Combine(folder, "T06.MEI")), Box(DialogResult.Cancel))
+        main.ToolStripButton1.PerformClick()
+        Assert.Equal(6 * Len(CuttingData.DetailRecord), New FileInfo(Path.Combine(folder, "T06.MEI")).Length)
     End Sub
 
     ''' <summary>取合消去 on the opened A01 (the data folder's path holds a '.'): its plan files go, its .MEI and .IND stay.</summary>

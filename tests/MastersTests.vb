@@ -156,6 +156,17 @@ Public Class MastersTests
                      mf.MaterialList.Items.Cast(Of Object)().Select(Function(o) CStr(o).Substring(4)))
         mf.NoMaterialButton.PerformClick()
         Assert.Equal("材質指定無し", main.TextBox9.Text)
+        ' With no grade picked, a delete removes none and an added grade goes last.
+        TestData.Answer(DialogResult.Yes)
+        mf.DeleteButton.PerformClick()
+        Assert.Equal(5, mf.MaterialList.Items.Count)
+        mf.NoMaterialButton.PerformClick()
+        mf.NameTextBox.Text = "SS400"
+        TestData.Answer(DialogResult.Yes)
+        mf.AddButton.PerformClick()
+        Assert.Equal(" 6  SS400", CStr(mf.MaterialList.Items(5)))
+        TestData.Answer(DialogResult.Yes)
+        mf.DeleteButton.PerformClick()
 
         ' What the exit writes is what the next start lists.
         Run(main, "SaveMaterials")
@@ -185,6 +196,13 @@ Public Class MastersTests
         Forms.MaterialMasterForm.MaterialListBox.SelectedIndex = 2
         Assert.Equal("PL 12", plate.PartNameLabel.Text)
         Assert.Equal("94.2", plate.QuantityLabel.Text)
+
+        ' A whole 1 m² keeps its area in either mode: 1000 x 1000 weighs the unit weight.
+        plate.PlateWidthBox.Text = "1000"
+        Key(plate.PlateWidthBox, ChrW(Keys.Enter))
+        plate.PlateHeightBox.Text = "1000"
+        Key(plate.PlateHeightBox, ChrW(Keys.Enter))
+        Assert.Equal("94.2", plate.ResultLabel.Text)
 
         plate.PlateWidthBox.Text = "150"
         Key(plate.PlateWidthBox, ChrW(Keys.Enter))
