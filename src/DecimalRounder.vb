@@ -6,8 +6,6 @@ Module DecimalRounder
     Public InputValue As Decimal
     Public RoundedValue As Decimal, WorkingValue As Decimal, TruncatedValue As Decimal, JisRoundedValue As Decimal, Scale As Decimal
     Sub RoundByDigits()
-        Dim digitCount As Short
-
         WorkingValue = InputValue
         JisRoundedValue = 0
 
@@ -33,7 +31,7 @@ Module DecimalRounder
         Dim epsilon As Decimal
 
         ' Scale grows tenfold per digit character, skipping the point. At the fourth
-        ' significant digit it is divided back once and the scan stops, so digitCount includes
+        ' significant digit it is divided back once and the scan stops, so position is left on
         ' that digit.
         For position = 1 To textLength '取扱う数値の小数点の２桁目以降の小数点以下の個数。
             character = Mid(valueText, position, 1)
@@ -42,7 +40,6 @@ Module DecimalRounder
 
                 Case Else
                     Scale = Scale * 10
-                    digitCount = digitCount + 1
                     Select Case character
                         Case "0"
                         Case "1" To "9"
@@ -83,9 +80,10 @@ Module DecimalRounder
 
         ' tailLength is the number of digits left after the scan, not counting the decimal
         ' point.
-        tailLength = Len(Replace(Mid(valueText, position + 1), ".", ""))
+        Dim tailDigits As String = Replace(Mid(valueText, position + 1), ".", "")
+        tailLength = Len(tailDigits)
         If tailLength >= 1 Then
-            fractionText = Replace(Mid(valueText, position + 1), ".", "")
+            fractionText = tailDigits
             My.Forms.MainForm.FractionTextBox.Text = fractionText
         End If
 
