@@ -582,6 +582,7 @@ Partial Public Class DateStampForm
         Dim info As FileInfo
         For Each foundPath In My.Computer.FileSystem.GetFiles(folder, FileIO.SearchOption.SearchAllSubDirectories, "*.MEI")
             count += 1
+            If count > UBound(CuttingData.SourceRecords) Then ReDim Preserve CuttingData.SourceRecords(count + 500)
             ' Removing the folder prefix leaves a path relative to ReportFolder, which may include
             ' a subfolder.
             fileName = foundPath.Replace(prefix, "")

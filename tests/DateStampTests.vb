@@ -132,6 +132,17 @@ Public Class DateStampTests
         form.CancelButton.PerformClick()
         Assert.Equal("0", form.WidthTextBox.Text)
         Assert.Empty(TestData.Messages)
+
+        ' With 500 files more in the folder, all 503 are listed at the next opening.
+        For n As Integer = 1 To 500
+            File.Copy(Path.Combine(AppState.ReportFolder, "A02.MEI"), Path.Combine(AppState.ReportFolder, "B" & n.ToString("000") & ".MEI"))
+        Next
+        form.ApplyButton.PerformClick()                      ' 終了
+        Forms.MainForm.ToolStripButton9.PerformClick()       ' 総合 again
+        TestData.Pump()
+        Assert.Equal("503", Forms.DateStampForm.HeaderTextBox.Text)
+        Assert.Equal(503, Forms.DateStampForm.SourceGrid.RowCount)
+        Assert.Empty(TestData.Messages)
     End Sub
 
     ''' <summary>
