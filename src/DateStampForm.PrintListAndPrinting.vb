@@ -928,7 +928,7 @@ Partial Public Class DateStampForm
         ratio_sum = 0
         kensu = 0
 
-        ' 明細一覧配列最大要素数を設定する。
+        ' 明細一覧配列の初期要素数を設定する。
         ReDim CuttingData.PrintRows(500)
 
         ' 印字件数を初期値にする。
@@ -960,6 +960,8 @@ Partial Public Class DateStampForm
             My.Forms.MainForm.LoadRecordsFromFile()
             AppState.PageCount = AppState.CopyCount
             Call LoadRecords()
+            ' The array grows so that this file's rows, its 小計 and the 合計 still fit.
+            If PrintRowCount + AppState.Flag01 + 2 > UBound(CuttingData.PrintRows) Then ReDim Preserve CuttingData.PrintRows(PrintRowCount + AppState.Flag01 + 500)
 
             pl_kosu_sum = 0
             pl_metre_sum = 0

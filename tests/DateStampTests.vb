@@ -219,6 +219,25 @@ Public Class DateStampTests
         TestData.Answer(DialogResult.OK)
         form.ResetButton.PerformClick()                      ' ｸﾘｯﾌﾟﾎﾞｰﾄﾞへ複写
         Assert.Equal({"7453_未登録ﾕｰｻﾞｰは利用不可能"}, Captions())
+
+        ' 100 copies of A01 more in the print set: 102 files of five rows and the 合計 make 511 rows.
+        For n As Integer = 1 To 100
+            For Each ext In {".MEI", ".IND"}
+                File.Copy(Path.Combine(AppState.ReportFolder, "A01" & ext), Path.Combine(AppState.ReportFolder, "C" & n.ToString("000") & ext))
+            Next
+        Next
+        form.ApplyButton.PerformClick()                      ' 終了
+        Forms.MainForm.ToolStripButton9.PerformClick()       ' 総合 again
+        TestData.Pump()
+        form = Forms.DateStampForm
+        Pick(form.SourceGrid, Enumerable.Range(0, 102).ToArray())
+        form.OkButton.PerformClick()
+        form.RemoveColumnButton.PerformClick()               ' ﾌﾟﾚﾋﾞｭｰ builds the rows
+        TestData.Pump()
+        Assert.Equal(511, CuttingData.PrintRows.Length - 1)
+        Assert.Equal("合　　計", CuttingData.PrintRows(511).ItemName)
+        Assert.Equal("小　　計", CuttingData.PrintRows(510).ItemName)
+        Forms.PrintPreviewForm.CloseButton.PerformClick()
     End Sub
 
     ''' <summary>
