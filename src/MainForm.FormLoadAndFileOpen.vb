@@ -703,8 +703,9 @@ Partial Public Class MainForm
 
             Case "新規"
 
-                ' Records is 1-based with index 0 unused. A new load has room for 1000 records and
-                ' is trimmed to PageCount below.
+                ' Records is 1-based with index 0 unused. A new load has room for 1000 records, is
+                ' sized to the file's record count once that is known, and is trimmed to PageCount
+                ' below.
                 ReDim CuttingData.DetailRows(1000)
                 '------------------
                 of2% = FreeFile()
@@ -714,6 +715,7 @@ Partial Public Class MainForm
                 FileOpen(of2%, AppState.Option06, OpenMode.Random, , , Len(CuttingData.DetailRecord))
                 '-----------------------------------------
                 lastlinno% = LOF(of2%) \ Len(CuttingData.DetailRecord)
+                ReDim Preserve CuttingData.DetailRows(lastlinno%)
                 '-----------------------------------------
                 For seq% = 1 To lastlinno%
                     '--------------------------------

@@ -409,6 +409,14 @@ Public Class MainWindowTests
         Answer(FileName(main.SaveFileDialog1, Path.Combine(folder, "T06.MEI")), Box(DialogResult.Cancel))
         main.ToolStripButton1.PerformClick()
         Assert.Equal(6 * Len(CuttingData.DetailRecord), New FileInfo(Path.Combine(folder, "T06.MEI")).Length)
+
+        ' 開く of a file of more than 1000 rows: T04's three rows 334 times read back as 1002 rows.
+        File.WriteAllBytes(Path.Combine(folder, "T07.MEI"), Enumerable.Repeat(File.ReadAllBytes(Path.Combine(folder, "T04.MEI")), 334).SelectMany(Function(b) b).ToArray())
+        File.Copy(Path.Combine(folder, "T04.IND"), Path.Combine(folder, "T07.IND"))
+        Answer(FileName(main.OpenFileDialog1, Path.Combine(folder, "T07.MEI")))
+        main.ToolStripButton2.PerformClick()
+        Assert.Equal(1002, AppState.PageCount)
+        Assert.Equal(rows(2), Row(main, 1001))
     End Sub
 
     ''' <summary>取合消去 on the opened A01 (the data folder's path holds a '.'): its plan files go, its .MEI and .IND stay.</summary>
