@@ -63,11 +63,12 @@ Public Class ItemRegistrationForm
         Next
         CountValueLabel.Text = CuttingData.p_cnt & "件"
         ' NoteText05 selects the mode. The new-file modes prefill the name with entry 1, the most
-        ' recently used one; the rename mode prefills both boxes with the current names.
+        ' recently used one, when the list has one; the rename mode prefills both boxes with the
+        ' current names.
         Select Case AppState.NoteText05
             Case "ﾌｧｲﾙの新規作成", "ｲﾝﾃﾞｯｸｽだけの新規作成"
                 ItemNameBox.BackColor = AppState.WarningColor
-                ItemNameBox.Text = CuttingData.p_04(1).p_naiyou
+                If CuttingData.p_cnt >= 1 Then ItemNameBox.Text = CuttingData.p_04(1).p_naiyou
                 ItemNameBox.Focus()
                 ItemNameBox.SelectionStart = ItemNameBox.Text.Length
             Case "ﾌｧｲﾙの名称など変更"

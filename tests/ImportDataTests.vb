@@ -296,6 +296,21 @@ Public Class ImportDataTests
         f.ConfirmButton.PerformClick()
         TestData.Pump()
         Assert.Equal({"物件名            =第二倉庫新築工事", "区分名称 2010_1201=2F 梁"}, IndexNames(index))
+
+        ' On first use the list is empty: 新規 opens the names with an empty name box.
+        File.WriteAllText(recent, "")
+        AnswerFileDialog(main.SaveFileDialog1, Path.Combine(Path.GetFullPath(AppState.ReportFolder), "新規B.MEI"))
+        main.ToolStripButton1.PerformClick()
+        TestData.Pump()
+        f = Forms.ItemRegistrationForm
+        Assert.Equal("", f.ItemNameBox.Text)
+        Assert.Equal("0件", f.CountValueLabel.Text)
+        f.ItemNameBox.Text = "第三倉庫新築工事"
+        f.CategoryNameBox.Text = "1F 柱"
+        f.ConfirmButton.PerformClick()
+        TestData.Pump()
+        Assert.Equal({"物件名            =第三倉庫新築工事", "区分名称 2010_1201=1F 柱"}, IndexNames(AppState.ReportFolder & "\新規B.IND"))
+        Assert.Single(File.ReadAllLines(recent))
     End Sub
 
     <Fact>
