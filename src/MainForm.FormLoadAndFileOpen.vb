@@ -291,7 +291,7 @@ Partial Public Class MainForm
     Private Sub DeleteStaleFiles()
 
         ' Deletes every top-level file in BackupFolder named after Option07 with any extension,
-        ' except those whose first extension is MEI or IND in any letter case.
+        ' except those whose first or last extension is MEI or IND in any letter case.
         Dim cc$, dd$, ww$, ss$
         Dim nl As Short
         Dim moto As String, kiroku$
@@ -312,12 +312,13 @@ Partial Public Class MainForm
 
             cc$ = moto.Replace(dd$, "")
             ' data(1) is the text after the first dot, so "A01.mei" and "A01.MEI.bak" are both
-            ' kept, while "A01.tmp" is deleted.
+            ' kept, while "A01.tmp" is deleted. A file whose last extension is MEI or IND, such as
+            ' the member file "A01.2.MEI", is kept too.
             data = Split(cc$, ".")
             '------------------------
             ww$ = UCase(data(1))
             '------------------
-            If ww$ = "MEI" Or ww$ = "IND" Then
+            If ww$ = "MEI" Or ww$ = "IND" Or UCase(Path.GetExtension(cc$)) = ".MEI" Or UCase(Path.GetExtension(cc$)) = ".IND" Then
 
                 AppState.CurrentProjectName = AppState.CurrentProjectName
 

@@ -431,5 +431,14 @@ Public Class MainWindowTests
         Next
         main.ApplyButton.PerformClick()
         Assert.Equal({"A01.IND", "A01.MEI"}, Directory.GetFiles(folder, "A01.*").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+
+        ' A member file whose name holds a dot, A01.2, opened: it and its index copy stay.
+        File.Copy(Path.Combine(folder, "A01.MEI"), Path.Combine(folder, "A01.2.MEI"))
+        File.Copy(Path.Combine(folder, "A01.IND"), Path.Combine(folder, "A01.2.IND"))
+        File.WriteAllText(Path.Combine(folder, "A01.2.I01"), "")
+        Answer(FileName(main.OpenFileDialog1, Path.Combine(folder, "A01.2.MEI")))
+        main.ToolStripButton2.PerformClick()
+        main.ApplyButton.PerformClick()
+        Assert.Equal({"A01.2.IND", "A01.2.MEI", "A01.IND", "A01.MEI"}, Directory.GetFiles(folder, "A01.*").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
     End Sub
 End Class
