@@ -307,9 +307,9 @@ Module WeightCalculator
                         Select Case exitFlag
                             Case "抜ける"
                             Case "抜けない"
-                                ' The character before digitPos is the last kept digit, and
-                                ' its parity decides the exact-5 case.
-                                prevText = Mid(weightText, digitPos - 1, 1)
+                                ' The digit before digitPos, the point skipped, is the last
+                                ' kept digit, and its parity decides the exact-5 case.
+                                prevText = Mid(Replace(weightText, ".", ""), digitPos - 2, 1)
                                 prevDigit = Val(prevText)
                                 If prevDigit Mod 2 = 0 Then
                                     pieceResult = Int(pieceWeight * scaleFactor) / scaleFactor

@@ -232,6 +232,13 @@ Public Class MainWindowTests
         Assert.Equal("G2|H 150x150x7x10|3000|1|94.5|95|SM490A|●", Row(main, 1))
         Assert.Equal(2, AppState.PageCount)
         Assert.Equal("3", main.TextBox2.Text)
+
+        ' JIS rounding from 100 kg up: an exact half goes to the even whole kg, 31.5 kg/m x 5 m =
+        ' 157.5 -> 158.
+        Apply(main, main.RadioButton6, main.RadioButton10)
+        PickPart("H", 1)
+        EnterRow(main, "G3", "5000", "1", "-"c)
+        Assert.Equal("G3|H 150x150x7x10|5000|1|158|158|SM490A|●", Row(main, 2))
     End Sub
     <Fact>
     Public Sub RowsAreAppendedInsertedEditedAndDeleted()
