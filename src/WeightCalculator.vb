@@ -268,7 +268,7 @@ Module WeightCalculator
                         digitPos = 5
                     Case 100 To 99999.999999999
                         scaleFactor = 1
-                        digitPos = 5
+                        digitPos = InStr(weightText & ".", ".") + 1
                     Case Else
                         Stop
                 End Select

@@ -233,12 +233,15 @@ Public Class MainWindowTests
         Assert.Equal(2, AppState.PageCount)
         Assert.Equal("3", main.TextBox2.Text)
 
-        ' JIS rounding from 100 kg up: an exact half goes to the even whole kg, 31.5 kg/m x 5 m =
-        ' 157.5 -> 158.
+        ' JIS rounding from 100 kg up takes the first decimal: an exact half goes to the even
+        ' whole kg (31.5 kg/m x 5 m = 157.5 -> 158), 66 kg/m x 15.6 m = 1029.6 -> 1030.
         Apply(main, main.RadioButton6, main.RadioButton10)
         PickPart("H", 1)
         EnterRow(main, "G3", "5000", "1", "-"c)
+        PickPart("H", 5)                             ' H 400x200x8x13, 66 kg/m
+        EnterRow(main, "G4", "15600", "1", "-"c)
         Assert.Equal("G3|H 150x150x7x10|5000|1|158|158|SM490A|●", Row(main, 2))
+        Assert.Equal("G4|H 400x200x8x13|15600|1|1030|1030|SM490A|●", Row(main, 3))
     End Sub
     <Fact>
     Public Sub RowsAreAppendedInsertedEditedAndDeleted()
