@@ -742,7 +742,7 @@ Partial Public Class OrderSheetForm
 
     Dim b1 As Integer             ' 合計本
     Dim m2 As Integer             ' 本数
-    Dim m1 As Integer             ' Kg/本
+    Dim m1 As Single              ' Kg/本
     Dim w_sakuKeiBikou As Integer ' 手配重量
     Dim suu As Integer            ' 調整
 

@@ -123,6 +123,13 @@ Public Class OrderSheetTests
         sheet.SearchInput.Text = "-1"
         Click(sheet.SaveButton)
         Assert.Equal("H 200x100x5.5x8|SS400|9000|3|-1|2|188|376|564", GridRow(grid, h, 10).Substring(2))
+
+        ' The order weight takes the piece weight with its fraction: 5 x 35.5 kg = 177.5 -> 178.
+        Dim a = RowOf(grid, "L 65x65x6", "6000")
+        ClickRow(grid, a)
+        sheet.SearchInput.Text = "1"
+        Click(sheet.SaveButton)
+        Assert.Equal("L 65x65x6|SS400|6000|4|1|5|35.5|178|142", GridRow(grid, a, 10).Substring(2))
     End Sub
 
     <Fact>
