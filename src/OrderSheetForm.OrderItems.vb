@@ -8,8 +8,8 @@ Partial Public Class OrderSheetForm
   ' 20190226 構成変更
   Private SelectedColumn As Integer     ' 列
   ''' <summary>
-  ''' ApplyQuantity reads column 11 of this row, so it must still be the row that was clicked when
-  ''' the value is applied.
+  ''' The row last clicked. OnCellClick reads column 11 of it; ApplyQuantity takes the item index
+  ''' kept in SaveNameInput, as the grid may be rebuilt in between.
   ''' </summary>
   Private SelectedRow As Integer     ' 行
 
@@ -413,7 +413,7 @@ Partial Public Class OrderSheetForm
         FirstGrid.Item(8, gyou).Value = code_HT             ' 手配重量
         FirstGrid.Item(9, gyou).Value = tenkaKeiBikou       ' 取合重量
         FirstGrid.Item(10, gyou).Value = w_Jyuryou          ' kg/m
-        ' OnCellClick and ApplyQuantity read this column back as the OrderItems index.
+        ' OnCellClick reads this column back as the OrderItems index.
         FirstGrid.Item(11, gyou).Value = SaikanKeisai       ' データ番号
       End If
     Next
@@ -710,8 +710,7 @@ Partial Public Class OrderSheetForm
     c131 = CuttingData.OrderItems(selRowIdx).Count          ' 本数
     c133 = CuttingData.OrderItems(selRowIdx).Adjustment     ' 調整
 
-    ' SaveNameInput only marks that a row was picked. ApplyQuantity reads the index again from
-    ' SelectedRow.
+    ' SaveNameInput marks that a row was picked and keeps its item index for ApplyQuantity.
     SaveNameInput.Text = selRowIdx              ' 選択行Index
     SearchInput.Text = c133                     ' 調整
 
@@ -747,7 +746,7 @@ Partial Public Class OrderSheetForm
     Dim suu As Integer            ' 調整
 
     ' 行番号取得
-    Dim selRowIdx As Int16 = FirstGrid.Item(11, SelectedRow).Value
+    Dim selRowIdx As Int16 = SaveNameInput.Text
 
     ' 新数量
     suu = SearchInput.Text

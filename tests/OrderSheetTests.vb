@@ -130,6 +130,15 @@ Public Class OrderSheetTests
         sheet.SearchInput.Text = "1"
         Click(sheet.SaveButton)
         Assert.Equal("L 65x65x6|SS400|6000|4|1|5|35.5|178|142", GridRow(grid, a, 10).Substring(2))
+
+        ' A row clicked, then a member unchecked (the grid is rebuilt): the count goes to the
+        ' clicked item.
+        ClickRow(grid, RowOf(grid, "C 100x50x5x7.5", "5500"))
+        sheet.MemberList.SetItemChecked(Array.IndexOf(Members(sheet), "H 200x100x5.5x8"), False)
+        Raise(sheet.MemberList, "OnClick", EventArgs.Empty)
+        sheet.SearchInput.Text = "1"
+        Click(sheet.SaveButton)
+        Assert.Equal("C 100x50x5x7.5|SS400|5500|1|1|2|51.5|103|52", GridRow(grid, RowOf(grid, "C 100x50x5x7.5", "5500"), 10).Substring(2))
     End Sub
 
     <Fact>
