@@ -735,9 +735,8 @@ Partial Public Class OrderSheetForm
         For w45 = 1 To CuttingData.ResultCount
             w60 = CShort(w45)
             filePath = AppState.ExportFolder & "\" & CuttingData.Results(w45).FolderName
-            ' The amount is taken from entry Mode01 on every pass, not from entry w45. Either
-            ' every entry is checked or none is.
-            amount = CuttingData.Results(AppState.Mode01).FileCount
+            ' The amount is entry w45's own plan count, so an entry without a plan is skipped.
+            amount = CuttingData.Results(w45).FileCount
             If amount > 0 Then
 
                 AppState.Count15 = AppState.Count15 + 1

@@ -10,9 +10,10 @@ Public Class OrderSheetTests
     ''' The notes' three members, as the main window holds them once their file is open (stored as
     ''' its row entry stores them), the plan screen opened with 材料, and their chosen plans as the
     ''' plan screen's 材料計画 leaves them: ExportFolder\nn\0001.Jnn (the stock bars), the group's
-    ''' 取合い概要ﾌｧｲﾙ.txt with the ☆ line, and the group's plan count. Then 手配の印刷.
+    ''' 取合い概要ﾌｧｲﾙ.txt with the ☆ line, and the group's plan count (none for the member named
+    ''' <paramref name="unplanned"/>, whose plan is not made). Then 手配の印刷.
     ''' </summary>
-    Private Shared Function OpenSheet(Optional extraBars() As Integer = Nothing) As App.Printing.OrderSheetForm
+    Private Shared Function OpenSheet(Optional extraBars() As Integer = Nothing, Optional unplanned As String = Nothing) As App.Printing.OrderSheetForm
         Dim main = TestData.StartProgram()
         Dim plans As New Dictionary(Of String, Object()) From {
             {"H 200x100x5.5x8", {20.9, New Integer() {9000, 6000}, New Integer() {3, 2}}},
@@ -37,6 +38,7 @@ Public Class OrderSheetTests
         main.ToolbarButtonThree.PerformClick()                  ' 材料
         TestData.Pump()
         For g As Integer = 1 To CuttingData.ResultCount
+            If Trim(CuttingData.Results(g).SizeText) = unplanned Then Continue For
             Dim plan = plans(Trim(CuttingData.Results(g).SizeText))
             WritePlan(CuttingData.Results(g).FolderName, Trim(CuttingData.Results(g).SizeText), CDbl(plan(0)), CType(plan(1), Integer()), CType(plan(2), Integer()))
             CuttingData.Results(g).FileCount = 1
@@ -139,6 +141,13 @@ Public Class OrderSheetTests
         sheet.SearchInput.Text = "1"
         Click(sheet.SaveButton)
         Assert.Equal("C 100x50x5x7.5|SS400|5500|1|1|2|51.5|103|52", GridRow(grid, RowOf(grid, "C 100x50x5x7.5", "5500"), 10).Substring(2))
+    End Sub
+
+    <Fact>
+    Public Sub AMemberWithoutAPlanIsLeftOut()
+        Dim sheet = OpenSheet(unplanned:="L 65x65x6")
+        Assert.Equal({"C 100x50x5x7.5", "H 200x100x5.5x8"}, Members(sheet).OrderBy(Function(m) m))
+        Assert.Equal(4, sheet.FirstGrid.RowCount)
     End Sub
 
     <Fact>
