@@ -740,6 +740,7 @@ Partial Public Class OrderSheetForm
             If amount > 0 Then
 
                 AppState.Count15 = AppState.Count15 + 1
+                If AppState.Count15 > UBound(CuttingData.Statuses) Then ReDim Preserve CuttingData.Statuses(AppState.Count15 + 50)
                 CuttingData.Statuses(AppState.Count15).EntryIndex = w60
                 _104juryoufile = ""
                 LoadSummaryFile(filePath, amount, _104juryoufile)

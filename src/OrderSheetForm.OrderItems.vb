@@ -118,8 +118,9 @@ Partial Public Class OrderSheetForm
 
     Dim i As Object
 
-    ' Appends after the current Count16, so items from earlier files stay and OrderItems must
-    ' already have room for the new total. Index 0 is never used.
+    ' Appends after the current Count16, so items from earlier files stay; OrderItems grows when
+    ' it has no room for the new total. Index 0 is never used.
+    If AppState.Count16 + torihikiMaisu > UBound(CuttingData.OrderItems) Then ReDim Preserve CuttingData.OrderItems(AppState.Count16 + torihikiMaisu)
     For i = 1 To torihikiMaisu
       AppState.Count16 += 1
       CuttingData.OrderItems(AppState.Count16) = CuttingData.LoadedItems(i)

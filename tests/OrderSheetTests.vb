@@ -13,13 +13,16 @@ Public Class OrderSheetTests
     ''' 取合い概要ﾌｧｲﾙ.txt with the ☆ line, and the group's plan count (none for the member named
     ''' <paramref name="unplanned"/>, whose plan is not made). Then 手配の印刷.
     ''' </summary>
-    Private Shared Function OpenSheet(Optional extraBars() As Integer = Nothing, Optional unplanned As String = Nothing) As App.Printing.OrderSheetForm
+    Private Shared Function OpenSheet(Optional extraBars() As Integer = Nothing, Optional unplanned As String = Nothing, Optional extraMembers As Integer = 0) As App.Printing.OrderSheetForm
         Dim main = TestData.StartProgram()
         Dim plans As New Dictionary(Of String, Object()) From {
             {"H 200x100x5.5x8", {20.9, New Integer() {9000, 6000}, New Integer() {3, 2}}},
             {"L 65x65x6", {5.91, New Integer() {6000}, New Integer() {4}}},
             {"C 100x50x5x7.5", {9.36, New Integer() {5500, 7000}, New Integer() {1, 2}}}}
         If extraBars IsNot Nothing Then plans.Add("FB 9x50", {3.53, extraBars, extraBars.Select(Function(b) 1).ToArray()})
+        For i As Integer = 1 To extraMembers
+            plans.Add("FB 6x" & 100 + i, {4.71, New Integer() {3000}, New Integer() {1}})
+        Next
         Dim rows As New List(Of CuttingData.DetailRow)
         For Each p In plans
             Dim r As New CuttingData.DetailRow
@@ -298,6 +301,15 @@ Public Class OrderSheetTests
         Assert.Equal({"8565_データ行数が多すぎる"}, TestData.Messages.Select(Function(m) m.Split(":"c)(0)))
         Assert.False(Forms.WantedPosterPrintForm.Visible)
         Assert.True(sheet.Visible)
+    End Sub
+
+    ''' <summary>More than 100 bar lengths, or more than 50 planned members, all open in the sheet.</summary>
+    <Fact>
+    Public Sub ManyItemsAndMembersAllOpen()
+        Dim sheet = OpenSheet(Enumerable.Range(1, 100).Select(Function(i) 2000 + i * 10).ToArray())
+        Assert.Equal(105, AppState.Count16)
+        sheet = OpenSheet(extraMembers:=48)
+        Assert.Equal(51, sheet.MemberList.Items.Count)
     End Sub
 
     <Fact>
