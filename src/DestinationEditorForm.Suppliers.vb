@@ -370,6 +370,10 @@ SkipRow:
 		Dim buttonName As String
 		Dim result As String
 		
+		If _pageWidth = 0 Then
+			MsgBox("修正する行を指示して下さい。" & vbNewLine & vbNewLine, vbOKOnly, "修正行不明")
+			Exit Sub
+		End If
 		buttonName = "修正ﾎﾞﾀﾝ"
 		result = "内容不十分"
 		Call ValidateInput(buttonName, result)

@@ -185,7 +185,7 @@ Public Class DestinationTests
         f.DetailTabs.SelectedIndex = 0
         TestData.Pump()
 
-        ' 手配先: two added (a 44-byte name refused), one edited, moved up, made the standard, one deleted.
+        ' 手配先: two added (a 44-byte name refused), one edited (refused with no row picked), moved up, made the standard, one deleted.
         f.CodeTextBox.Text = "見本商事株式会社" : f.OwnerTextBox.Text = "資材課"
         f.RestoreButton.PerformClick()
         f.CodeTextBox.Text = New String("長"c, 22)
@@ -194,6 +194,10 @@ Public Class DestinationTests
         Assert.Contains("会社住所が長すぎる", TestData.Messages.Last())
         f.CodeTextBox.Text = "北見本製作所" : f.OwnerTextBox.Text = "購買"
         f.RestoreButton.PerformClick()
+        f.CodeTextBox.Text = "北見本製作所" : f.OwnerTextBox.Text = "資材課"
+        TestData.Answer(DialogResult.OK)
+        f.CopyButton.PerformClick()
+        Assert.Contains("修正行不明", TestData.Messages.Last())
         ClickRow(f.HistoryGrid, 1)
         f.OwnerTextBox.Text = "資材課 田中"
         f.CopyButton.PerformClick()
