@@ -313,6 +313,10 @@ Partial Public Class DestinationEditorForm
 
         Const box1_name$ = "修正ﾎﾞﾀﾝ"
 
+        If _pageHeight = 0 Then
+            MsgBox("修正する行を指示して下さい。" & vbCrLf & vbCrLf, , "修正行不明")
+            Exit Sub
+        End If
         box2_name = "内容不十分"
         ValidateInputs(box1_name, box2_name)
 

@@ -208,7 +208,7 @@ Public Class DestinationTests
         f.ArchiveButton.PerformClick()
         Assert.Equal({"見本商事株式会社|資材課 田中|○", "見本鋼材株式会社|営業部|"}, Lines(f.HistoryGrid))
 
-        ' 納入先: one added (a 15-byte phone refused), moved up, made the standard, the other deleted.
+        ' 納入先: one added (a 15-byte phone refused), an edit with no row picked refused, moved up, made the standard, the other deleted.
         f.DetailTabs.SelectedIndex = 1
         TestData.Pump()
         f.StatusTextBox.Text = "見本倉庫" : f.TotalTextBox.Text = "倉庫係" : f.PriceTextBox.Text = "見本市北区"
@@ -218,6 +218,10 @@ Public Class DestinationTests
         Assert.Contains("電話番号が長すぎる", TestData.Messages.Last())
         f.QuantityTextBox.Text = "000-000-0003"
         f.PrintLogButton.PerformClick()
+        f.StatusTextBox.Text = "見本倉庫" : f.TotalTextBox.Text = "出荷係"
+        TestData.Answer(DialogResult.OK)
+        f.FilterLogButton.PerformClick()
+        Assert.Contains("修正行不明", TestData.Messages.Last())
         ClickRow(f.LogGrid, 1)
         f.MailLogButton.PerformClick()
         f.SaveLogButton.PerformClick()
