@@ -202,7 +202,7 @@ Public Class DetailPrintForm
                             ' ends start again from zero.
                             total2 = 0
                         End If
-                    Case 19 To 25
+                    Case 19 To 24
                         setIndex = lineNo - 18
                         CuttingData.ColumnSet3(setIndex).ColumnName = items(0)
                         width2 = CSng(Val(items(1)))

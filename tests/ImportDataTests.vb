@@ -160,6 +160,8 @@ Public Class ImportDataTests
         TestData.Pump()
         Assert.True(f.Visible)
 
+        ' A layout line past the general format's 24 is not read.
+        File.AppendAllText(Path.Combine(AppState.MemoFolder, "F07_明細印刷条件.DAT"), """小計07=備考,10""" & vbCrLf)
         Dim general As String = PrintToPdf(Sub() f.PrintButton.PerformClick(), "印刷用紙の様式 = 一般様式")
         Assert.True(main.Visible)
         main.ToolbarButtonTwo.PerformClick()
